@@ -1,0 +1,62 @@
+Partial Class Tahsilat2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents LBL_FATID As System.Windows.Forms.Label
+    Friend WithEvents XGrid1 As eyaz.XGrid
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Txt_FaturaNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton2 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents ButMasaPan2 As ButMasaPan
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents ButMasaPan1 As ButMasaPan
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Button2 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents Button1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LCari_Hesap As System.Windows.Forms.Label
+    Friend WithEvents Button3 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents TL_K1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BANKA1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents KASA1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LBL_Tutar As System.Windows.Forms.Label
+    Friend WithEvents SMASA As System.Windows.Forms.Label
+    Friend WithEvents CHB_Yazarkasa As System.Windows.Forms.CheckBox
+
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Panel_ISK As System.Windows.Forms.Panel
+    Friend WithEvents LTOPLAM As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents SimpleButton3 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents L_ANOTU As System.Windows.Forms.Label
+    Friend WithEvents L_ANOSU As System.Windows.Forms.Label
+    Friend WithEvents TACIK1 As eyaz.Tsayi
+    Friend WithEvents TBANKA1 As eyaz.Tsayi
+    Friend WithEvents TKASA1 As eyaz.Tsayi
+    Friend WithEvents TISK1 As eyaz.Tsayi
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ButKlv1 As ButKlv
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents R_Fis As System.Windows.Forms.RadioButton
+    Friend WithEvents R_Fat As System.Windows.Forms.RadioButton
+End Class
