@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Text
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 Partial Public Class ANA
     Inherits System.Windows.Forms.Form
 

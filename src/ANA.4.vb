@@ -1,7 +1,7 @@
-Imports lannolix
-Imports lannolix.eyazdll4
-Imports lannolix.eyazdll4.KUL
-Imports lannolix.eyazdll4.TTAR
+Imports eyaz
+Imports eyaz.eyazdll4
+Imports eyaz.eyazdll4.KUL
+Imports eyaz.eyazdll4.TTAR
 
 Partial Public Class ANA
     Inherits System.Windows.Forms.Form
@@ -142,7 +142,7 @@ Partial Public Class ANA
         ' collection screen is never opened.
         If Vardiya_Kullanim Then
             If Vardiya_Kontrol() = False Then
-                lannolix.eyazdll4.MKUTU("Vardiya Kaydınız Bulunamadı" & vbNewLine & "Sistem Yöneticinize Başvurun", "T", "Uyarı")
+                eyaz.eyazdll4.MKUTU("Vardiya Kaydınız Bulunamadı" & vbNewLine & "Sistem Yöneticinize Başvurun", "T", "Uyarı")
                 Exit Sub
             End If
         End If
@@ -230,7 +230,7 @@ Partial Public Class ANA
             Dim fr As New Satis_Oda
             fr.Show()
         Else
-            lannolix.eyazdll4.MKUTU("Oda Adisyon Parametresi Hatalıdır", "T", "Uyarı")
+            eyaz.eyazdll4.MKUTU("Oda Adisyon Parametresi Hatalıdır", "T", "Uyarı")
         End If
     End Sub
 End Class

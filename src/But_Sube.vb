@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 Imports System.Data.SqlClient
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 
 Partial Public Class But_Sube
     Public Event X_Lannolix_Olay(ByRef Veri As DataTable)

@@ -1,4 +1,4 @@
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 Partial Public Class DEPISTEK_ONAY
     Inherits System.Windows.Forms.Form
 

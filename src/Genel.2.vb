@@ -17,49 +17,49 @@ Partial Module Genel
 
         H = ""
         H = "SELECT a_id, a_tarih"
-        H = H & " FROM " & lannolix.eyazdll4.KUL.tfrm & "OTL_GunSonu"
+        H = H & " FROM " & eyaz.eyazdll4.KUL.tfrm & "OTL_GunSonu"
         H = H & " WHERE (a_yapildi = 'False')"
-        dt = lannolix.eyazdll4.SQL_TABLO_2005(lannolix.eyazdll4.B_SQL, H, "A", False, False, False, False)
-        If dt.Rows.Count <> 0 Then TARIH = lannolix.eyazdll4.NULA(dt, 0, "a_tarih")
+        dt = eyaz.eyazdll4.SQL_TABLO_2005(eyaz.eyazdll4.B_SQL, H, "A", False, False, False, False)
+        If dt.Rows.Count <> 0 Then TARIH = eyaz.eyazdll4.NULA(dt, 0, "a_tarih")
 
         For sy = 0 To SDT.Rows.Count - 1
 
-            miktar = lannolix.eyazdll4.NULD(SDT, sy, "a_sid")
-            hstokid = lannolix.eyazdll4.NULD(SDT, sy, "a_mik")
-            oran = lannolix.eyazdll4.NULD(SDT, sy, "a_tut") / lannolix.eyazdll4.NULD(SDT, sy, "a_mik")
-            tutar = lannolix.eyazdll4.NULD(SDT, sy, "a_tut")
+            miktar = eyaz.eyazdll4.NULD(SDT, sy, "a_sid")
+            hstokid = eyaz.eyazdll4.NULD(SDT, sy, "a_mik")
+            oran = eyaz.eyazdll4.NULD(SDT, sy, "a_tut") / eyaz.eyazdll4.NULD(SDT, sy, "a_mik")
+            tutar = eyaz.eyazdll4.NULD(SDT, sy, "a_tut")
 
             H = ""
             H = "SELECT     Hizmet.a_id, Hizmet.a_ggid"
-            H = H & " FROM     " & lannolix.eyazdll4.KUL.tfrm & "OTL_Hizmet AS Hizmet INNER JOIN"
-            H = H & " " & lannolix.eyazdll4.KUL.tfrm & "stok AS Stok ON Hizmet.a_tsetid = Stok.a_id"
+            H = H & " FROM     " & eyaz.eyazdll4.KUL.tfrm & "OTL_Hizmet AS Hizmet INNER JOIN"
+            H = H & " " & eyaz.eyazdll4.KUL.tfrm & "stok AS Stok ON Hizmet.a_tsetid = Stok.a_id"
             H = H & "  WHERE (Stok.a_id = " & miktar & ")"
-            dt = lannolix.eyazdll4.SQL_TABLO(H, "DT", False, False, False)
-            hizmetid = lannolix.eyazdll4.NULN(dt, 0, "a_id")
-            ggid = lannolix.eyazdll4.NULN(dt, 0, "a_ggid")
+            dt = eyaz.eyazdll4.SQL_TABLO(H, "DT", False, False, False)
+            hizmetid = eyaz.eyazdll4.NULN(dt, 0, "a_id")
+            ggid = eyaz.eyazdll4.NULN(dt, 0, "a_ggid")
 
             If Yer <> "TAHSILAT" Then
                 H = ""
                 H = "Select OTL_SubeDep.a_departman_id "
-                H = H & " FROM     " & lannolix.eyazdll4.KUL.tfrm & "OTL_SubeDep AS OTL_SubeDep INNER JOIN"
-                H = H & " " & lannolix.eyazdll4.KUL.tfrm & "men_mutfak AS men_mutfak ON OTL_SubeDep.a_sube_id = men_mutfak.a_sube INNER JOIN"
-                H = H & " " & lannolix.eyazdll4.KUL.tfrm & "men_adisyon AS men_adisyon ON men_mutfak.a_id = men_adisyon.a_mutfakid"
+                H = H & " FROM     " & eyaz.eyazdll4.KUL.tfrm & "OTL_SubeDep AS OTL_SubeDep INNER JOIN"
+                H = H & " " & eyaz.eyazdll4.KUL.tfrm & "men_mutfak AS men_mutfak ON OTL_SubeDep.a_sube_id = men_mutfak.a_sube INNER JOIN"
+                H = H & " " & eyaz.eyazdll4.KUL.tfrm & "men_adisyon AS men_adisyon ON men_mutfak.a_id = men_adisyon.a_mutfakid"
                 H = H & " WHERE men_adisyon.a_sid=" & miktar
-                dt = lannolix.eyazdll4.SQL_TABLO(H, "DT", False, False, False)
+                dt = eyaz.eyazdll4.SQL_TABLO(H, "DT", False, False, False)
             Else
                 H = ""
                 H = "Select OTL_SubeDep.a_departman_id "
-                H = H & " FROM     " & lannolix.eyazdll4.KUL.tfrm & "OTL_SubeDep AS OTL_SubeDep INNER JOIN"
-                H = H & " " & lannolix.eyazdll4.KUL.tfrm & "men_mutfak AS men_mutfak ON OTL_SubeDep.a_sube_id = men_mutfak.a_sube INNER JOIN"
-                H = H & " " & lannolix.eyazdll4.KUL.tfrm & "men_adisyon" & "g AS men_adisyon ON men_mutfak.a_id = men_adisyon.a_mutfakid"
+                H = H & " FROM     " & eyaz.eyazdll4.KUL.tfrm & "OTL_SubeDep AS OTL_SubeDep INNER JOIN"
+                H = H & " " & eyaz.eyazdll4.KUL.tfrm & "men_mutfak AS men_mutfak ON OTL_SubeDep.a_sube_id = men_mutfak.a_sube INNER JOIN"
+                H = H & " " & eyaz.eyazdll4.KUL.tfrm & "men_adisyon" & "g AS men_adisyon ON men_mutfak.a_id = men_adisyon.a_mutfakid"
                 H = H & " WHERE men_adisyon.a_sid=" & miktar
-                dt = lannolix.eyazdll4.SQL_TABLO(H, "DT", False, False, False)
+                dt = eyaz.eyazdll4.SQL_TABLO(H, "DT", False, False, False)
             End If
 
-            depid = lannolix.eyazdll4.NULN(dt, 0, "a_departman_id")
+            depid = eyaz.eyazdll4.NULN(dt, 0, "a_departman_id")
 
             H = ""
-            H = "INSERT INTO " & lannolix.eyazdll4.KUL.tfrm & "OTL_HizDet"
+            H = "INSERT INTO " & eyaz.eyazdll4.KUL.tfrm & "OTL_HizDet"
             H = H & " (a_rezid , a_islrezid ,a_odemeid ,a_tarih ,a_saat,a_hizid,a_aciklama,a_miktar,a_fiyat,a_tutar,a_dovid,a_dovkur,a_dovtut,a_depid,"
             H = H & " a_ggid,a_modid,a_cuser,a_cdate,a_muser,a_mdate)"
             H = H & " VALUES("
@@ -67,11 +67,11 @@ Partial Module Genel
             H = H & " " & RezID & ","
             H = H & " " & 1 & ","
             If TARIH = "" Then
-                H = H & " N'" & lannolix.eyazdll4.TTAR.TR2UK(lannolix.eyazdll4.TTAR.TARIH()) & "',"
-                H = H & " N'" & lannolix.eyazdll4.TTAR.TR2UK(lannolix.eyazdll4.TTAR.TARIH()) & " " & TimeString & "',"
+                H = H & " N'" & eyaz.eyazdll4.TTAR.TR2UK(eyaz.eyazdll4.TTAR.TARIH()) & "',"
+                H = H & " N'" & eyaz.eyazdll4.TTAR.TR2UK(eyaz.eyazdll4.TTAR.TARIH()) & " " & TimeString & "',"
             Else
-                H = H & " N'" & lannolix.eyazdll4.TTAR.TR2UK(TARIH) & "',"
-                H = H & " N'" & lannolix.eyazdll4.TTAR.TR2UK(TARIH) & " " & TimeString & "',"
+                H = H & " N'" & eyaz.eyazdll4.TTAR.TR2UK(TARIH) & "',"
+                H = H & " N'" & eyaz.eyazdll4.TTAR.TR2UK(TARIH) & " " & TimeString & "',"
             End If
             H = H & " " & hizmetid & ","
             H = H & " N'" & "ADISYON - " & Ads_ID & "',"
@@ -84,12 +84,12 @@ Partial Module Genel
             H = H & " " & depid & ","
             H = H & " " & ggid & ","
             H = H & " " & 1 & ","
-            H = H & " " & lannolix.eyazdll4.KUL.KOD & ","
-            H = H & " N'" & lannolix.eyazdll4.TTAR.TR2UK(System.DateTime.Now.ToShortDateString) & "',"
-            H = H & " " & lannolix.eyazdll4.KUL.KOD & ","
-            H = H & " N'" & lannolix.eyazdll4.TTAR.TR2UK(System.DateTime.Now.ToShortDateString) & "'"
+            H = H & " " & eyaz.eyazdll4.KUL.KOD & ","
+            H = H & " N'" & eyaz.eyazdll4.TTAR.TR2UK(System.DateTime.Now.ToShortDateString) & "',"
+            H = H & " " & eyaz.eyazdll4.KUL.KOD & ","
+            H = H & " N'" & eyaz.eyazdll4.TTAR.TR2UK(System.DateTime.Now.ToShortDateString) & "'"
             H = H & " )"
-            lannolix.eyazdll4.SQL_KOS(H, False)
+            eyaz.eyazdll4.SQL_KOS(H, False)
         Next
 
         OTL_Hizmet_Ekle = True
@@ -116,7 +116,7 @@ Partial Module Genel
             Try
                 YMS = LRegistry.GetValue("YMS")
                 If YMS = 1 Then
-                    If lannolix.eyazdll4.VAR_MI("key.xad") Then
+                    If eyaz.eyazdll4.VAR_MI("key.xad") Then
                         Dim dokono As String = ""
                         FileOpen(1, "key.xad", OpenMode.Input)
                         dokono = LineInput(1)
@@ -157,33 +157,33 @@ Partial Module Genel
 
         H = ""
         H = H & " SELECT a_id, a_kod, a_adi, a_grup1, a_puan"
-        H = H & " FROM " & lannolix.eyazdll4.KUL.tfrm & "stok "
+        H = H & " FROM " & eyaz.eyazdll4.KUL.tfrm & "stok "
         H = H & " WHERE (a_kod = N'" & Replace(B, "'", "''") & "')"
-        dt = lannolix.eyazdll4.SQL_TABLO(H)
+        dt = eyaz.eyazdll4.SQL_TABLO(H)
 
-        dg.Text = "Stok Grubu : " & lannolix.eyazdll4.NULA(dt, 0, "a_grup1") & "  Stok : " & lannolix.eyazdll4.NULA(dt, 0, "a_kod") & "  " & lannolix.eyazdll4.NULA(dt, 0, "a_adi") & "  Puan:" & lannolix.eyazdll4.NULD(dt, 0, "a_puan") & "  "
+        dg.Text = "Stok Grubu : " & eyaz.eyazdll4.NULA(dt, 0, "a_grup1") & "  Stok : " & eyaz.eyazdll4.NULA(dt, 0, "a_kod") & "  " & eyaz.eyazdll4.NULA(dt, 0, "a_adi") & "  Puan:" & eyaz.eyazdll4.NULD(dt, 0, "a_puan") & "  "
 
         H = ""
         H = "SELECT a_ambid, a_id, a_kalan"
-        H = H & " FROM " & lannolix.eyazdll4.KUL.tfrm & "stokdeg"
-        H = H & " WHERE (a_ambid = " & DEP & ") AND (a_id = " & lannolix.eyazdll4.NULN(dt, 0, "a_id") & ")"
-        dt1 = lannolix.eyazdll4.SQL_TABLO(H)
+        H = H & " FROM " & eyaz.eyazdll4.KUL.tfrm & "stokdeg"
+        H = H & " WHERE (a_ambid = " & DEP & ") AND (a_id = " & eyaz.eyazdll4.NULN(dt, 0, "a_id") & ")"
+        dt1 = eyaz.eyazdll4.SQL_TABLO(H)
 
         H = ""
         H = "SELECT a_id, a_kod, a_adi"
-        H = H & " FROM " & lannolix.eyazdll4.KUL.tfrm & "ambar"
+        H = H & " FROM " & eyaz.eyazdll4.KUL.tfrm & "ambar"
         H = H & " WHERE(a_id = " & DEP & ")"
-        dt2 = lannolix.eyazdll4.SQL_TABLO(H)
-        dg.Text = dg.Text & "       " & lannolix.eyazdll4.NULA(dt2, 0, "a_adi") & "  Deposundaki Miktar : " & lannolix.eyazdll4.NULA(dt1, 0, "a_kalan")
+        dt2 = eyaz.eyazdll4.SQL_TABLO(H)
+        dg.Text = dg.Text & "       " & eyaz.eyazdll4.NULA(dt2, 0, "a_adi") & "  Deposundaki Miktar : " & eyaz.eyazdll4.NULA(dt1, 0, "a_kalan")
 
         H = ""
         H = "SELECT a_id, a_kod, a_adi, a_uyar, a_renk"
-        H = H & " FROM " & lannolix.eyazdll4.KUL.tfrm & "stoktur"
-        H = H & " WHERE (a_adi = N'" & Replace(lannolix.eyazdll4.NULA(dt, 0, "a_grup1"), "'", "''") & "')"
-        dt2 = lannolix.eyazdll4.SQL_TABLO(H)
+        H = H & " FROM " & eyaz.eyazdll4.KUL.tfrm & "stoktur"
+        H = H & " WHERE (a_adi = N'" & Replace(eyaz.eyazdll4.NULA(dt, 0, "a_grup1"), "'", "''") & "')"
+        dt2 = eyaz.eyazdll4.SQL_TABLO(H)
 
-        If lannolix.eyazdll4.NULA(dt2, 0, "a_uyar") = lannolix.eyazdll4.XL_Evet Then
-            dg.BackColor = Color.FromArgb(lannolix.eyazdll4.NULN(dt2, 0, "a_renk"))
+        If eyaz.eyazdll4.NULA(dt2, 0, "a_uyar") = eyaz.eyazdll4.XL_Evet Then
+            dg.BackColor = Color.FromArgb(eyaz.eyazdll4.NULN(dt2, 0, "a_renk"))
         Else
             dg.BackColor = Color.SteelBlue
         End If
@@ -205,7 +205,7 @@ Partial Module Genel
         GetVolumeInformation(HDD_Sur & ":\", VolBuffer, 260, Disk_No, Max_Komt_Boyu, Dosya_Sys_Flag, _
             FShellBuffer, 260)
         VBIL.Vol_Nosu = Disk_No.ToString
-        VBIL.Vol_Md5 = lannolix.eyazdll4.MD5_Hesapla(VBIL.Vol_Nosu)
+        VBIL.Vol_Md5 = eyaz.eyazdll4.MD5_Hesapla(VBIL.Vol_Nosu)
         VBIL.Vol_Adi = VolBuffer.ToString
         Return VBIL
 
@@ -381,27 +381,27 @@ yeniden:
         Dim UR As Int64 = 0
         H = ""
         H = "SELECT a_tur, a_sayac"
-        H = H & " FROM " & lannolix.eyazdll4.KUL.tfrm & "men_max_id"
+        H = H & " FROM " & eyaz.eyazdll4.KUL.tfrm & "men_max_id"
         H = H & " WHERE a_tur = " & Tur & ""
-        dt = lannolix.eyazdll4.SQL_TABLO(H, "T", False, False, False)
+        dt = eyaz.eyazdll4.SQL_TABLO(H, "T", False, False, False)
         If dt.Rows.Count = 0 Then
             H = ""
-            H = "INSERT INTO " & lannolix.eyazdll4.KUL.tfrm & "men_max_id (a_tur, a_sayac)"
+            H = "INSERT INTO " & eyaz.eyazdll4.KUL.tfrm & "men_max_id (a_tur, a_sayac)"
             H = H & " VALUES "
             H = H & " ("
             H = H & " " & Tur & ","
             H = H & " " & 1 & ""
             H = H & " )"
-            lannolix.eyazdll4.SQL_KOS(H, False)
+            eyaz.eyazdll4.SQL_KOS(H, False)
             Return 1
         Else
-            UR = lannolix.eyazdll4.NULA(dt, 0, "a_sayac")
+            UR = eyaz.eyazdll4.NULA(dt, 0, "a_sayac")
             UR += 1
-            H = "UPDATE " & lannolix.eyazdll4.KUL.tfrm & "men_max_id "
+            H = "UPDATE " & eyaz.eyazdll4.KUL.tfrm & "men_max_id "
             H = H & " SET "
             H = H & " a_sayac = " & UR & ""
             H = H & " WHERE a_tur = " & Tur & ""
-            lannolix.eyazdll4.SQL_KOS(H, False)
+            eyaz.eyazdll4.SQL_KOS(H, False)
             Return UR
         End If
     End Function

@@ -2,7 +2,7 @@ Imports System.Data
 Imports System.Data.SqlClient
 Imports DevExpress.XtraEditors.Repository
 Imports DevExpress.Utils
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 
 Partial Module Genel
 

@@ -1,5 +1,5 @@
-Imports lannolix.eyazdll4.KUL
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4.KUL
+Imports eyaz.eyazdll4
 
 Partial Module Genel
 

@@ -1,7 +1,7 @@
 Imports System.Data.Common
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraEditors
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 Imports System.Runtime.InteropServices
 Imports ADISYON.Helper
 Imports DevExpress.CodeParser
@@ -42,9 +42,9 @@ Partial Module Genel
         ' Dokun_Sat applies only to this call; for a stock whose bar type matches the "TERAZİ"
         ' dictionary entry, the quantity and a_tut are written as 0 with one piece and no portion.
         If Dokun_Sat = True Then
-            lannolix.eyazdll4.ST_KART.BUL(StokID)
+            eyaz.eyazdll4.ST_KART.BUL(StokID)
 
-            If lannolix.eyazdll4.ST_KART.SKART.S103_a_bartip = lannolix.eyazdll4.Sozlukde_Bul("TERAZİ", lannolix.eyazdll4.L_LISAN) Then
+            If eyaz.eyazdll4.ST_KART.SKART.S103_a_bartip = eyaz.eyazdll4.Sozlukde_Bul("TERAZİ", eyaz.eyazdll4.L_LISAN) Then
                 MIKTAR = 0
                 Adet = 1
                 Porsiyon = 0
@@ -58,12 +58,12 @@ Partial Module Genel
 
         If (Yildiz = "*") Then
             SQL = "SELECT a_mid, a_sid, a_noprn"
-            SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "men_urunmutfak"
+            SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "men_urunmutfak"
             SQL = SQL & " WHERE (a_mid = " & MutfakID & ") AND (a_sid = " & StokID & ")"
-            DT2 = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+            DT2 = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
             ' A nonzero a_noprn for this kitchen and stock pair clears the "*" marker on the new
             ' line.
-            If lannolix.eyazdll4.NULN(DT2, 0, "a_noprn") <> 0 Then
+            If eyaz.eyazdll4.NULN(DT2, 0, "a_noprn") <> 0 Then
                 Yildiz = ""
             End If
         End If
@@ -71,26 +71,26 @@ Partial Module Genel
         ' The bill is checked before anything is written; on a missing or closed bill the user
         ' gets a message and no row is inserted.
         If CL_Adisyon.Bul_Id(MasterID) = False Then
-            Call lannolix.eyazdll4.MKUTU("Adisyon fişi bulunamıyor.", "T", "Hata")
+            Call eyaz.eyazdll4.MKUTU("Adisyon fişi bulunamıyor.", "T", "Hata")
             Exit Sub
         End If
         ' Only status values above 1 are refused here, while AdsMenuEkle refuses anything but 0.
         If CL_Adisyon.Kayit_Durum_Bilgisi > 1 Then
-            Call lannolix.eyazdll4.MKUTU("Adisyon fişinin durumu kapalı.", "T", "Hata")
+            Call eyaz.eyazdll4.MKUTU("Adisyon fişinin durumu kapalı.", "T", "Hata")
             Exit Sub
         End If
 
         SQL = ""
         SQL = "SELECT MAX(a_sira) as EB"
-        SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "men_adisyon"
+        SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "men_adisyon"
         SQL = SQL & " WHERE a_mid=" & MasaId
-        DT = lannolix.eyazdll4.SQL_TABLO(SQL, "DT2", False, False, False)
+        DT = eyaz.eyazdll4.SQL_TABLO(SQL, "DT2", False, False, False)
 
         ' The sequence is counted per table (a_mid), not per bill.
-        SIRA = lannolix.eyazdll4.NULD(DT, 0, "EB") + 1
+        SIRA = eyaz.eyazdll4.NULD(DT, 0, "EB") + 1
 
         SQL = ""
-        SQL = "INSERT INTO " & lannolix.eyazdll4.KUL.tfrm & "men_adisyon"
+        SQL = "INSERT INTO " & eyaz.eyazdll4.KUL.tfrm & "men_adisyon"
         SQL = SQL & " (a_yildiz, a_mid, a_sira, a_sid, a_adet, a_porsiyon, a_mik, a_brf, a_tut, a_tarih, a_saat, a_userid, a_not, a_durum, "
         SQL = SQL & " a_yer, a_cid, a_subeid, a_mutfakid, a_rezervasyonid, a_satdurum, a_iskoran, a_isktutar, a_master_id, a_mali )"
         SQL = SQL & " VALUES ("
@@ -122,7 +122,7 @@ Partial Module Genel
         ' a_mali is always written as 0 by this routine.
         SQL = SQL & "    0   "
         SQL = SQL & " )"
-        lannolix.eyazdll4.SQL_KOS(SQL, False)
+        eyaz.eyazdll4.SQL_KOS(SQL, False)
     End Sub
 
     Public Function PUAN_BUL(CID As Long) As Double
@@ -134,11 +134,11 @@ Partial Module Genel
 
         SQL = ""
         SQL = SQL & " SELECT SUM(a_kpuan) AS kpuan"
-        SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "puancari"
+        SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "puancari"
         SQL = SQL & " WHERE (a_cid = " & CID & ") AND (a_tip = 1)"
-        DT = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+        DT = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
         If DT.Rows.Count > 0 Then
-            KPuan = lannolix.eyazdll4.NULD(DT, 0, "kpuan")
+            KPuan = eyaz.eyazdll4.NULD(DT, 0, "kpuan")
         Else
             KPuan = 0
         End If
@@ -146,22 +146,22 @@ Partial Module Genel
 
         SQL = ""
         SQL = SQL & " SELECT SUM(a_hpuan) AS hpuan"
-        SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "puancari"
+        SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "puancari"
         SQL = SQL & " WHERE (a_cid = " & CID & ") AND (a_tip = 2)"
-        DT = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+        DT = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
         If DT.Rows.Count > 0 Then
-            HPuan = lannolix.eyazdll4.NULD(DT, 0, "hpuan")
+            HPuan = eyaz.eyazdll4.NULD(DT, 0, "hpuan")
         Else
             HPuan = 0
         End If
 
         SQL = ""
         SQL = SQL & " SELECT SUM(a_kpuan) AS kpuan"
-        SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "puancari"
+        SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "puancari"
         SQL = SQL & " WHERE (a_cid = " & CID & ") AND (a_tip = 3)"
-        DT = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+        DT = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
         If DT.Rows.Count > 0 Then
-            IptalPuan = lannolix.eyazdll4.NULD(DT, 0, "kpuan")
+            IptalPuan = eyaz.eyazdll4.NULD(DT, 0, "kpuan")
         Else
             IptalPuan = 0
         End If
@@ -187,44 +187,44 @@ Partial Module Genel
 
         SQL = ""
         SQL = SQL & " SELECT SUM(a_kpuan) AS kpuan"
-        SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "puancari"
+        SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "puancari"
         SQL = SQL & " WHERE (a_cid = " & CID & ") AND (a_tip = 1)"
-        DT = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+        DT = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
         If DT.Rows.Count > 0 Then
-            KPuan = lannolix.eyazdll4.NULD(DT, 0, "kpuan")
+            KPuan = eyaz.eyazdll4.NULD(DT, 0, "kpuan")
         Else
             KPuan = 0
         End If
 
         SQL = ""
         SQL = SQL & " SELECT SUM(a_kpuan) AS kpuan"
-        SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "puancari"
+        SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "puancari"
         SQL = SQL & " WHERE (a_cid = " & CID & ") AND (a_tip = 1)"
         SQL = SQL & " AND ( a_fatid = " & FATID & "AND a_fattur =" & FATTUR & ") "
-        DT = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+        DT = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
         If DT.Rows.Count > 0 Then
-            KPuan -= lannolix.eyazdll4.NULD(DT, 0, "kpuan")
+            KPuan -= eyaz.eyazdll4.NULD(DT, 0, "kpuan")
         End If
 
 
         SQL = ""
         SQL = SQL & " SELECT SUM(a_hpuan) AS hpuan"
-        SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "puancari"
+        SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "puancari"
         SQL = SQL & " WHERE (a_cid = " & CID & ") AND (a_tip = 2)"
-        DT = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+        DT = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
         If DT.Rows.Count > 0 Then
-            HPuan = lannolix.eyazdll4.NULD(DT, 0, "hpuan")
+            HPuan = eyaz.eyazdll4.NULD(DT, 0, "hpuan")
         Else
             HPuan = 0
         End If
 
         SQL = ""
         SQL = SQL & " SELECT SUM(a_kpuan) AS kpuan"
-        SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "puancari"
+        SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "puancari"
         SQL = SQL & " WHERE (a_cid = " & CID & ") AND (a_tip = 3)"
-        DT = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+        DT = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
         If DT.Rows.Count > 0 Then
-            IptalPuan = lannolix.eyazdll4.NULD(DT, 0, "kpuan")
+            IptalPuan = eyaz.eyazdll4.NULD(DT, 0, "kpuan")
         Else
             IptalPuan = 0
         End If
@@ -249,26 +249,26 @@ Partial Module Genel
 
         SQL = ""
         SQL = "SELECT     a_stok_id AS sid , SUM(a_tutar) as tut_top"
-        SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tper & "stkhdet"
+        SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tper & "stkhdet"
         SQL = SQL & " WHERE     (a_tur = " & TUR & ") AND (a_id = " & ID & ")"
         SQL = SQL & " GROUP BY a_stok_id"
-        DTS = lannolix.eyazdll4.SQL_TABLO(SQL, "DT2", False, False, False)
+        DTS = eyaz.eyazdll4.SQL_TABLO(SQL, "DT2", False, False, False)
 
 
         For sid = 0 To DTS.Rows.Count - 1
             SQL = "SELECT a_id, a_puan"
             SQL = SQL & " FROM " & KUL.tfrm & "stok"
-            SQL = SQL & " WHERE (a_id = " & lannolix.eyazdll4.NULN(DTS, sid, "sid") & ")"
-            DT = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+            SQL = SQL & " WHERE (a_id = " & eyaz.eyazdll4.NULN(DTS, sid, "sid") & ")"
+            DT = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
 
             If DT.Rows.Count > 0 Then
-                PorsiyonUcreti = lannolix.eyazdll4.NULD(DT, 0, "a_puan")
+                PorsiyonUcreti = eyaz.eyazdll4.NULD(DT, 0, "a_puan")
             Else
                 Continue For
             End If
 
             Try
-                TopPorsiyon = lannolix.eyazdll4.NULN(DTS, sid, "tut_top") * PorsiyonUcreti / 100
+                TopPorsiyon = eyaz.eyazdll4.NULN(DTS, sid, "tut_top") * PorsiyonUcreti / 100
             Catch ex As Exception
                 TopPorsiyon = 0
             End Try
@@ -295,12 +295,12 @@ Partial Module Genel
 
         Dim CL_Adisyon As New Genel.Adisyon_Fisleri
         If CL_Adisyon.Bul_Id(MasterID) = False Then
-            Call lannolix.eyazdll4.MKUTU("Adisyon fişi bulunamıyor.", "T", "Hata")
+            Call eyaz.eyazdll4.MKUTU("Adisyon fişi bulunamıyor.", "T", "Hata")
             Exit Sub
         End If
         ' Any status other than 0 stops the whole menu before a single row is written.
         If CL_Adisyon.Kayit_Durum_Bilgisi <> 0 Then
-            Call lannolix.eyazdll4.MKUTU("Adisyon fişinin durumu kapalı.", "T", "Hata")
+            Call eyaz.eyazdll4.MKUTU("Adisyon fişinin durumu kapalı.", "T", "Hata")
             Exit Sub
         End If
 
@@ -312,10 +312,10 @@ Partial Module Genel
 
             If (YILDIZ = "*") Then
                 SQL = "SELECT a_mid, a_sid, a_noprn"
-                SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "men_urunmutfak"
-                SQL = SQL & " WHERE (a_mid = " & MutfakID & ") AND (a_sid = " & lannolix.eyazdll4.NULN(DTSM, i, "a_id") & ")"
-                DT2 = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
-                If lannolix.eyazdll4.NULN(DT2, 0, "a_noprn") <> 0 Then
+                SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "men_urunmutfak"
+                SQL = SQL & " WHERE (a_mid = " & MutfakID & ") AND (a_sid = " & eyaz.eyazdll4.NULN(DTSM, i, "a_id") & ")"
+                DT2 = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+                If eyaz.eyazdll4.NULN(DT2, 0, "a_noprn") <> 0 Then
                     YILDIZ = ""
                 End If
             End If
@@ -325,51 +325,51 @@ Partial Module Genel
             ' once would give every menu line the same a_sira.
             SQL = ""
             SQL = "SELECT MAX(a_sira) as EB"
-            SQL = SQL & " FROM " & lannolix.eyazdll4.KUL.tfrm & "men_adisyon"
+            SQL = SQL & " FROM " & eyaz.eyazdll4.KUL.tfrm & "men_adisyon"
             SQL = SQL & " WHERE a_mid=" & MasaId
-            DT = lannolix.eyazdll4.SQL_TABLO(SQL, "DT2", False, False, False)
+            DT = eyaz.eyazdll4.SQL_TABLO(SQL, "DT2", False, False, False)
 
-            SIRA = lannolix.eyazdll4.NULD(DT, 0, "EB") + 1
+            SIRA = eyaz.eyazdll4.NULD(DT, 0, "EB") + 1
 
             If (DTSM.Rows.Count - 1) = i Then
                 MasaOzelSira = SIRA
             End If
 
-            MutfakID = MUTFAK_BUL(lannolix.eyazdll4.NULN(DTSM, i, "a_id"), Subeid, MasaId)
+            MutfakID = MUTFAK_BUL(eyaz.eyazdll4.NULN(DTSM, i, "a_id"), Subeid, MasaId)
 
             SQL = ""
-            SQL = "INSERT INTO " & lannolix.eyazdll4.KUL.tfrm & "men_adisyon"
+            SQL = "INSERT INTO " & eyaz.eyazdll4.KUL.tfrm & "men_adisyon"
             SQL = SQL & " (a_yildiz, a_mid, a_sira, a_sid, a_adet, a_porsiyon, a_mik, a_brf, a_tut, a_tarih, a_saat, a_userid, a_not, a_durum, "
             SQL = SQL & " a_yer, a_cid, a_subeid, a_mutfakid, a_rezervasyonid, a_satdurum, a_iskoran, a_isktutar, a_master_id, a_mali , a_menuid)"
             SQL = SQL & " VALUES ("
             SQL = SQL & " '" & YILDIZ & "', "
             SQL = SQL & " " & MasaId & ", "
             SQL = SQL & " " & SIRA & ", "
-            SQL = SQL & " " & lannolix.eyazdll4.NULN(DTSM, i, "a_id") & ", "
-            SQL = SQL & " " & lannolix.eyazdll4.NULD(DTSM, i, "a_miktar") & ", "
+            SQL = SQL & " " & eyaz.eyazdll4.NULN(DTSM, i, "a_id") & ", "
+            SQL = SQL & " " & eyaz.eyazdll4.NULD(DTSM, i, "a_miktar") & ", "
             ' Portion is fixed at 1 for menu lines, so a_adet and a_mik both hold a_miktar.
             SQL = SQL & " " & 1 & ", "
-            SQL = SQL & " " & lannolix.eyazdll4.NULD(DTSM, i, "a_miktar") & ", "
-            SQL = SQL & " " & lannolix.eyazdll4.NULD(DTSM, i, "a_fiyat") & ", "
-            SQL = SQL & " " & lannolix.eyazdll4.NULD(DTSM, i, "a_miktar") * lannolix.eyazdll4.NULD(DTSM, i, "a_fiyat") & ", "
+            SQL = SQL & " " & eyaz.eyazdll4.NULD(DTSM, i, "a_miktar") & ", "
+            SQL = SQL & " " & eyaz.eyazdll4.NULD(DTSM, i, "a_fiyat") & ", "
+            SQL = SQL & " " & eyaz.eyazdll4.NULD(DTSM, i, "a_miktar") * eyaz.eyazdll4.NULD(DTSM, i, "a_fiyat") & ", "
             SQL = SQL & " '" & TTAR.TR2UK(TTAR.TARIH) & "', "
             SQL = SQL & " '" & Now.ToLongTimeString & "', "
             SQL = SQL & " " & Val(KUL.KOD) & ","
             SQL = SQL & " '',"
-            SQL = SQL & " '" & lannolix.eyazdll4.XL_Bekleyen & "',"
+            SQL = SQL & " '" & eyaz.eyazdll4.XL_Bekleyen & "',"
             SQL = SQL & " '" & Replace(Modul, "'", "''") & "',"
             SQL = SQL & " " & CariID & ", "
             SQL = SQL & " " & Subeid & ", "
             SQL = SQL & " " & MutfakID & " ,"
             SQL = SQL & " " & RezervasyonID & " ,"
             SQL = SQL & " " & 0 & " ,"
-            SQL = SQL & " " & lannolix.eyazdll4.NULD(DTSM, i, "a_iskoran") & " ,"
-            SQL = SQL & " " & lannolix.eyazdll4.NULD(DTSM, i, "a_isktutar") & ", "
+            SQL = SQL & " " & eyaz.eyazdll4.NULD(DTSM, i, "a_iskoran") & " ,"
+            SQL = SQL & " " & eyaz.eyazdll4.NULD(DTSM, i, "a_isktutar") & ", "
             SQL = SQL & " " & MasterID & " ,"
             SQL = SQL & "    0   ,"
             SQL = SQL & "    " & MasaOzelSira & "   "
             SQL = SQL & " )"
-            lannolix.eyazdll4.SQL_KOS(SQL, False)
+            eyaz.eyazdll4.SQL_KOS(SQL, False)
             ' The marker is reset after each insert so a nonzero a_noprn clears it for that one
             ' row only.
             YILDIZ = "*"
@@ -395,17 +395,17 @@ Partial Module Genel
         For sid = 0 To tablo.Rows.Count - 1
             SQL = "SELECT a_id, a_puan"
             SQL = SQL & " FROM " & KUL.tfrm & "stok"
-            SQL = SQL & " WHERE (a_id = " & lannolix.eyazdll4.NULN(tablo, sid, "sid") & ")"
-            DT = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+            SQL = SQL & " WHERE (a_id = " & eyaz.eyazdll4.NULN(tablo, sid, "sid") & ")"
+            DT = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
 
             If DT.Rows.Count > 0 Then
-                PorsiyonUcreti = lannolix.eyazdll4.NULD(DT, 0, "a_puan")
+                PorsiyonUcreti = eyaz.eyazdll4.NULD(DT, 0, "a_puan")
             Else
                 Continue For
             End If
 
             Try
-                TopPorsiyon = lannolix.eyazdll4.NULN(tablo, sid, "tut_top") * PorsiyonUcreti / 100
+                TopPorsiyon = eyaz.eyazdll4.NULN(tablo, sid, "tut_top") * PorsiyonUcreti / 100
             Catch ex As Exception
                 TopPorsiyon = 0
             End Try
@@ -430,10 +430,10 @@ Partial Module Genel
             SQL = "SELECT MAX(a_sira) AS sira"
             SQL = SQL & " FROM " & KUL.tfrm & "puancari"
             SQL = SQL & " WHERE (a_cid = " & CariIDD & " ) AND (a_tip = " & PTip & ")"
-            DT = lannolix.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
+            DT = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
             If DT.Rows.Count > 0 Then
                 ' a_sira counts per customer and point type, starting at 1.
-                RSAY = lannolix.eyazdll4.NULN(DT, 0, "sira")
+                RSAY = eyaz.eyazdll4.NULN(DT, 0, "sira")
             End If
 
             If RSAY = 0 Then
@@ -459,7 +459,7 @@ Partial Module Genel
             ' Example: 10 points at a PPUAN of 0.5 stores 5 in a_kytl.
             SQL &= " " & KazanilanPuan * PPUAN & " as a_kytl,"
             SQL &= " 0 as a_hytl;"
-            lannolix.eyazdll4.SQL_KOS(SQL, False)
+            eyaz.eyazdll4.SQL_KOS(SQL, False)
         End If
 
         If KESIN = 0 Then
@@ -468,7 +468,7 @@ Partial Module Genel
             ' The delete is keyed by invoice type, invoice id and point type only, not by
             ' customer.
             SQL = SQL & " WHERE (a_fattur = " & FTUR & ") AND (a_fatid = " & FID & ") AND (a_tip=" & PTip & ")"
-            lannolix.eyazdll4.SQL_KOS(SQL, False)
+            eyaz.eyazdll4.SQL_KOS(SQL, False)
         End If
     End Sub
 

@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
-Imports lannolix
-Imports lannolix.eyazdll4
-Imports lannolix.eyazdll4.TTAR
-Imports lannolix.eyazdll4.TSAY
+Imports eyaz
+Imports eyaz.eyazdll4
+Imports eyaz.eyazdll4.TTAR
+Imports eyaz.eyazdll4.TSAY
 
 Partial Module Genel
 #Region "RİSK LİMİT KONTROL"

@@ -1,4 +1,4 @@
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 
 ''' <summary>
 ''' ADISYON ekranında AKTİF/PASİF olan ürün üzerine sağ tuşa basınca 

@@ -23,13 +23,13 @@ Partial Class Rapor_Silinen
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.TbTarih2 = New lannolix.TbTarih()
+        Me.TbTarih2 = New eyaz.TbTarih()
         Me.ComboBox1 = New System.Windows.Forms.ComboBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Button1 = New DevExpress.XtraEditors.SimpleButton()
         Me.Button6 = New DevExpress.XtraEditors.SimpleButton()
         Me.Label9 = New System.Windows.Forms.Label()
-        Me.TbTarih1 = New lannolix.TbTarih()
+        Me.TbTarih1 = New eyaz.TbTarih()
         Me.SuspendLayout()
         '
         'Label2
@@ -144,11 +144,11 @@ Partial Class Rapor_Silinen
 
     End Sub
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents TbTarih2 As lannolix.TbTarih
+    Friend WithEvents TbTarih2 As eyaz.TbTarih
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Button1 As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents Button6 As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents TbTarih1 As lannolix.TbTarih
+    Friend WithEvents TbTarih1 As eyaz.TbTarih
 End Class

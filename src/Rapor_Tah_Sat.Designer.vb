@@ -27,10 +27,10 @@ Partial Class Rapor_Tah_Sat
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label9 = New System.Windows.Forms.Label()
-        Me.TbSaat2 = New lannolix.TBSaat()
-        Me.TbTarih2 = New lannolix.TbTarih()
-        Me.TbSaat1 = New lannolix.TBSaat()
-        Me.TbTarih1 = New lannolix.TbTarih()
+        Me.TbSaat2 = New eyaz.TBSaat()
+        Me.TbTarih2 = New eyaz.TbTarih()
+        Me.TbSaat1 = New eyaz.TBSaat()
+        Me.TbTarih1 = New eyaz.TbTarih()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.ComboBox2 = New System.Windows.Forms.ComboBox()
         Me.Button1 = New DevExpress.XtraEditors.SimpleButton()
@@ -214,10 +214,10 @@ Partial Class Rapor_Tah_Sat
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents TbSaat2 As lannolix.TBSaat
-    Friend WithEvents TbTarih2 As lannolix.TbTarih
-    Friend WithEvents TbSaat1 As lannolix.TBSaat
-    Friend WithEvents TbTarih1 As lannolix.TbTarih
+    Friend WithEvents TbSaat2 As eyaz.TBSaat
+    Friend WithEvents TbTarih2 As eyaz.TbTarih
+    Friend WithEvents TbSaat1 As eyaz.TBSaat
+    Friend WithEvents TbTarih1 As eyaz.TbTarih
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
     Friend WithEvents Button1 As DevExpress.XtraEditors.SimpleButton

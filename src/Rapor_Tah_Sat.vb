@@ -1,4 +1,4 @@
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 
 ''' <summary>
 ''' Report screen. Reports 01 and 02 first refill this user's rows in the men_gtblsonfat and

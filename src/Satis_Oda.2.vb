@@ -1,4 +1,4 @@
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 Partial Public Class Satis_Oda
     Inherits System.Windows.Forms.Form
 
@@ -49,16 +49,16 @@ Partial Public Class Satis_Oda
             Sorgu = "SELECT a_userid, a_bedelsiz, a_ikram "
             Sorgu = Sorgu & " FROM " & KUL.tfrm & "men_yetki_user"
             Sorgu = Sorgu & " WHERE(a_userid = " & Val(KUL.KOD) & ")"
-            dt = lannolix.eyazdll4.SQL_TABLO(Sorgu, "T", False, False, False)
+            dt = eyaz.eyazdll4.SQL_TABLO(Sorgu, "T", False, False, False)
 
             ' Satış is always added first, so index 0 exists and is selected below.
             ComboBox1.Items.Add("Satış")
             ' Extra bill types appear only when the field equals XL_Evet exactly.
-            If lannolix.eyazdll4.NULA(dt, 0, "a_ikram") = lannolix.eyazdll4.XL_Evet Then
+            If eyaz.eyazdll4.NULA(dt, 0, "a_ikram") = eyaz.eyazdll4.XL_Evet Then
                 ComboBox1.Items.Add("İkram")
             End If
 
-            If lannolix.eyazdll4.NULA(dt, 0, "a_bedelsiz") = lannolix.eyazdll4.XL_Evet Then
+            If eyaz.eyazdll4.NULA(dt, 0, "a_bedelsiz") = eyaz.eyazdll4.XL_Evet Then
                 ComboBox1.Items.Add("Bedelsiz")
             End If
             ComboBox1.SelectedIndex = 0
@@ -68,7 +68,7 @@ Partial Public Class Satis_Oda
             Sorgu = "SELECT a_userid, a_tutkap, a_urukap, a_adiyaz, a_mutyaz"
             Sorgu = Sorgu & " FROM " & KUL.tfrm & "men_yetki_user"
             Sorgu = Sorgu & " WHERE(a_userid = " & Val(KUL.KOD) & ")"
-            dt = lannolix.eyazdll4.SQL_TABLO(Sorgu, "T", False, False, False)
+            dt = eyaz.eyazdll4.SQL_TABLO(Sorgu, "T", False, False, False)
 
             ' Only XL_Hayir disables a button; any other value leaves it enabled.
             If NULA(dt, 0, "a_tutkap") = XL_Hayir Then
@@ -113,7 +113,7 @@ Partial Public Class Satis_Oda
         Sorgu = ""
         Sorgu = Sorgu & " SELECT a_id, a_adi "
         Sorgu = Sorgu & "FROM " & KUL.tfrm & "OTL_Katlat"
-        dt = lannolix.eyazdll4.SQL_TABLO_2005(B_SQL, Sorgu, "otel", False, False, False, True)
+        dt = eyaz.eyazdll4.SQL_TABLO_2005(B_SQL, Sorgu, "otel", False, False, False, True)
 
         ' Rows are added last to first, so the first row's floor button ends up last in the panel.
         For say = dt.Rows.Count - 1 To 0 Step -1
@@ -142,8 +142,8 @@ Partial Public Class Satis_Oda
 
         TextBox4.Focus()
 
-        Label6.Text = lannolix.eyazdll4.KUL.ADI
-        Label6.Tag = lannolix.eyazdll4.KUL.KOD
+        Label6.Text = eyaz.eyazdll4.KUL.ADI
+        Label6.Tag = eyaz.eyazdll4.KUL.KOD
 
         Lisan_Yukle(B_PRJ, Me)
 
@@ -262,9 +262,9 @@ Partial Public Class Satis_Oda
     ''' </summary>
     Function OdaDurumCevir(ByVal Durum As String)
         Select Case Durum
-            Case lannolix.eyazdll4.XL_BOS
+            Case eyaz.eyazdll4.XL_BOS
                 Return True
-            Case lannolix.eyazdll4.XL_DOLU
+            Case eyaz.eyazdll4.XL_DOLU
                 Return False
             Case Else
                 Return True
@@ -285,7 +285,7 @@ Partial Public Class Satis_Oda
 
         ListBox4.Items.Clear()
         For s = 0 To dt.Rows.Count - 1
-            ListBox4.Items.Add(lannolix.eyazdll4.Yasla(NULA(dt, s, "a_adi"), 100, "SOL") & " " & NULA(dt, s, "a_pid"))
+            ListBox4.Items.Add(eyaz.eyazdll4.Yasla(NULA(dt, s, "a_adi"), 100, "SOL") & " " & NULA(dt, s, "a_pid"))
         Next s
 
     End Sub

@@ -1,4 +1,4 @@
-Imports lannolix
+Imports eyaz
 
 Partial Public Class satis
     Inherits System.Windows.Forms.Form
@@ -12,7 +12,7 @@ Partial Public Class satis
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents L_ANOSU As System.Windows.Forms.Label
-    Friend WithEvents XGrid1 As lannolix.XGrid
+    Friend WithEvents XGrid1 As eyaz.XGrid
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
 
     ''' <summary>

@@ -1,6 +1,6 @@
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 
-Imports lannolix
+Imports eyaz
 Partial Public Class tahsilat
     Inherits System.Windows.Forms.Form
 
@@ -132,12 +132,12 @@ Partial Public Class tahsilat
         End If
     End Sub
 
-    Private Sub TNsayi1_xLANNOLIX_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TNsayi1.xLANNOLIX_GotFocus
+    Private Sub TNsayi1_xLANNOLIX_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TNsayi1.xEYAZ_GotFocus
         Btn_Klavye1.BringToFront()
         Btn_Klavye1.Visible = True
     End Sub
 
-    Private Sub TNsayi1_xLANNOLIX_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TNsayi1.xLANNOLIX_KeyPress
+    Private Sub TNsayi1_xLANNOLIX_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TNsayi1.xEYAZ_KeyPress
         ' A percentage discount is capped at 100. For example, 150 becomes 100.
         If Val(TNsayi1.TextBox1.Text) > 100.0 Then
             TNsayi1.TextBox1.Text = 100
@@ -150,7 +150,7 @@ Partial Public Class tahsilat
         End If
     End Sub
 
-    Private Sub TNsayi1_xLANNOLIX_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TNsayi1.xLANNOLIX_LostFocus
+    Private Sub TNsayi1_xLANNOLIX_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TNsayi1.xEYAZ_LostFocus
         ' The cap is repeated on leaving the field, so the final value is limited even without
         ' another key press.
         If Val(TNsayi1.TextBox1.Text) > 100.0 Then
@@ -161,12 +161,12 @@ Partial Public Class tahsilat
         Call Button3_Click(sender, e)
     End Sub
 
-    Private Sub TNsayi2_xLANNOLIX_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TNsayi2.xLANNOLIX_GotFocus
+    Private Sub TNsayi2_xLANNOLIX_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TNsayi2.xEYAZ_GotFocus
         Btn_Klavye1.BringToFront()
         Btn_Klavye1.Visible = True
     End Sub
 
-    Private Sub TNsayi2_xLANNOLIX_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TNsayi2.xLANNOLIX_KeyPress
+    Private Sub TNsayi2_xLANNOLIX_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TNsayi2.xEYAZ_KeyPress
 
         ' An amount discount is capped at the value kept in Label1.Tag.
         If Val(TNsayi2.TextBox1.Text) > Val(Label1.Tag) Then
@@ -179,7 +179,7 @@ Partial Public Class tahsilat
         End If
     End Sub
 
-    Private Sub TNsayi2_xLANNOLIX_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TNsayi2.xLANNOLIX_LostFocus
+    Private Sub TNsayi2_xLANNOLIX_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TNsayi2.xEYAZ_LostFocus
         ' The cap is repeated on leaving the field before the total is recalculated.
         If Val(TNsayi2.TextBox1.Text) > Val(Label1.Tag) Then
             TNsayi2.TextBox1.Text = Label1.Tag
