@@ -9,11 +9,6 @@ Partial Public Class DEPISTEK
     ''' </summary>
     Public H_ARA As Boolean = False
     Dim SW As Boolean = False
-    ''' <summary>
-    ''' With no As clause this field is typed Object, so member calls on it bind at run time; it
-    ''' starts as one empty DataTable held for the form's lifetime.
-    ''' </summary>
-    Dim tablo2 = New DataTable
 
     ''' <summary>
     ''' Every control field stays Nothing until InitializeComponent runs, so nothing may touch them

@@ -82,8 +82,8 @@ Partial Public Class DEPISTEK
     Friend WithEvents Label15 As System.Windows.Forms.Label
 
     ''' <summary>
-    ''' This table is Nothing until code assigns it. It is Public, so other code may replace it
-    ''' while this form still uses it.
+    ''' Starts as one empty table. It is Public, so other code may replace it while this form still
+    ''' uses it.
     ''' </summary>
-    Public tablo2 As DataTable
+    Public tablo2 As New DataTable
 End Class

@@ -130,8 +130,7 @@ Partial Module Genel
         TB_VR = eyaz.eyazdll4.SQL_TABLO(SSTR, "T", False, False, False)
 
         If DB_VER > eyaz.eyazdll4.NULN(TB_VR, 0, "a_nosu") Then
-            dbmodul.Db_olustur()
-            dbmodul.Db_Guncelle()
+            dbmodul.ADISYON_DBUPDATE()
         ElseIf DB_VER < eyaz.eyazdll4.NULN(TB_VR, 0, "a_nosu") Then
             eyaz.eyazdll4.MKUTU("Güncelleme Yapmanız Gerekmektedir", "T", "Uyarı")
 

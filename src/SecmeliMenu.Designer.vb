@@ -251,10 +251,10 @@ Partial Class SecmeliMenu
 
     End Sub
     Friend WithEvents Label1 As Label
-    Friend WithEvents Panel1 As Panel
-    Friend WithEvents Panel2 As Panel
-    Friend WithEvents Panel3 As Panel
-    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
     Friend WithEvents XtraTabControl3 As DevExpress.XtraTab.XtraTabControl
     Friend WithEvents B_Cik As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents B_Ekle As DevExpress.XtraEditors.SimpleButton
@@ -263,5 +263,5 @@ Partial Class SecmeliMenu
     Friend WithEvents But_Numarator1 As ADISYON.But_Numarator
     Friend WithEvents SimpleButton2 As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents SplitContainer1 As SplitContainer
-    Friend WithEvents Panel5 As Panel
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
 End Class

@@ -1,6 +1,7 @@
 Imports System.Data.DataTableExtensions
 Module SharedExtensions
 
+    <System.Runtime.CompilerServices.Extension()>
     Public Function ParseToClass(Of T)(ByVal sourceData As DataTable) As List(Of T)
 
         Dim list = New List(Of T)()

@@ -108,7 +108,7 @@ Partial Public Class tahsilat
     Friend WithEvents TNsayi2 As eyaz.TNsayi
     Friend WithEvents TNsayi1 As eyaz.TNsayi
     Friend WithEvents PictureBox4 As PictureBox
-    Friend WithEvents Panel1 As Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Btn_Klavye1 As Btn_Klavye
     Friend WithEvents L_ANOSU As Label
 

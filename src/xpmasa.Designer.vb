@@ -223,12 +223,12 @@ Partial Class xpmasa
 
     End Sub
 
-    Friend WithEvents Panel1 As Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents SplitContainer1 As SplitContainer
-    Friend WithEvents Panel4 As Panel
-    Friend WithEvents Panel3 As Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents SplitContainer2 As SplitContainer
-    Friend WithEvents Panel2 As Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Public WithEvents Label_ustsol As Label
     Public WithEvents LABEL_masa As Label
     Public WithEvents Label_ustsag As Label

@@ -1,0 +1,45 @@
+''' <summary>
+''' "Grafik Özel" print of the transfer slip TUR / IDD, read through the view depo_trans.
+''' Only declared for now: the screen itself comes with a later issue.
+''' </summary>
+Public Class A_GRPYAZDIR
+    Inherits System.Windows.Forms.Form
+
+    Public TUR As Long = 0
+    Public IDD As Long = 0
+
+    'Windows Form Tasarımcısı için gerekli
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'Form, bileşen listesini temizler.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        '
+        'A_GRPYAZDIR
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(400, 300)
+        Me.Name = "A_GRPYAZDIR"
+        Me.Text = "Grafik Özel Yazdır"
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

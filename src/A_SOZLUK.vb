@@ -1,0 +1,41 @@
+''' <summary>
+''' Lisan Dosyasını Düzenle (menu A04_14): editor of the language dictionary. Only declared for now: the screen itself comes with a later issue.
+''' </summary>
+Public Class A_SOZLUK
+    Inherits System.Windows.Forms.Form
+
+    'Windows Form Tasarımcısı için gerekli
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'Form, bileşen listesini temizler.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        '
+        'A_SOZLUK
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(800, 600)
+        Me.Name = "A_SOZLUK"
+        Me.Text = "Lisan Dosyasını Düzenle"
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

@@ -1,0 +1,40 @@
+''' <summary>
+''' Product button panel of the room-bill screen (men_panmas / men_pandet). Only declared for now: the screen itself comes with a later issue.
+''' </summary>
+Public Class ButPan
+    Inherits System.Windows.Forms.UserControl
+
+    'Windows Form Tasarımcısı için gerekli
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'UserControl parçacığı bileşen listesini temizler.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        '
+        'ButPan
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Name = "ButPan"
+        Me.Size = New System.Drawing.Size(420, 300)
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

@@ -1,0 +1,41 @@
+''' <summary>
+''' Gün Sonu Özeti (menu A03_01): the day-end summary. Only declared for now: the screen itself comes with a later issue.
+''' </summary>
+Public Class gunsonu
+    Inherits System.Windows.Forms.Form
+
+    'Windows Form Tasarımcısı için gerekli
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'Form, bileşen listesini temizler.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        '
+        'gunsonu
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(800, 600)
+        Me.Name = "gunsonu"
+        Me.Text = "Gün Sonu Özeti"
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

@@ -1,0 +1,42 @@
+''' <summary>
+''' Masa Yerleşim Haritası (menu A01_07, button B_Yerles): the table layout of an area
+''' (men_masa a_x/a_y/a_w/a_h over the area picture men_masayer.a_harita). Only declared for now: the screen itself comes with a later issue.
+''' </summary>
+Public Class harita
+    Inherits System.Windows.Forms.Form
+
+    'Windows Form Tasarımcısı için gerekli
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'Form, bileşen listesini temizler.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        '
+        'harita
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(800, 600)
+        Me.Name = "harita"
+        Me.Text = "Masa Yerleşim Haritası"
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class
