@@ -12,21 +12,20 @@ Partial Module Genel
         Dim SQL As String = ""
         Dim TB As DataTable
         If Id = 0 Then Return True
+        Dim PRM As New Dictionary(Of String, Object) From {{"@id", Id}, {"@user", CLng(Val(KUL.KOD))}, {"@tarih", Date.Today}, {"@saat", Date.Now}}
         SQL = "SELECT a_id, a_user"
         SQL &= " FROM " & KUL.tfrm & "men_kilit"
-        SQL &= " WHERE a_id = " & CStr(Id)
-        TB = SQL_TABLO(SQL, "T", False, False, False)
+        SQL &= " WHERE a_id = @id"
+        TB = SQL_TABLO(SQL, PRM)
         If TB.Rows.Count <> 0 Then
             If NULN(TB, 0, "a_user") = CLng(Val(KUL.KOD)) Then Return True
             MKUTU("Belge başka bir kullanıcı tarafından kullanılıyor.", "T", "Uyarı")
             Return False
         End If
         SQL = "INSERT INTO " & KUL.tfrm & "men_kilit (a_id, a_user, a_tarih, a_saat)"
-        SQL &= " VALUES (" & CStr(Id) & ", " & CStr(CLng(Val(KUL.KOD))) & ","
-        SQL &= " '" & Replace(TTAR.TR2UK(TTAR.TARIH), "'", "''") & "',"
-        SQL &= " '" & Replace(TTAR.TR2UK(TTAR.TARIH) & " " & TTAR.SAAT, "'", "''") & "')"
+        SQL &= " VALUES (@id, @user, @tarih, @saat)"
         ' Two users locking at the same moment: the key lets only one insert through.
-        If SQL_KOS(SQL, False) = False Then
+        If SQL_KOS(SQL, PRM) = False Then
             MKUTU("Belge başka bir kullanıcı tarafından kullanılıyor.", "T", "Uyarı")
             Return False
         End If
@@ -42,8 +41,8 @@ Partial Module Genel
         If Id = 0 Then Return False
         SQL = "SELECT a_id, a_user"
         SQL &= " FROM " & KUL.tfrm & "men_kilit"
-        SQL &= " WHERE a_id = " & CStr(Id) & " AND a_user <> " & CStr(CLng(Val(KUL.KOD)))
-        TB = SQL_TABLO(SQL, "T", False, False, False)
+        SQL &= " WHERE a_id = @id AND a_user <> @user"
+        TB = SQL_TABLO(SQL, New Dictionary(Of String, Object) From {{"@id", Id}, {"@user", CLng(Val(KUL.KOD))}})
         Return TB.Rows.Count <> 0
     End Function
 
@@ -54,8 +53,8 @@ Partial Module Genel
         Dim SQL As String = ""
         If Id = 0 Then Exit Sub
         SQL = "DELETE FROM " & KUL.tfrm & "men_kilit"
-        SQL &= " WHERE a_id = " & CStr(Id) & " AND a_user = " & CStr(CLng(Val(KUL.KOD)))
-        SQL_KOS(SQL, False)
+        SQL &= " WHERE a_id = @id AND a_user = @user"
+        SQL_KOS(SQL, New Dictionary(Of String, Object) From {{"@id", Id}, {"@user", CLng(Val(KUL.KOD))}})
     End Sub
 #End Region
 

@@ -4,8 +4,8 @@ Partial Module Genel
     ''' <summary>
     ''' One bill header (men_adisyonmas). Bul_Id loads a record into the Kayit_ fields, Duzelt writes
     ''' the fields back to a record, Ekle adds the fields as a new record and returns its id.
-    ''' Dates are kept as the screens show them: Kayit_Tarihi as TTAR.TARIH, Kayit_Saati as
-    ''' TTAR.SAAT.
+    ''' Dates are kept as the screens show them: Kayit_Tarihi as TTAR.TARIH (dd.MM.yyyy), Kayit_Saati
+    ''' as TTAR.SAAT (HH:mm:ss).
     ''' </summary>
     Public Class Adisyon_Fisleri
         Public Kayit_Tarihi As String = ""
@@ -31,8 +31,8 @@ Partial Module Genel
             Dim TB As DataTable
             SQL = "SELECT a_id, a_tarih, a_saat, a_userid, a_mid, a_subeid, a_not, a_cari_id, a_fisno, a_kisi_sayisi, a_durum"
             SQL &= " FROM " & KUL.tfrm & "men_adisyonmas"
-            SQL &= " WHERE a_id = " & CStr(Id)
-            TB = SQL_TABLO(SQL, "T", False, False, False)
+            SQL &= " WHERE a_id = @id"
+            TB = SQL_TABLO(SQL, New Dictionary(Of String, Object) From {{"@id", Id}})
             If TB.Rows.Count = 0 Then Return False
 
             Kayit_Tarihi = ""
@@ -56,18 +56,12 @@ Partial Module Genel
         Public Function Duzelt(ByVal Id As Long) As Boolean
             Dim SQL As String = ""
             SQL = "UPDATE " & KUL.tfrm & "men_adisyonmas SET"
-            SQL &= " a_tarih = " & Tarih_Deger() & ","
-            SQL &= " a_saat = " & Saat_Deger() & ","
-            SQL &= " a_userid = " & CStr(Kayit_Kullanici_Bilgisi) & ","
-            SQL &= " a_mid = " & CStr(Kayit_Masa_Id) & ","
-            SQL &= " a_subeid = " & CStr(Kayit_Sube_Id) & ","
-            SQL &= " a_not = " & Metin_Deger(Kayit_Notu, 50) & ","
-            SQL &= " a_cari_id = " & CStr(Kayit_Cari_Id) & ","
-            SQL &= " a_fisno = " & Metin_Deger(Kayit_Fis_Nosu, 30) & ","
-            SQL &= " a_kisi_sayisi = " & CStr(Kayit_Kisi_Sayisi) & ","
-            SQL &= " a_durum = " & CStr(Kayit_Durum_Bilgisi)
-            SQL &= " WHERE a_id = " & CStr(Id)
-            Return SQL_KOS(SQL, False)
+            SQL &= " a_tarih = @tarih, a_saat = @saat, a_userid = @userid, a_mid = @mid, a_subeid = @subeid,"
+            SQL &= " a_not = @not, a_cari_id = @cariid, a_fisno = @fisno, a_kisi_sayisi = @kisi, a_durum = @durum"
+            SQL &= " WHERE a_id = @id"
+            Dim PRM As Dictionary(Of String, Object) = Degerler()
+            PRM.Add("@id", Id)
+            Return SQL_KOS(SQL, PRM)
         End Function
 
         ''' <summary>
@@ -78,39 +72,36 @@ Partial Module Genel
             Dim TB As DataTable
             SQL = "INSERT INTO " & KUL.tfrm & "men_adisyonmas"
             SQL &= " (a_tarih, a_saat, a_userid, a_mid, a_subeid, a_not, a_cari_id, a_fisno, a_kisi_sayisi, a_durum)"
-            SQL &= " VALUES ("
-            SQL &= " " & Tarih_Deger() & ","
-            SQL &= " " & Saat_Deger() & ","
-            SQL &= " " & CStr(Kayit_Kullanici_Bilgisi) & ","
-            SQL &= " " & CStr(Kayit_Masa_Id) & ","
-            SQL &= " " & CStr(Kayit_Sube_Id) & ","
-            SQL &= " " & Metin_Deger(Kayit_Notu, 50) & ","
-            SQL &= " " & CStr(Kayit_Cari_Id) & ","
-            SQL &= " " & Metin_Deger(Kayit_Fis_Nosu, 30) & ","
-            SQL &= " " & CStr(Kayit_Kisi_Sayisi) & ","
-            SQL &= " " & CStr(Kayit_Durum_Bilgisi) & ")"
-            If SQL_KOS(SQL, False) = False Then Return 0
+            SQL &= " VALUES (@tarih, @saat, @userid, @mid, @subeid, @not, @cariid, @fisno, @kisi, @durum)"
+            If SQL_KOS(SQL, Degerler()) = False Then Return 0
 
             ' The new id is the highest one of this table and user, read right after the insert.
             SQL = "SELECT MAX(a_id) AS a_id"
             SQL &= " FROM " & KUL.tfrm & "men_adisyonmas"
-            SQL &= " WHERE a_mid = " & CStr(Kayit_Masa_Id) & " AND a_userid = " & CStr(Kayit_Kullanici_Bilgisi)
-            TB = SQL_TABLO(SQL, "T", False, False, False)
+            SQL &= " WHERE a_mid = @mid AND a_userid = @userid"
+            TB = SQL_TABLO(SQL, New Dictionary(Of String, Object) From {{"@mid", Kayit_Masa_Id}, {"@userid", Kayit_Kullanici_Bilgisi}})
             Return NULN(TB, 0, "a_id")
         End Function
 
-        Private Function Tarih_Deger() As String
-            If Trim(Kayit_Tarihi) = "" Then Return "NULL"
-            Return "'" & Replace(TTAR.TR2UK(Kayit_Tarihi), "'", "''") & "'"
-        End Function
-
-        Private Function Saat_Deger() As String
-            If Trim(Kayit_Tarihi) = "" OrElse Trim(Kayit_Saati) = "" Then Return "NULL"
-            Return "'" & Replace(TTAR.TR2UK(Kayit_Tarihi) & " " & Kayit_Saati, "'", "''") & "'"
-        End Function
-
-        Private Function Metin_Deger(ByVal Metin As String, ByVal Uzunluk As Integer) As String
-            Return "N'" & Replace(Left(Metin & "", Uzunluk), "'", "''") & "'"
+        ''' <summary>
+        ''' The fields as statement parameters. An empty or unreadable date or time is stored as NULL;
+        ''' the note and slip number are cut to their column sizes (50 and 30).
+        ''' </summary>
+        Private Function Degerler() As Dictionary(Of String, Object)
+            Dim TARIH As Date
+            Dim SAAT As TimeSpan
+            Dim V_TARIH As Object = Nothing
+            Dim V_SAAT As Object = Nothing
+            If Date.TryParseExact(Trim(Kayit_Tarihi), New String() {"dd.MM.yyyy", "d.M.yyyy"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, TARIH) Then
+                V_TARIH = TARIH
+                If TimeSpan.TryParse(Trim(Kayit_Saati), Globalization.CultureInfo.InvariantCulture, SAAT) Then V_SAAT = TARIH.Add(SAAT)
+            End If
+            Return New Dictionary(Of String, Object) From {
+                {"@tarih", V_TARIH}, {"@saat", V_SAAT},
+                {"@userid", Kayit_Kullanici_Bilgisi}, {"@mid", Kayit_Masa_Id}, {"@subeid", Kayit_Sube_Id},
+                {"@not", Left(Kayit_Notu & "", 50)}, {"@cariid", Kayit_Cari_Id},
+                {"@fisno", Left(Kayit_Fis_Nosu & "", 30)}, {"@kisi", Kayit_Kisi_Sayisi},
+                {"@durum", Kayit_Durum_Bilgisi}}
         End Function
     End Class
 End Module

@@ -1,0 +1,28 @@
+Imports Xunit
+Imports eyaz.eyazdll4
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program's own start, once for the whole run, on the fresh test database that tests/run
+''' makes: config, licence check (no licence here: demo mode), schema check, then ANA loads.
+''' Message boxes answer at once.
+''' </summary>
+Public Class Ortam
+    Private Shared Basladi As Boolean
+
+    Public Shared Sub Baslat()
+        If Basladi Then Return
+        Basladi = True
+        OTOMATIK_CEVAP = XL_Evet
+        ADISYON.My.MyApplication.Ayarlari_Oku()
+        ADISYON.Genel.Lisan_Aktivasyon()
+        ADISYON.Genel.Versiyon_Kontrol()
+        ADISYON.Genel.F_Ana.Show()
+        Application.DoEvents()
+    End Sub
+
+    Public Shared Function Tablo(sql As String) As DataTable
+        Return SQL_TABLO(sql)
+    End Function
+End Class
