@@ -16,6 +16,8 @@ Public Class Ortam
         Basladi = True
         OTOMATIK_CEVAP = XL_Evet
         ADISYON.My.MyApplication.Ayarlari_Oku()
+        Dim db As String = Environment.GetEnvironmentVariable("ADISYON_TEST_DB")
+        If db <> "" Then B_SQL = B_SQL.Replace("Database=adisyon_test", "Database=" & db)
         ADISYON.Genel.Lisan_Aktivasyon()
         ADISYON.Genel.Versiyon_Kontrol()
         ADISYON.Genel.F_Ana.Show()
