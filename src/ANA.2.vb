@@ -11,7 +11,7 @@ Partial Public Class ANA
         InitializeComponent()
     End Sub
 
-    Private Sub ÇıkışToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ÇıkışToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A05_02.Click
         Dim CEVAP As String
         CEVAP = MKUTU("Programdan Çıkmak İstiyor musunuz ?", "HE", "Uyarı")
         Select Case CEVAP
@@ -29,7 +29,7 @@ Partial Public Class ANA
                 End Try
         End Select
     End Sub
-    Private Sub MasaTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub MasaTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A01_06.Click
         Dim A As New Masa
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me
@@ -37,7 +37,7 @@ Partial Public Class ANA
         A.WindowState = FormWindowState.Maximized
         A.Refresh()
     End Sub
-    Private Sub BölümTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BölümTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A01_04.Click
         Dim A As New Mutfak
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me
@@ -50,7 +50,7 @@ Partial Public Class ANA
     End Sub
     ''' <summary>
     ''' Closing is cancelled unless Tag is "ÇIK", so the window cannot be closed any other way. Only
-    ''' the exit menu handler sets that tag.
+    ''' the two exit handlers (menu A05_02 and button B_Kapat) set that tag.
     ''' </summary>
     Private Sub ANA_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Me.Tag = "ÇIK" Then
@@ -225,7 +225,7 @@ Partial Public Class ANA
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles A01_02.Click
         Dim A As New Masayer
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me
@@ -237,14 +237,14 @@ Partial Public Class ANA
     ''' <summary>
     ''' This screen is opened as a separate top-level window, not as an MDI child.
     ''' </summary>
-    Private Sub MasalarToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub MasalarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A02_03.Click
         Dim A As New satis
         A.WindowState = FormWindowState.Normal
         A.Show()
         A.WindowState = FormWindowState.Maximized
         A.Refresh()
     End Sub
-    Private Sub TablolarıOluşturToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TablolarıOluşturToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A04_01.Click
         FARE(Me, 1)
         ' Tables are created before the update step runs on them.
         Db_olustur()
@@ -254,12 +254,12 @@ Partial Public Class ANA
         MKUTU("Tablo oluşturma işlemi tamamlandı", "T", "Bilgi")
     End Sub
 
-    Private Sub YazılımHakkındaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub YazılımHakkındaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A05_01.Click
         Dim A As New A_HAK()
         A.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles A01_07.Click
         Dim A As New harita
         A.WindowState = FormWindowState.Normal
         A.Show()
@@ -268,17 +268,17 @@ Partial Public Class ANA
 
     End Sub
 
-    Private Sub KlavyeyiGizleToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub KlavyeyiGizleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A04_04.Click
         Btn_Klavye1.Visible = False
     End Sub
 
-    Private Sub KlavyeyiGösterToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub KlavyeyiGösterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A04_05.Click
         Btn_Klavye1.Visible = True
     End Sub
 
 
 
-    Private Sub ÜrünPanelTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ÜrünPanelTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A01_09.Click
         Dim A As New PANEL
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me
@@ -287,7 +287,7 @@ Partial Public Class ANA
         A.Refresh()
     End Sub
 
-    Private Sub ÜrünMenüTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ÜrünMenüTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A01_10.Click
         Dim A As New Menu
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me
@@ -296,7 +296,7 @@ Partial Public Class ANA
         A.Refresh()
     End Sub
 
-    Private Sub ÜrünDetayTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ÜrünDetayTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A01_13.Click
         Dim A As New urundetay
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me
@@ -305,7 +305,7 @@ Partial Public Class ANA
         A.Refresh()
     End Sub
 
-    Private Sub Button7_Click(sender As Object, e As EventArgs)
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles B_Paket.Click
         ' The right is checked against the code of the menu item with the same name before the
         ' screen opens.
         If Menu_Yetkisi_Varmi(Val(KUL.KOD), "A02_04") = False Then Exit Sub
@@ -314,7 +314,7 @@ Partial Public Class ANA
         A.Show()
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles B_Yerles.Click
         If Menu_Yetkisi_Varmi(Val(KUL.KOD), "A01_07") = False Then Exit Sub
         Dim A As New harita
         A.WindowState = FormWindowState.Normal
@@ -323,7 +323,7 @@ Partial Public Class ANA
         A.Refresh()
     End Sub
 
-    Private Sub Button6_Click(sender As Object, e As EventArgs)
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles B_Masa.Click
         If Menu_Yetkisi_Varmi(Val(KUL.KOD), "A02_03") = False Then Exit Sub
         Dim A As New satis
         A.WindowState = FormWindowState.Normal
@@ -332,12 +332,12 @@ Partial Public Class ANA
         A.Refresh()
     End Sub
 
-    Private Sub TelefonAramasıYakalaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TelefonAramasıYakalaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A02_07.Click
         Dim A As New Dinleyici
         A.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles A02_05.Click
         Dim A As New satisH
         A.WindowState = FormWindowState.Normal
         A.Show()
@@ -345,7 +345,7 @@ Partial Public Class ANA
         A.Refresh()
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles A02_01.Click
         Dim A As New Info_1
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me
@@ -355,7 +355,7 @@ Partial Public Class ANA
         A.Refresh()
     End Sub
 
-    Private Sub BakımToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BakımToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A04_07.Click
 
         Dim SQLS As String = ""
         Dim TAPLO As New DataTable
@@ -376,7 +376,7 @@ Partial Public Class ANA
         MKUTU("Bakım Tamamlandı", "T", "Bilgi")
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles A01_11.Click
         Dim A As New Menu2
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me
@@ -387,20 +387,20 @@ Partial Public Class ANA
     End Sub
 
 
-    Private Sub TanımlarToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TanımlarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A04_09.Click
         Dim A As New Tanim
         A.MdiParent = Me
         A.Show()
     End Sub
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs)
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles B_Hizli.Click
         If Menu_Yetkisi_Varmi(Val(KUL.KOD), "A02_05") = False Then Exit Sub
         Dim A As New satisH
         A.Text = "T-Set Hızlı Adisyon Modülü"
         A.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles A02_04.Click
         Dim A As New satisH
         A.Text = "T-Set Paket Adisyon Modülü"
         A.WindowState = FormWindowState.Normal
@@ -409,7 +409,7 @@ Partial Public Class ANA
         A.Refresh()
     End Sub
 
-    Private Sub ÜrünİptalNedenleriToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ÜrünİptalNedenleriToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A01_15.Click
         Dim A As New Iptal_Neden
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me
@@ -418,7 +418,7 @@ Partial Public Class ANA
         A.Refresh()
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles A03_01.Click
         Dim A As New gunsonu
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me
@@ -427,7 +427,7 @@ Partial Public Class ANA
         A.Refresh()
     End Sub
 
-    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles A01_01.Click
         Dim A As New Sube
         A.WindowState = FormWindowState.Normal
         A.MdiParent = Me

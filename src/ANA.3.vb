@@ -19,7 +19,7 @@ Partial Public Class ANA
     ''' stkhmas and stkcmas from those line sums. The header totals are summed only after both line
     ''' loops finish, so they always see the new line values.
     ''' </summary>
-    Private Sub ToolStripMenuItem18_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem18_Click(sender As Object, e As EventArgs) Handles A04_08.Click
         ' TOPLAM KDV''LERİ TEKRAR HESAPLA
         Dim SQL As String = ""
         Dim T As New DataTable
@@ -257,7 +257,7 @@ Partial Public Class ANA
 
         MKUTU("Bakım Tamamlandı", "T", "Bilgi")
     End Sub
-    Private Sub PDATanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PDATanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A04_10.Click
         ' Val gives 0 for a non-numeric KUL.KOD, so only the user whose code is 1 gets through.
         If Val(KUL.KOD) <> 1 Then
             MKUTU("Bu Menü Sadece Sistem Yönetici Kullanıcısı İçindir ID=1", "T", "Uyarı")
@@ -269,7 +269,7 @@ Partial Public Class ANA
 
     End Sub
 
-    Private Sub PSERVERTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PSERVERTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A04_11.Click
         If Val(KUL.KOD) <> 1 Then
             MKUTU("Bu Menü Sadece Sistem Yönetici Kullanıcısı İçindir ID=1", "T", "Uyarı")
         Else
@@ -281,19 +281,19 @@ Partial Public Class ANA
 
     End Sub
 
-    Private Sub A04_12_Click(sender As Object, e As EventArgs)
+    Private Sub A04_12_Click(sender As Object, e As EventArgs) Handles A04_12.Click
         Dim FRM As New A_YETKI
         FRM.MdiParent = Me
         FRM.Show()
     End Sub
 
-    Private Sub DepoTransferİstekFormuToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DepoTransferİstekFormuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A02_09.Click
         Dim FRM As New DEPISTEK
         FRM.MdiParent = Me
         FRM.Show()
     End Sub
 
-    Private Sub DepoTransferİstekYönetimiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DepoTransferİstekYönetimiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A02_10.Click
         Dim FRM As New DEPISTEK_ONAY
         FRM.MdiParent = Me
         FRM.Show()
@@ -441,7 +441,7 @@ Partial Public Class ANA
         End If
     End Function
 #Region "KULLANICI ÇIKIIŞ"
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles B_Kapat.Click
 
         If MKUTU("Programdan Çıkmak İstiyor musunuz ?", "HE", "Uyarı") = XL_Evet Then
             ' The Tag is set before End runs. End stops the process at once, without raising the
@@ -461,7 +461,7 @@ Partial Public Class ANA
 
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click_1(sender As Object, e As EventArgs) Handles A01_16.Click
 
 
         Dim F As New Smenu
@@ -475,7 +475,7 @@ Partial Public Class ANA
 
 #End Region
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles B_Siptakip.Click
 
         ' The A02_11 menu handler below opens the same window without this permission check.
         If Not Menu_Yetkisi_Varmi(Val(KUL.KOD), "A02_11") Then
@@ -490,7 +490,7 @@ Partial Public Class ANA
 
     End Sub
 
-    Private Sub A02_11_Click(sender As Object, e As EventArgs)
+    Private Sub A02_11_Click(sender As Object, e As EventArgs) Handles A02_11.Click
         Dim F As New SIPARIS_1
         F.WindowState = FormWindowState.Normal
         F.Show()
@@ -511,7 +511,7 @@ Partial Public Class ANA
     End Sub
 
 
-    Private Sub A01_18_Click(sender As Object, e As EventArgs)
+    Private Sub A01_18_Click(sender As Object, e As EventArgs) Handles A01_18.Click
         Dim F As New Yetki
         F.WindowState = FormWindowState.Normal
         F.MdiParent = Me
@@ -520,7 +520,7 @@ Partial Public Class ANA
         F.Refresh()
     End Sub
 
-    Private Sub KasaDurumuToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub KasaDurumuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A03_03.Click
         Dim SQL As String = ""
         Dim VERI As New DataTable
         Dim VERIX As New DataTable
@@ -565,7 +565,7 @@ Partial Public Class ANA
 
     End Sub
 
-    Private Sub A03_04_Click(sender As Object, e As EventArgs)
+    Private Sub A03_04_Click(sender As Object, e As EventArgs) Handles A03_04.Click
         Dim sql As String = ""
         Dim VERI As New DataTable
         ' This gives one row per seating area and table status, with Adet as the number of tables.

@@ -7,7 +7,7 @@ Partial Public Class ANA
     Inherits System.Windows.Forms.Form
 
 #Region "Raporlama"
-    Private Sub A03_05_Click(sender As Object, e As EventArgs)
+    Private Sub A03_05_Click(sender As Object, e As EventArgs) Handles A03_05.Click
         Dim SQL As String = ""
         Dim Tablo As New DataTable
         SQL = "SELECT " & tfrm & "men_masayer.a_id, " & tfrm & "men_masayer.a_adi, " & tfrm & "men_masayer.a_sube, " & tfrm & "sube.a_adi AS Sube_Adi, " & tfrm & "men_masa.a_durum, 1 AS Adet, " & tfrm & "men_masa.a_kod, "
@@ -43,19 +43,19 @@ Partial Public Class ANA
         Call FARE(Me, 0)
     End Sub
 
-    Private Sub RestorantGünSonuRaporuToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub RestorantGünSonuRaporuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A03_06.Click
         Dim FR As New Rapor_restorant
         FR.MdiParent = Me
         FR.Show()
     End Sub
 
-    Private Sub İşletmeGünSonuRaporuToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub İşletmeGünSonuRaporuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A03_07.Click
         Dim FR As New Rapor_isletme
         FR.MdiParent = Me
         FR.Show()
     End Sub
 
-    Private Sub A03_08_01_Click(sender As Object, e As EventArgs)
+    Private Sub A03_08_01_Click(sender As Object, e As EventArgs) Handles A03_08_01.Click
         Dim SQL As String = ""
         Dim Tablo As New DataTable
         Dim Tablo1 As New DataTable
@@ -101,7 +101,7 @@ Partial Public Class ANA
         Call FARE(Me, 0)
     End Sub
 
-    Private Sub A03_08_02_Click(sender As Object, e As EventArgs)
+    Private Sub A03_08_02_Click(sender As Object, e As EventArgs) Handles A03_08_02.Click
         Dim SQL As String = ""
         Dim Tablo As New DataTable
         Dim Tablo1 As New DataTable
@@ -137,7 +137,7 @@ Partial Public Class ANA
         Call FARE(Me, 0)
     End Sub
 
-    Private Sub A02_12_Click(sender As Object, e As EventArgs)
+    Private Sub A02_12_Click(sender As Object, e As EventArgs) Handles A02_12.Click
         ' The shift check applies only when shifts are in use. Without a shift record the
         ' collection screen is never opened.
         If Vardiya_Kullanim Then
@@ -150,31 +150,31 @@ Partial Public Class ANA
         FR.Show()
     End Sub
 
-    Private Sub A03_09_Click(sender As Object, e As EventArgs)
+    Private Sub A03_09_Click(sender As Object, e As EventArgs) Handles A03_09.Click
         Dim FR As New Rapor_Tah_Sat
         FR.MdiParent = Me
         FR.Show()
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' Refreshing on each tick keeps the label in step with ADI after a user change.
         Label6.Text = ADI
     End Sub
 
-    Private Sub A01_19_Click(sender As Object, e As EventArgs)
+    Private Sub A01_19_Click(sender As Object, e As EventArgs) Handles A01_19.Click
         Dim FR As New Kuver
         FR.MdiParent = F_Ana
         FR.Show()
     End Sub
 #End Region
 
-    Private Sub A04_13_Click(sender As Object, e As EventArgs)
+    Private Sub A04_13_Click(sender As Object, e As EventArgs) Handles A04_13.Click
         Dim FR As New FIS_DIZ
         FR.MdiParent = F_Ana
         FR.Show()
     End Sub
 
-    Private Sub A04_14_Click(sender As Object, e As EventArgs)
+    Private Sub A04_14_Click(sender As Object, e As EventArgs) Handles A04_14.Click
         Dim fr As New A_SOZLUK
         fr.MdiParent = F_Ana
         fr.Show()
@@ -217,7 +217,7 @@ Partial Public Class ANA
         Next
     End Sub
 
-    Private Sub A02_13_Click(sender As Object, e As EventArgs)
+    Private Sub A02_13_Click(sender As Object, e As EventArgs) Handles A02_13.Click
         Dim SQL As String
         Dim Tablo As New DataTable
         SQL = ""
@@ -232,5 +232,50 @@ Partial Public Class ANA
         Else
             eyaz.eyazdll4.MKUTU("Oda Adisyon Parametresi Hatalıdır", "T", "Uyarı")
         End If
+    End Sub
+
+    Private Sub A04_17_Click(sender As Object, e As EventArgs) Handles A04_17.Click
+        Dim FR As New BELGE_KILIT
+        FR.MdiParent = F_Ana
+        FR.Show()
+    End Sub
+
+    Private Sub TelefonAramaKayıtlarıToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TelefonAramaKayıtlarıToolStripMenuItem.Click
+        Dim FR As New Rapor_Telefon
+        FR.MdiParent = F_Ana
+        FR.Show()
+    End Sub
+
+    Private Sub AdisyonListesiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AdisyonListesiToolStripMenuItem.Click
+        Dim FR As New Rapor_AdisyonMali
+        FR.MdiParent = F_Ana
+        FR.Show()
+    End Sub
+
+    Private Sub A03_02_04_Click(sender As Object, e As EventArgs) Handles A03_02_04.Click
+        Dim FR As New Rapor_Silinen
+        FR.MdiParent = F_Ana
+        FR.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the sales/collection reports on their fourth report, "04 - Masa Satış Ortalamaları".
+    ''' </summary>
+    Private Sub MasaSatışOrtalamasıToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MasaSatışOrtalamasıToolStripMenuItem.Click
+        Dim FR As New Rapor_Tah_Sat
+        FR.MdiParent = Me
+        FR.Show()
+        FR.ComboBox1.SelectedIndex = 3
+    End Sub
+
+    Private Sub B_Oda_Click(sender As Object, e As EventArgs) Handles B_Oda.Click
+        If Menu_Yetkisi_Varmi(Val(KUL.KOD), "A02_13") = False Then Exit Sub
+        A02_13_Click(sender, e)
+    End Sub
+
+    Private Sub A04_15_Click(sender As Object, e As EventArgs) Handles A04_15.Click
+        Dim FR As New SQL_HATA
+        FR.MdiParent = F_Ana
+        FR.Show()
     End Sub
 End Class

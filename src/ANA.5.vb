@@ -9,7 +9,7 @@ Imports eyaz.eyazdll1
 Partial Public Class ANA
     Inherits System.Windows.Forms.Form
 
-    Private Sub Label7_MouseDown(ByVal sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Label7_MouseDown(ByVal sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Label7.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' Only a right click reaches this, and answering no leaves every table untouched.
             If eyaz.eyazdll4.MKUTU("Şirket Verileri Taşınsın mı ?", "HE", "Uyarı") = XL_Hayir Then Exit Sub
@@ -199,7 +199,7 @@ Partial Public Class ANA
     ''' Opens the expense window as an MDI child of F_Ana. The shift check applies only when
     ''' Vardiya_Kullanim is on; in that case a missing shift record stops here with a warning.
     ''' </summary>
-    Private Sub A02_14_Click(sender As Object, e As EventArgs)
+    Private Sub A02_14_Click(sender As Object, e As EventArgs) Handles A02_14.Click
         If Vardiya_Kullanim = True Then
             If Vardiya_Kontrol() = False Then
                 eyaz.eyazdll4.MKUTU("Vardiya Kaydınız Bulunamadı" & vbCrLf & "Sistem Yöneticinize Başvurun", "T", "Uyarı")
@@ -214,7 +214,7 @@ Partial Public Class ANA
     ''' Builds the end-of-day product sales list and stores it as a men_pserver row. Nothing goes to
     ''' a printer from this method.
     ''' </summary>
-    Private Sub A03_02_01_Click(sender As Object, e As EventArgs)
+    Private Sub A03_02_01_Click(sender As Object, e As EventArgs) Handles A03_02_01.Click
 
         Dim T_Satirx As String = ""
         Dim SSQL As String = ""
@@ -383,7 +383,7 @@ Partial Public Class ANA
     ''' Opens the restaurant report window with no shift check, unlike the expense and stock
     ''' operation windows.
     ''' </summary>
-    Private Sub A03_02_02_Click(sender As Object, e As EventArgs)
+    Private Sub A03_02_02_Click(sender As Object, e As EventArgs) Handles A03_02_02.Click
         Dim FRM As New Rapor_restorant2
         FRM.MdiParent = F_Ana
         FRM.Show()
@@ -391,7 +391,7 @@ Partial Public Class ANA
     ''' <summary>
     ''' Uses the same shift check as A02_14_Click, here guarding the stock operation window.
     ''' </summary>
-    Private Sub A02_15_Click(sender As Object, e As EventArgs)
+    Private Sub A02_15_Click(sender As Object, e As EventArgs) Handles A02_15.Click
         If Vardiya_Kullanim = True Then
             If Vardiya_Kontrol() = False Then
                 eyaz.eyazdll4.MKUTU("Vardiya Kaydınız Bulunamadı" & vbCrLf & "Sistem Yöneticinize Başvurun", "T", "Uyarı")
@@ -405,7 +405,7 @@ Partial Public Class ANA
     ''' <summary>
     ''' Opens the shipment window under F_Ana, also without a shift check.
     ''' </summary>
-    Private Sub A03_10_Click(sender As Object, e As EventArgs)
+    Private Sub A03_10_Click(sender As Object, e As EventArgs) Handles A03_10.Click
         Dim FRM As New R_Sevkiyat
         FRM.MdiParent = F_Ana
         FRM.Show()

@@ -1,5 +1,8 @@
 ''' <summary>
-''' On-screen keyboard (ANA, musteri, tahsilat, ButList). Only declared for now: the screen itself comes with a later issue.
+''' On-screen keyboard (ANA, musteri, tahsilat, ButList): a key types its character into the box
+''' that has the focus in the keyboard's window (in ANA: in the active MDI child), at the cursor;
+''' "Sil" deletes the character before the cursor. The keys never take the focus themselves, so
+''' the box keeps it (tahsilat hides the keyboard when its box loses the focus).
 ''' </summary>
 Public Class Btn_Klavye
     Inherits System.Windows.Forms.UserControl
@@ -7,8 +10,76 @@ Public Class Btn_Klavye
     'Windows Form Tasarımcısı için gerekli
     Private components As System.ComponentModel.IContainer
 
+    Private Shared ReadOnly SATIRLAR() As String = {"1234567890*-", "QWERTYUIOPĞÜ", "ASDFGHJKLŞİ,", "ZXCVBNMÖÇ.@/"}
+
+    ''' <summary>A key button that cannot be focused.</summary>
+    Private Class Tus
+        Inherits Button
+        Public Sub New()
+            SetStyle(ControlStyles.Selectable, False)
+        End Sub
+    End Class
+
     Public Sub New()
         InitializeComponent()
+        For Each SATIR As String In SATIRLAR
+            For Each K As Char In SATIR
+                Tus_Ekle(K, K)
+            Next
+        Next
+        Tus_Ekle("Boşluk", " ")
+        Tus_Ekle("Sil", vbBack)
+        Diz()
+    End Sub
+
+    Private Sub Tus_Ekle(ByVal Yazi As String, ByVal Deger As String)
+        Dim B As New Tus
+        B.Name = "Tus_" & Controls.Count
+        B.Text = Yazi
+        B.Tag = Deger
+        B.Font = New Font("Century Gothic", 12, FontStyle.Bold)
+        AddHandler B.Click, AddressOf Tus_Click
+        Controls.Add(B)
+    End Sub
+
+    ''' <summary>Twelve keys a row, four rows of characters, then space (8 keys wide) and Sil.</summary>
+    Private Sub Diz()
+        Dim G As Integer = Width \ 12
+        Dim Y As Integer = Height \ 5
+        For I As Integer = 0 To Controls.Count - 1
+            If I < 48 Then
+                Controls(I).SetBounds((I Mod 12) * G, (I \ 12) * Y, G - 2, Y - 2)
+            Else
+                Controls(I).SetBounds(If(I = 48, 2 * G, 10 * G), 4 * Y, If(I = 48, 8 * G, 2 * G) - 2, Y - 2)
+            End If
+        Next
+    End Sub
+
+    Private Sub Btn_Klavye_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+        Diz()
+    End Sub
+
+    ''' <summary>The focused control of the keyboard's window, down through nested containers.</summary>
+    Private Function Odak() As Control
+        Dim F As Form = FindForm()
+        If F Is Nothing Then Return Nothing
+        If F.ActiveMdiChild IsNot Nothing Then F = F.ActiveMdiChild
+        Dim C As Control = F
+        Do While TypeOf C Is ContainerControl AndAlso CType(C, ContainerControl).ActiveControl IsNot Nothing
+            C = CType(C, ContainerControl).ActiveControl
+        Loop
+        Return C
+    End Function
+
+    Private Sub Tus_Click(sender As Object, e As EventArgs)
+        Dim T As TextBoxBase = TryCast(Odak(), TextBoxBase)
+        If T Is Nothing OrElse T.ReadOnly Then Exit Sub
+        If sender.Tag = vbBack Then
+            If T.SelectionLength = 0 And T.SelectionStart > 0 Then T.Select(T.SelectionStart - 1, 1)
+            T.SelectedText = ""
+        Else
+            T.SelectedText = sender.Tag
+        End If
     End Sub
 
     'UserControl parçacığı bileşen listesini temizler.

@@ -1,14 +1,65 @@
 ''' <summary>
-''' Numeric keypad of the payment and fast-sale screens. Only declared for now: the screen itself comes with a later issue.
+''' Numeric keypad of the payment and fast-sale screens: a key types its character into the box
+''' that has the focus in the keypad's window, "Sil" deletes the character before the cursor. The
+''' keys never take the focus themselves, so the box keeps it.
 ''' </summary>
 Public Class ButKlv
     Inherits System.Windows.Forms.UserControl
+
+    ''' <summary>A key button that cannot be focused.</summary>
+    Private Class Tus
+        Inherits Button
+        Public Sub New()
+            SetStyle(ControlStyles.Selectable, False)
+        End Sub
+    End Class
+
+    Private Sub Tuslar()
+        For Each K As String In {"7", "8", "9", "4", "5", "6", "1", "2", "3", "0", ",", "Sil"}
+            Dim B As New Tus
+            B.Text = K
+            B.Tag = If(K = "Sil", vbBack, K)
+            B.Font = New Font("Tahoma", 14, FontStyle.Bold)
+            AddHandler B.Click, AddressOf Tus_Click
+            Controls.Add(B)
+        Next
+        Diz()
+    End Sub
+
+    ''' <summary>Three keys a row, four rows.</summary>
+    Private Sub Diz()
+        For I As Integer = 0 To Controls.Count - 1
+            Controls(I).SetBounds((I Mod 3) * (Width \ 3), (I \ 3) * (Height \ 4), Width \ 3 - 2, Height \ 4 - 2)
+        Next
+    End Sub
+
+    Private Sub ButKlv_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+        Diz()
+    End Sub
+
+    Private Sub Tus_Click(sender As Object, e As EventArgs)
+        Dim F As Form = FindForm()
+        If F Is Nothing Then Exit Sub
+        Dim C As Control = F
+        Do While TypeOf C Is ContainerControl AndAlso CType(C, ContainerControl).ActiveControl IsNot Nothing
+            C = CType(C, ContainerControl).ActiveControl
+        Loop
+        Dim T As TextBoxBase = TryCast(C, TextBoxBase)
+        If T Is Nothing OrElse T.ReadOnly Then Exit Sub
+        If sender.Tag = vbBack Then
+            If T.SelectionLength = 0 And T.SelectionStart > 0 Then T.Select(T.SelectionStart - 1, 1)
+            T.SelectedText = ""
+        Else
+            T.SelectedText = sender.Tag
+        End If
+    End Sub
 
     'Windows Form Tasarımcısı için gerekli
     Private components As System.ComponentModel.IContainer
 
     Public Sub New()
         InitializeComponent()
+        Tuslar()
     End Sub
 
     'UserControl parçacığı bileşen listesini temizler.

@@ -1,8 +1,8 @@
 ''' <summary>
-''' Numeric keypad of SecmeliMenu. Only declared for now: the screen itself comes with a later issue.
+''' Numeric keypad of SecmeliMenu (for TMiktar): the keys of ButKlv.
 ''' </summary>
 Public Class But_Numarator
-    Inherits System.Windows.Forms.UserControl
+    Inherits ButKlv
 
     'Windows Form Tasarımcısı için gerekli
     Private components As System.ComponentModel.IContainer

@@ -822,6 +822,7 @@ Partial Class DEPISTEK
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.XGrid2.BackColor = System.Drawing.Color.White
+        Me.XGrid2.ContextMenuStrip = Me.Kisa_Menu
         Me.XGrid2.DataSource = Nothing
         Me.XGrid2.Location = New System.Drawing.Point(3, 24)
         Me.XGrid2.Name = "XGrid2"

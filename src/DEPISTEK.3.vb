@@ -347,10 +347,14 @@ Partial Public Class DEPISTEK
 
             belge_toplam()
 
-            ' Package items get their extra handling only after the line insert has succeeded.
+            ' Package items get their extra handling only after the line insert has succeeded:
+            ' each part follows as a line of its own, in the package's quantity.
             If ST_KART.SKART.S14_tur = "PAKET" Then
 
-                paket_stok(ST_KART.SKART.S00_id)
+                For Each PARCA As DataRow In paket_stok(ST_KART.SKART.S00_id).Rows
+                    XGrid2.GridView1.AddNewRow()
+                    T_kalem_ekle(XGrid2.RowCount - 1, PARCA("a_kod"), Miktar * PARCA("a_mik"))
+                Next
 
             End If
         End If

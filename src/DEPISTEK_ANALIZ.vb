@@ -1,7 +1,10 @@
+Imports eyaz.eyazdll4
+
 ''' <summary>
 ''' Analysis of the selected transfer slips. DEPISTEK_ONAY puts the filters in the labels (date
 ''' type, date range, depots out/in with their ids in Tag, slip numbers, branch, status) and then
-''' calls Veri_Yukle. Only declared for now: the screen itself comes with a later issue.
+''' calls Veri_Yukle, which lists per stock what the approved requests matching those filters
+''' asked for, what was sent (a_kapamik) and what remains.
 ''' </summary>
 Public Class DEPISTEK_ANALIZ
     Inherits System.Windows.Forms.Form
@@ -37,6 +40,8 @@ Public Class DEPISTEK_ANALIZ
         Me.Label10 = New System.Windows.Forms.Label()
         Me.Label14 = New System.Windows.Forms.Label()
         Me.Label16 = New System.Windows.Forms.Label()
+        Me.DGV1 = New System.Windows.Forms.DataGridView()
+        CType(Me.DGV1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Label1
@@ -111,11 +116,25 @@ Public Class DEPISTEK_ANALIZ
         Me.Label16.TabIndex = 8
         Me.Label16.Text = ""
         '
+        'DGV1
+        '
+        Me.DGV1.AllowUserToAddRows = False
+        Me.DGV1.AllowUserToDeleteRows = False
+        Me.DGV1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.DGV1.Location = New System.Drawing.Point(12, 94)
+        Me.DGV1.Name = "DGV1"
+        Me.DGV1.ReadOnly = True
+        Me.DGV1.Size = New System.Drawing.Size(776, 494)
+        Me.DGV1.TabIndex = 9
+        '
         'DEPISTEK_ANALIZ
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(800, 600)
+        Me.Controls.Add(Me.DGV1)
         Me.Controls.Add(Me.Label16)
         Me.Controls.Add(Me.Label14)
         Me.Controls.Add(Me.Label10)
@@ -127,6 +146,7 @@ Public Class DEPISTEK_ANALIZ
         Me.Controls.Add(Me.Label1)
         Me.Name = "DEPISTEK_ANALIZ"
         Me.Text = "Depo İstek Analizi"
+        CType(Me.DGV1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -140,8 +160,32 @@ Public Class DEPISTEK_ANALIZ
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents DGV1 As System.Windows.Forms.DataGridView
 
+    ''' <summary>
+    ''' Totals per stock over the user-approved requests in the date range (Label1 names the date:
+    ''' record or shipment date), filtered as the labels say: entry and exit depot ids in
+    ''' Label7.Tag / Label8.Tag and branch id in Label14.Tag (0 = all), request and document
+    ''' numbers in Label9 / Label10, manager approval in Label16.
+    ''' </summary>
     Public Sub Veri_Yukle()
-
+        Dim SQL As String
+        Dim PRM As New Dictionary(Of String, Object) From {{"@bas", CDate(TTAR.TR2UK(Label4.Text))}, {"@bit", CDate(TTAR.TR2UK(Label5.Text))},
+            {"@gdepo", CLng(Val(Label7.Tag))}, {"@cdepo", CLng(Val(Label8.Tag))}, {"@kod", Label9.Text}, {"@bno", Label10.Text}, {"@sube", CLng(Val(Label14.Tag))}}
+        SQL = "SELECT STK.a_kod AS ""Stok Kodu"", STK.a_adi AS ""Stok Adı"", STK.a_birim AS ""Birim"", COUNT(DISTINCT MAS.a_id) AS ""İstek"","
+        SQL &= " SUM(DET.a_miktar) AS ""İstenen"", SUM(DET.a_kapamik) AS ""Gönderilen"", SUM(DET.a_miktar - DET.a_kapamik) AS ""Kalan"", SUM(DET.a_tutar) AS ""Tutar"""
+        SQL &= " FROM " & KUL.tper & "depistmas AS MAS INNER JOIN " & KUL.tper & "depistdet AS DET ON MAS.a_id = DET.a_id"
+        SQL &= " INNER JOIN " & KUL.tfrm & "stok AS STK ON DET.a_stok_id = STK.a_id"
+        SQL &= " WHERE MAS.a_kulonay = 1"
+        SQL &= If(Label1.Text = Sozlukde_Bul("Kayıt Tarihi", L_LISAN), " AND MAS.a_tarih", " AND MAS.a_starih") & " BETWEEN @bas AND @bit"
+        If PRM("@gdepo") <> 0 Then SQL &= " AND MAS.a_gdepo_id = @gdepo"
+        If PRM("@cdepo") <> 0 Then SQL &= " AND MAS.a_cdepo_id = @cdepo"
+        If Trim(Label9.Text) <> "" Then SQL &= " AND MAS.a_kod = @kod"
+        If Trim(Label10.Text) <> "" Then SQL &= " AND MAS.a_bno = @bno"
+        If PRM("@sube") <> 0 Then SQL &= " AND MAS.a_sube_id = @sube"
+        If Label16.Text = XL_ONAYLI Then SQL &= " AND MAS.a_yononay = 1"
+        If Label16.Text = XL_ONAYSIZ Then SQL &= " AND MAS.a_yononay = 0"
+        SQL &= " GROUP BY STK.a_kod, STK.a_adi, STK.a_birim ORDER BY STK.a_kod"
+        DGV1.DataSource = SQL_TABLO(SQL, PRM)
     End Sub
 End Class

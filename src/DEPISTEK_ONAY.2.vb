@@ -209,8 +209,8 @@ Partial Public Class DEPISTEK_ONAY
 
 
         ' H_Hucre holds the cell that was current before H. On the first call there is no earlier
-        ' cell, so H itself is used.
-        If H_Hucre Is Nothing Then
+        ' cell, and after the rows were cleared its row is gone, so H itself is used.
+        If H_Hucre Is Nothing OrElse H_Hucre.DataGridView Is Nothing Then
             H_Hucre = H
         End If
 

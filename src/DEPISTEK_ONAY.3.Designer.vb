@@ -863,6 +863,7 @@ Partial Class DEPISTEK_ONAY
         '
         'TGrid1
         '
+        Me.TGrid1.ContextMenuStrip = Me.Kisa_Menu
         Me.TGrid1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TGrid1.eyaz_SaltOkunurmu = False
         Me.TGrid1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))

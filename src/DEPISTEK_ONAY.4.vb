@@ -154,7 +154,7 @@ Partial Public Class DEPISTEK_ONAY
     ''' stay in DGV1 even though some are hidden. If there is no current cell, the code ends up
     ''' in Catch, shows a warning and stops.
     ''' </summary>
-    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click, DGV1.DoubleClick
         Dim Yetk As New Int64
         Dim Yony As New Int64
         Dim Bid As New Int64

@@ -90,6 +90,8 @@ Partial Public Class DEPISTEK_ONAY
         C_SQL = C_SQL + " " & KUL.tper & "stkhdet.a_tur, "
         C_SQL = C_SQL + " " & KUL.tper & "stkhdet.a_id, "
         C_SQL = C_SQL + " " & KUL.tper & "stkhdet.a_sira, "
+        ' DGV3's columns bos, sec and sira are all read by DGV_Data_Yukle.
+        C_SQL = C_SQL + " '' AS bos, '' AS sec, " & KUL.tper & "stkhdet.a_sira AS sira, "
         C_SQL = C_SQL + " " & KUL.tper & "stkhdet.a_stok_id as sid, "
         C_SQL = C_SQL + " " & KUL.tper & "stkhdet.a_mik as smik, "
         C_SQL = C_SQL + " " & KUL.tper & "stkhdet.a_ack as sack, "

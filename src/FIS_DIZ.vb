@@ -1,42 +1,38 @@
+Imports eyaz.eyazdll4
+
 ''' <summary>
-''' Matbu Form Tasarımı (menu A04_13): the layout of printed slips (see sinifmatbu).
-''' Only declared for now: the screen itself comes with a later issue.
+''' Matbu Form Tasarımı (menu A04_13): the printed-form designs of fisdizmas that sinifmatbu
+''' prints. A design a_kid of type a_tur has a query a_sql (@Ads_ID = the bill, @Sil_ID = the
+''' deleted line) and a layout a_ondeger, text where [field] stands for that field of the query.
+''' The sale screens print a cancel slip with the design of type 92 described as IPTAL.
 ''' </summary>
 Public Class FIS_DIZ
-    Inherits System.Windows.Forms.Form
+    Private ReadOnly BT As New BagliTanim
 
-    'Windows Form Tasarımcısı için gerekli
-    Private components As System.ComponentModel.IContainer
-
-    Public Sub New()
-        InitializeComponent()
+    Private Sub FIS_DIZ_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        BT.Yukle(DGV1, "fisdizmas", "a_tur, a_kid", "a_aciklama", "a_kid")
+        BT.Kolon(DGV1, "No", "a_kid", 50)
+        BT.Kolon(DGV1, "Tür", "a_tur", 50)
+        BT.Kolon(DGV1, "Açıklama", "a_aciklama", 250)
+        BT.Kolon(DGV1, "Yazdırma Dosyası", "a_yazdosya", 250)
+        TextBox1.DataBindings.Add("Text", DGV1.DataSource, "a_sql", False, DataSourceUpdateMode.OnPropertyChanged)
+        TextBox2.DataBindings.Add("Text", DGV1.DataSource, "a_ondeger", False, DataSourceUpdateMode.OnPropertyChanged)
+        Lisan_Yukle(B_PRJ, Me)
     End Sub
 
-    'Form, bileşen listesini temizler.
-    <System.Diagnostics.DebuggerNonUserCode()>
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-            End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        BT.Ekle()
     End Sub
 
-    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
-    <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponent()
-        Me.SuspendLayout()
-        '
-        'FIS_DIZ
-        '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 600)
-        Me.Name = "FIS_DIZ"
-        Me.Text = "Matbu Form Tasarımı"
-        Me.ResumeLayout(False)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        BT.Sil()
+    End Sub
 
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        BT.Kaydet()
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Close()
     End Sub
 End Class

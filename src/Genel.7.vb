@@ -262,14 +262,13 @@ Partial Module Genel
         port.PortName = SERI_PORT
         port.BaudRate = SERI_HIZ
         port.DataBits = 8
-        port.DiscardNull = False
+        ' DiscardNull, ParityReplace and ReceivedBytesThreshold stay at their defaults (False, 63
+        ' "?", 1): Mono's SerialPort does not implement setting them.
         port.DtrEnable = False
         port.Handshake = Handshake.None
         port.Parity = Parity.None
-        port.ParityReplace = CByte(63)
         port.ReadBufferSize = 4096
         port.ReadTimeout = System.IO.Ports.SerialPort.InfiniteTimeout
-        port.ReceivedBytesThreshold = 1
         port.RtsEnable = False
         port.StopBits = StopBits.One
         port.WriteBufferSize = 2048
@@ -366,14 +365,13 @@ Partial Module Genel
         port.PortName = SERI_PORT
         port.BaudRate = SERI_HIZ
         port.DataBits = 8
-        port.DiscardNull = False
+        ' DiscardNull, ParityReplace and ReceivedBytesThreshold stay at their defaults (False, 63
+        ' "?", 1): Mono's SerialPort does not implement setting them.
         port.DtrEnable = False
         port.Handshake = Handshake.None
         port.Parity = Parity.None
-        port.ParityReplace = CByte(63)
         port.ReadBufferSize = 4096
         port.ReadTimeout = SerialPort.InfiniteTimeout
-        port.ReceivedBytesThreshold = 1
         port.RtsEnable = False
         port.StopBits = StopBits.One
         port.WriteBufferSize = 2048
@@ -432,14 +430,13 @@ Partial Module Genel
         port.PortName = SERI_PORT
         port.BaudRate = SERI_HIZ
         port.DataBits = 8
-        port.DiscardNull = False
+        ' DiscardNull, ParityReplace and ReceivedBytesThreshold stay at their defaults (False, 63
+        ' "?", 1): Mono's SerialPort does not implement setting them.
         port.DtrEnable = False
         port.Handshake = Handshake.None
         port.Parity = Parity.None
-        port.ParityReplace = CByte(63)
         port.ReadBufferSize = 4096
         port.ReadTimeout = SerialPort.InfiniteTimeout
-        port.ReceivedBytesThreshold = 1
         port.RtsEnable = False
         port.StopBits = StopBits.One
         port.WriteBufferSize = 2048

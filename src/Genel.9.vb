@@ -96,8 +96,10 @@ Partial Module Genel
     Public TERAZI_29_GRAD As String = ""
 
     ''' <summary>
-    ''' Reads the scale label layouts at start (ANA's Load). Only declared for now: the layouts stay
-    ''' empty, so every scanned code is looked up as a plain product code.
+    ''' Reads the scale label layouts at start (ANA's Load). No file, table or setting for them is
+    ''' named anywhere in the code (the scale files it names, avery-berkel.inf and digi-rm60.inf,
+    ''' are read by ANA's Load into Avery_berkel_* / Digi_RM60_*), so the layouts stay empty and
+    ''' every scanned code is looked up as a plain product code.
     ''' </summary>
     Public Sub BARKOD_TURLERI()
 
@@ -105,12 +107,16 @@ Partial Module Genel
 #End Region
 
     ''' <summary>
-    ''' Posts the parts of package product StokId after a transfer-request line (DEPISTEK). Only
-    ''' declared for now: package contents come with a later issue.
+    ''' The parts of package product StokId (a_kod, a_mik per one package): its product tree,
+    ''' uagacmas by the card's code with the lines in uagacdet. DEPISTEK adds them as lines.
     ''' </summary>
-    Public Sub paket_stok(ByVal StokId As Long)
-
-    End Sub
+    Public Function paket_stok(ByVal StokId As Long) As DataTable
+        Dim SQL As String = "SELECT STK.a_kod, UD.a_mik"
+        SQL &= " FROM " & KUL.tper & "uagacmas AS UM INNER JOIN " & KUL.tper & "uagacdet AS UD ON UM.a_tur = UD.a_tur AND UM.a_id = UD.a_id"
+        SQL &= " INNER JOIN " & KUL.tfrm & "stok AS STK ON UD.a_stok_id = STK.a_id"
+        SQL &= " WHERE UM.a_kod = (SELECT a_kod FROM " & KUL.tfrm & "stok WHERE a_id = @stok)"
+        Return SQL_TABLO(SQL, New Dictionary(Of String, Object) From {{"@stok", StokId}})
+    End Function
 
     ''' <summary>
     ''' Production stock movement for uretim_emri: the same posting as tahsilat.STOK_ISLE (consumption
@@ -120,6 +126,52 @@ Partial Module Genel
         Using T As New tahsilat
             T.STOK_ISLE(UG_51, UC_52, DEPO, Akod, UMik)
         End Using
+    End Sub
+
+    ''' <summary>The columns men_adisyon and men_adisyong share: a bill line moves between them whole.</summary>
+    Public Const ADS_KOLON As String = "a_yildiz, a_mid, a_sira, a_sid, a_adet, a_porsiyon, a_mik, a_brf, a_tut, a_tarih, a_saat, a_userid, a_not, a_durum, a_yer, a_cid, a_subeid, a_mutfakid, a_satdurum, a_iskoran, a_isktutar, a_master_id, a_mali, a_menuid, a_refsira, a_svkperid, a_mtarih, a_msaat, a_muserid, a_ttarih, a_tsaat, a_tuserid, a_starih, a_ssaat, a_suserid, a_ktarih, a_ksaat, a_kuserid"
+
+    ''' <summary>
+    ''' The split payment (tahsilat) of bill AdisyonNo on table MasaId, ready to show: the lines are
+    ''' copied into men_adisyong, which tahsilat shares out into payment groups (men_adskapat a_adid
+    ''' = the next id); a paid group leaves men_adisyon.
+    ''' </summary>
+    Public Function Parcali_Tahsilat(ByVal MasaId As Long, ByVal AdisyonNo As Long, ByVal CariId As Long) As tahsilat
+        Dim P As New Dictionary(Of String, Object) From {{"m", MasaId}, {"a", AdisyonNo}}
+        SQL_KOS("DELETE FROM " & KUL.tfrm & "men_adisyong WHERE a_mid = @m", P)
+        SQL_KOS("INSERT INTO " & KUL.tfrm & "men_adisyong (" & ADS_KOLON & ") SELECT " & ADS_KOLON & " FROM " & KUL.tfrm & "men_adisyon WHERE a_mid = @m AND a_master_id = @a", P)
+        Dim F As New tahsilat
+        F.MAID = MasaId
+        F.ADID = NULN(SQL_TABLO("SELECT MAX(a_adid) AS a FROM " & KUL.tfrm & "men_adskapat", "T"), 0, "a") + 1
+        F.CID = CariId
+        F.FIS_NO = AdisyonNo
+        F.L_ANOSU.Text = AdisyonNo
+        Return F
+    End Function
+
+    ''' <summary>
+    ''' The "..." of a payment line: a list of the cash registers (Tablo "kasa") or banks ("banka");
+    ''' the chosen one goes to the button (Tag = id, Text = name). With Varsayilan the user's own
+    ''' account (KUL.ID_KASA / ID_BANKA, else tbl_userfrm) is set without a list.
+    ''' </summary>
+    Public Sub Hesap_Sec(ByVal B As Control, ByVal Tablo As String, Optional ByVal Varsayilan As Boolean = False)
+        If Varsayilan Then
+            Dim Id As Long = Val(If(Tablo = "kasa", KUL.ID_KASA, KUL.ID_BANKA))
+            If Id = 0 Then Id = NULN(SQL_TABLO("SELECT a_" & Tablo & "id AS id FROM tbl_userfrm WHERE a_userid = @u", New Dictionary(Of String, Object) From {{"u", CLng(Val(KUL.KOD))}}), 0, "id")
+            B.Tag = Id
+            B.Text = VT_BILGI(KUL.tfrm & Tablo, "a_id", "a_adi", Id)
+            Exit Sub
+        End If
+        Dim T As DataTable = SQL_TABLO("SELECT a_id, a_adi FROM " & KUL.tfrm & Tablo & " ORDER BY a_id", "T")
+        Dim M As New ContextMenuStrip
+        For i As Integer = 0 To T.Rows.Count - 1
+            Dim Id As Long = NULN(T, i, "a_id"), Ad As String = NULA(T, i, "a_adi")
+            M.Items.Add(Ad, Nothing, Sub()
+                                         B.Tag = Id
+                                         B.Text = Ad
+                                     End Sub)
+        Next
+        M.Show(B, 0, B.Height)
     End Sub
 
 End Module

@@ -1,41 +1,33 @@
+Imports eyaz.eyazdll4
+
 ''' <summary>
-''' Ürün İptal Nedenleri (menu A01_15): cancel reasons (men_iptal_neden). Only declared for now: the screen itself comes with a later issue.
+''' Ürün İptal Nedenleri (menu A01_15): the cancel reasons (men_iptal_neden) that the cancel
+''' dialog (Urun_Iptal) offers; a deleted line keeps the reason's a_id in men_silinen.a_sebepid,
+''' which the deleted-line reports join.
 ''' </summary>
 Public Class Iptal_Neden
-    Inherits System.Windows.Forms.Form
+    Private ReadOnly BT As New BagliTanim
 
-    'Windows Form Tasarımcısı için gerekli
-    Private components As System.ComponentModel.IContainer
-
-    Public Sub New()
-        InitializeComponent()
+    Private Sub Iptal_Neden_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        BT.Yukle(DGV1, "men_iptal_neden", "a_kod, a_adi", "a_adi", "a_id")
+        BT.Kolon(DGV1, "Kodu", "a_kod", 120)
+        BT.Kolon(DGV1, "İptal Nedeni", "a_adi", 400)
+        Lisan_Yukle(B_PRJ, Me)
     End Sub
 
-    'Form, bileşen listesini temizler.
-    <System.Diagnostics.DebuggerNonUserCode()>
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-            End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        BT.Ekle()
     End Sub
 
-    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
-    <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponent()
-        Me.SuspendLayout()
-        '
-        'Iptal_Neden
-        '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 600)
-        Me.Name = "Iptal_Neden"
-        Me.Text = "Ürün İptal Nedenleri"
-        Me.ResumeLayout(False)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        BT.Sil()
+    End Sub
 
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        BT.Kaydet()
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Close()
     End Sub
 End Class

@@ -7,23 +7,24 @@ Public Class Islem
     ''' </summary>
     Public SON As String = ""
     ''' <summary>
-    ''' Hides instead of closing, so the caller can still read SON.
+    ''' Closing a dialog only hides it (hiding alone leaves the other windows disabled under Mono), so the
+    ''' caller can still read SON.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles BTN_SIL.Click
         SON = "SİL"
-        Me.Visible = False
+        Me.Close()
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles BTN_MIK_DEG.Click
         SON = "MİKTAR"
-        Me.Visible = False
+        Me.Close()
     End Sub
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles BTN_OZ_DEG.Click
         SON = "ÖZELLİK"
-        Me.Visible = False
+        Me.Close()
     End Sub
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles BTN_CIKIS.Click
         SON = "ÇIK"
-        Me.Visible = False
+        Me.Close()
     End Sub
 
     Private Sub Islem_Load(sender As Object, e As EventArgs) Handles MyBase.Load

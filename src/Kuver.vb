@@ -1,5 +1,6 @@
 ''' <summary>
-''' Kuver Tanımları (menu A01_19): cover-charge definitions. Only declared for now: the screen itself comes with a later issue.
+''' Kuver Tanımları (menu A01_19): cover-charge definitions. Neither the schema (dbmodul) nor any
+''' other code keeps or reads a cover charge, so the screen opens with nothing to edit.
 ''' </summary>
 Public Class Kuver
     Inherits System.Windows.Forms.Form

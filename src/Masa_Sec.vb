@@ -59,12 +59,12 @@ Public Class Masa_Sec
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         SON = "SEÇ"
-        ' Hides instead of closing, so the caller can still read SON and the grid.
-        Me.Visible = False
+        ' Closing a dialog only hides it, so the caller can still read SON and the grid.
+        Me.Close()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         SON = "ÇIK"
-        Me.Visible = False
+        Me.Close()
     End Sub
 End Class

@@ -1,42 +1,41 @@
+Imports eyaz.eyazdll4
+
 ''' <summary>
-''' Ürün Serbest Menü Tanımları (menu A01_11): free menus (men_menu2mas, men_menu2det).
-''' Only declared for now: the screen itself comes with a later issue.
+''' Ürün Serbest Menü Tanımları (menu A01_11): free menus (men_menu2mas), each sold as the
+''' product a_sid, and the products with quantity and price that make each up (men_menu2det).
 ''' </summary>
 Public Class Menu2
-    Inherits System.Windows.Forms.Form
+    Private ReadOnly BT As New BagliTanim
 
-    'Windows Form Tasarımcısı için gerekli
-    Private components As System.ComponentModel.IContainer
-
-    Public Sub New()
-        InitializeComponent()
+    Private Sub Menu2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim Urunler As String = "SELECT a_id, a_adi FROM " & KUL.tfrm & "stok ORDER BY a_adi"
+        BT.Yukle(DGV1, "men_menu2mas", "a_sira, a_adi", "a_adi", "a_id")
+        BT.Kolon(DGV1, "Kodu", "a_kod", 90)
+        BT.Kolon(DGV1, "Menü Adı", "a_adi", 200)
+        BT.Kolon(DGV1, "Satış Ürünü", "a_sid", 160, Urunler)
+        BT.Kolon(DGV1, "Durum", "a_durum", 80)
+        BT.Kolon(DGV1, "Sıra", "a_sira", 50)
+        BT.Yukle(DGV2, "men_menu2det", "a_id, a_sid", "a_sid")
+        BT.Kolon(DGV2, "Ürün", "a_sid", 260, Urunler)
+        BT.Kolon(DGV2, "Miktar", "a_mik", 70)
+        BT.Kolon(DGV2, "Fiyat", "a_fiyat", 80)
+        BT.Bagla(DGV1, DGV2, "a_id")
+        Lisan_Yukle(B_PRJ, Me)
     End Sub
 
-    'Form, bileşen listesini temizler.
-    <System.Diagnostics.DebuggerNonUserCode()>
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-            End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        BT.Ekle()
     End Sub
 
-    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
-    <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponent()
-        Me.SuspendLayout()
-        '
-        'Menu2
-        '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 600)
-        Me.Name = "Menu2"
-        Me.Text = "Ürün Serbest Menü Tanımları"
-        Me.ResumeLayout(False)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        BT.Sil()
+    End Sub
 
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        BT.Kaydet()
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Close()
     End Sub
 End Class

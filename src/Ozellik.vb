@@ -25,8 +25,8 @@ Public Class Ozellik
     End Sub
 
     Private Sub ButList1_X_Lannolix_Kirmizi_Cik(Tur As String) Handles ButList1.X_Lannolix_Kirmizi_Cik
-        ' Hiding instead of closing leaves the form and its loaded list undisposed.
-        Me.Visible = False
+        ' Closing a dialog only hides it: the form and its loaded list stay undisposed.
+        Me.Close()
     End Sub
 
     Private Sub ButList1_X_Lannolix_Olay(ByRef Veri As DataTable) Handles ButList1.X_Lannolix_Olay
@@ -38,6 +38,6 @@ Public Class Ozellik
     End Sub
 
     Private Sub ButList1_X_Lannolix_Yesil_Sec(Tur As String) Handles ButList1.X_Lannolix_Yesil_Sec
-        Me.Visible = False
+        Me.Close()
     End Sub
 End Class

@@ -76,9 +76,9 @@ Public Class Rapor_Silinen
         SQLTB1.Columns.Add("a_tar1", GetType(DateTime))
         SQLTB1.Columns.Add("a_tar2", GetType(DateTime))
 
-        ' The header row takes the raw text box text, which the DateTime columns must convert,
-        ' while the query uses TarihUk().
-        SQLTB1.Rows.Add(KUL.FIRAD, KUL.ADI, TbTarih1.TextBox1.Text, TbTarih2.TextBox1.Text)
+        ' The header row takes the dates as TarihUk() (yyyy-MM-dd), which the DateTime columns
+        ' convert in any culture, as the query does.
+        SQLTB1.Rows.Add(KUL.FIRAD, KUL.ADI, TbTarih1.TarihUk(), TbTarih2.TarihUk())
 
         vt1 = TbTarih1.TarihUk()
         vt2 = TbTarih2.TarihUk()

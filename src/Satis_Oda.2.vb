@@ -149,7 +149,7 @@ Partial Public Class Satis_Oda
 
     End Sub
 
-    Private Sub PictureBox6_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox6_Click(sender As Object, e As EventArgs) Handles PictureBox6.Click
 
         ' Each branch exits at once so the second check cannot undo the toggle the first one just
         ' made.

@@ -224,7 +224,7 @@ Public Class SecmeliMenu
     Private Sub B_Cik_Click(sender As Object, e As EventArgs) Handles B_Cik.Click
         Tag = "0"
         DTSec.Rows.Clear()
-        Visible = False
+        Close()
     End Sub
     Private Sub B_Ekle_Click(sender As Object, e As EventArgs) Handles B_Ekle.Click
         Dim SORGUSTR As String
@@ -264,7 +264,7 @@ Public Class SecmeliMenu
         Next
         ' Tag is set to "1" only after every group has passed the check.
         Tag = "1"
-        Visible = False
+        Close()
     End Sub
 
     ''' <summary>
@@ -272,7 +272,7 @@ Public Class SecmeliMenu
     ''' </summary>
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
         Tag = "1"
-        Visible = False
+        Close()
     End Sub
 
     Private Sub TMiktar_xEYAZ_LostFocus(sender As Object, e As EventArgs) Handles TMiktar.xEYAZ_LostFocus
@@ -285,7 +285,7 @@ Public Class SecmeliMenu
     Private Sub SimpleButton2_Click(sender As Object, e As EventArgs) Handles SimpleButton2.Click
         Tag = "2"
         DTSec.Rows.Clear()
-        Visible = False
+        Close()
     End Sub
 
     ''' <summary>

@@ -1,42 +1,41 @@
+Imports eyaz.eyazdll4
+
 ''' <summary>
-''' Seçmeli Ürün Menü Panelleri (menu A01_16): choice menus (men_smenu, men_smenugrp,
-''' men_smenugstok) that SecmeliMenu offers at sale time. Only declared for now: the screen itself comes with a later issue.
+''' Seçmeli Ürün Menü Panelleri (menu A01_16): choice menus. A product listed in men_smenu is
+''' sold as a choice menu: SecmeliMenu (SecID = the product) shows its groups (men_smenugrp,
+''' a_mik dishes to choose per portion) and the dishes of each group (men_smenugstok).
 ''' </summary>
 Public Class Smenu
-    Inherits System.Windows.Forms.Form
+    Private ReadOnly BT As New BagliTanim
 
-    'Windows Form Tasarımcısı için gerekli
-    Private components As System.ComponentModel.IContainer
-
-    Public Sub New()
-        InitializeComponent()
+    Private Sub Smenu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim Urunler As String = "SELECT a_id, a_adi FROM " & KUL.tfrm & "stok ORDER BY a_adi"
+        BT.Yukle(DGV1, "men_smenu", "a_id", "a_id")
+        BT.Kolon(DGV1, "Menü Ürünü", "a_id", 250, Urunler)
+        BT.Yukle(DGV2, "men_smenugrp", "a_id, a_gadi", "a_gadi")
+        BT.Kolon(DGV2, "Grup Adı", "a_gadi", 180)
+        BT.Kolon(DGV2, "Seçilecek Adet", "a_mik", 90)
+        BT.Bagla(DGV1, DGV2, "a_id")
+        BT.Yukle(DGV3, "men_smenugstok", "a_id, a_gadi, a_sid", "a_sid")
+        BT.Kolon(DGV3, "Ürün", "a_sid", 260, Urunler)
+        BT.Kolon(DGV3, "Miktar", "a_mik", 70)
+        BT.Bagla(DGV2, DGV3, "a_id", "a_gadi")
+        Lisan_Yukle(B_PRJ, Me)
     End Sub
 
-    'Form, bileşen listesini temizler.
-    <System.Diagnostics.DebuggerNonUserCode()>
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-            End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        BT.Ekle()
     End Sub
 
-    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
-    <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponent()
-        Me.SuspendLayout()
-        '
-        'Smenu
-        '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 600)
-        Me.Name = "Smenu"
-        Me.Text = "Seçmeli Ürün Menü Panelleri"
-        Me.ResumeLayout(False)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        BT.Sil()
+    End Sub
 
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        BT.Kaydet()
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Close()
     End Sub
 End Class

@@ -106,6 +106,8 @@ Partial Class tahsilat
         '
         'DGV1
         '
+        Me.DGV1.AllowUserToAddRows = False
+        Me.DGV1.AllowUserToDeleteRows = False
         Me.DGV1.Location = New System.Drawing.Point(6, 20)
         Me.DGV1.Name = "DGV1"
         Me.DGV1.Size = New System.Drawing.Size(540, 200)
@@ -209,7 +211,7 @@ Partial Class tahsilat
         Me.Button4.Name = "Button4"
         Me.Button4.Size = New System.Drawing.Size(90, 30)
         Me.Button4.TabIndex = 10
-        Me.Button4.Text = "Button4"
+        Me.Button4.Text = "Kapat (Ödendi)"
         '
         'Label5
         '
@@ -232,7 +234,7 @@ Partial Class tahsilat
         Me.Button6.Name = "Button6"
         Me.Button6.Size = New System.Drawing.Size(90, 30)
         Me.Button6.TabIndex = 13
-        Me.Button6.Text = "Button6"
+        Me.Button6.Text = "Çıkış"
         '
         'Button5
         '
@@ -240,7 +242,7 @@ Partial Class tahsilat
         Me.Button5.Name = "Button5"
         Me.Button5.Size = New System.Drawing.Size(90, 30)
         Me.Button5.TabIndex = 14
-        Me.Button5.Text = "Button5"
+        Me.Button5.Text = "Açık Hesaba Kapat"
         '
         'Button8
         '
@@ -248,7 +250,7 @@ Partial Class tahsilat
         Me.Button8.Name = "Button8"
         Me.Button8.Size = New System.Drawing.Size(90, 30)
         Me.Button8.TabIndex = 15
-        Me.Button8.Text = "Button8"
+        Me.Button8.Text = "Hiçbiri"
         '
         'Button7
         '
@@ -256,7 +258,7 @@ Partial Class tahsilat
         Me.Button7.Name = "Button7"
         Me.Button7.Size = New System.Drawing.Size(90, 30)
         Me.Button7.TabIndex = 16
-        Me.Button7.Text = "Button7"
+        Me.Button7.Text = "Tümü"
         '
         'PictureBox2
         '
@@ -346,7 +348,7 @@ Partial Class tahsilat
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(90, 30)
         Me.Button3.TabIndex = 28
-        Me.Button3.Text = "Button3"
+        Me.Button3.Text = "İskonto Uygula"
         '
         'Label15
         '
@@ -384,7 +386,7 @@ Partial Class tahsilat
         Me.Button13.Name = "Button13"
         Me.Button13.Size = New System.Drawing.Size(90, 30)
         Me.Button13.TabIndex = 33
-        Me.Button13.Text = "Button13"
+        Me.Button13.Text = "Puan"
         '
         'CheckBox1
         '
@@ -392,7 +394,7 @@ Partial Class tahsilat
         Me.CheckBox1.Name = "CheckBox1"
         Me.CheckBox1.Size = New System.Drawing.Size(100, 20)
         Me.CheckBox1.TabIndex = 34
-        Me.CheckBox1.Text = "CheckBox1"
+        Me.CheckBox1.Text = "Adisyon Yazdır"
         '
         'GroupBox2
         '
@@ -415,6 +417,8 @@ Partial Class tahsilat
         '
         'DGV2
         '
+        Me.DGV2.AllowUserToAddRows = False
+        Me.DGV2.AllowUserToDeleteRows = False
         Me.DGV2.Location = New System.Drawing.Point(6, 20)
         Me.DGV2.Name = "DGV2"
         Me.DGV2.Size = New System.Drawing.Size(540, 170)
@@ -442,7 +446,7 @@ Partial Class tahsilat
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(90, 30)
         Me.Button2.TabIndex = 39
-        Me.Button2.Text = "Button2"
+        Me.Button2.Text = "Geri Al"
         '
         'Button9
         '
@@ -450,7 +454,7 @@ Partial Class tahsilat
         Me.Button9.Name = "Button9"
         Me.Button9.Size = New System.Drawing.Size(90, 30)
         Me.Button9.TabIndex = 40
-        Me.Button9.Text = "Button9"
+        Me.Button9.Text = "Hiçbiri"
         '
         'Button10
         '
@@ -458,7 +462,7 @@ Partial Class tahsilat
         Me.Button10.Name = "Button10"
         Me.Button10.Size = New System.Drawing.Size(90, 30)
         Me.Button10.TabIndex = 41
-        Me.Button10.Text = "Button10"
+        Me.Button10.Text = "Tümü"
         '
         'RadioButton1
         '
@@ -466,7 +470,7 @@ Partial Class tahsilat
         Me.RadioButton1.Name = "RadioButton1"
         Me.RadioButton1.Size = New System.Drawing.Size(100, 20)
         Me.RadioButton1.TabIndex = 42
-        Me.RadioButton1.Text = "RadioButton1"
+        Me.RadioButton1.Text = "% İskonto"
         '
         'RadioButton2
         '
@@ -474,7 +478,7 @@ Partial Class tahsilat
         Me.RadioButton2.Name = "RadioButton2"
         Me.RadioButton2.Size = New System.Drawing.Size(100, 20)
         Me.RadioButton2.TabIndex = 43
-        Me.RadioButton2.Text = "RadioButton2"
+        Me.RadioButton2.Text = "Tutar İskonto"
         '
         'TNsayi1
         '
@@ -580,7 +584,7 @@ Partial Class tahsilat
         Me.Button11.Name = "Button11"
         Me.Button11.Size = New System.Drawing.Size(90, 30)
         Me.Button11.TabIndex = 56
-        Me.Button11.Text = "Button11"
+        Me.Button11.Text = "Tamam"
         '
         'GroupBox5
         '
@@ -670,7 +674,7 @@ Partial Class tahsilat
         Me.Button12.Name = "Button12"
         Me.Button12.Size = New System.Drawing.Size(90, 30)
         Me.Button12.TabIndex = 66
-        Me.Button12.Text = ""
+        Me.Button12.Text = "Kapat"
         '
         'Panel1
         '

@@ -56,9 +56,9 @@ Partial Public Class Tahsilat2
         If TISK1.D_Deger <> 0 Then
             Dim ORN As Double
             ' Turns the discount amount into a percentage of the total for line discount rate 1 on
-            ' every line. For example, Label8 = 15 and Label1 = 150 give 10. When TISK1 is zero,
+            ' every line. For example, Label8 = 15 and LBL_Tutar = 150 give 10. When TISK1 is zero,
             ' Tut stays 0.
-            ORN = Val(V_SIL(Label8.Text)) / (Val(V_SIL(Label1.Text)) / 100) ' TOPLAM A GORE % Yİ BUL
+            ORN = Val(V_SIL(Label8.Text)) / (Val(V_SIL(LBL_Tutar.Text)) / 100) ' TOPLAM A GORE % Yİ BUL
             Tut = ORN
         End If
 
@@ -341,11 +341,11 @@ Partial Public Class Tahsilat2
         Dim TPUAN As Double = 0
 
         ' Points are awarded only for a chosen customer with PUAN on, and they are based on the
-        ' total in Label1.
+        ' total of the closed lines in LBL_Tutar.
         If cmk <> 1 Then
             If PUAN = True Then
                 TPUAN = Puan_Hesapla(Trhedef, Val(LBL_FATID.Text))
-                PUAN_KAYIT(1, 1, Trhedef, Val(LBL_FATID.Text), cmk, TTAR.TARIH, Val(V_SIL(Label1.Text)), TPUAN, PPUAN)
+                PUAN_KAYIT(1, 1, Trhedef, Val(LBL_FATID.Text), cmk, TTAR.TARIH, Val(V_SIL(LBL_Tutar.Text)), TPUAN, PPUAN)
             End If
         End If
         Dim adsid As Integer = 0

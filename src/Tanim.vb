@@ -1,41 +1,72 @@
+Imports eyaz.eyazdll4
+
 ''' <summary>
-''' Tanımlar (menu A04_09): the general settings row men_tanim. Only declared for now: the screen itself comes with a later issue.
+''' Tanımlar (menu A04_09): the one settings row of men_tanim (a_id = 1), one grid line per
+''' setting that the program reads: slip header and footer lines, invoice numbering and printing,
+''' hotel mode, shift use, fiscal register, kitchen distribution, customer defaults.
 ''' </summary>
 Public Class Tanim
-    Inherits System.Windows.Forms.Form
 
-    'Windows Form Tasarımcısı için gerekli
-    Private components As System.ComponentModel.IContainer
+    ''' <summary>Column|meaning of the settings shown, in grid order.</summary>
+    Public Shared ReadOnly Ayarlar() As String = {
+        "a_yazici|Yazıcı", "a_adsbas|Adisyon Başlığı", "a_adsson1|Adisyon Alt Satırı 1", "a_adsson2|Adisyon Alt Satırı 2",
+        "a_adsson3|Adisyon Alt Satırı 3", "a_adsson4|Adisyon Alt Satırı 4", "a_adsson5|Adisyon Alt Satırı 5",
+        "a_kisisay|Kişi Sayısı Sorulsun (1 = Evet)", "a_fatkullan|Fatura Seri Numarası Alınsın (1 = Evet)",
+        "a_fatyaz|Fatura Yazdırılsın (1 = Evet)", "a_otel|Otel Modu (1 = Evet)", "a_vardiya|Vardiya Kullanılsın (1 = Evet)",
+        "a_yazarkasa|Yazar Kasa (0 Yok, 1 KDV, 2 BARKOD, 3 SPEEDY, 4-5 INGENICO)",
+        "a_panfilt|Mutfak Dağıtma, Şube Ayrımı Yok (1 = Evet)", "a_chtur|Müşteri Hesap Türü", "a_chgrp|Müşteri Hesap Grubu"}
 
-    Public Sub New()
-        InitializeComponent()
+    Private Satir As New DataTable
+
+    Public Sub Listele()
+        Satir = SQL_TABLO("SELECT * FROM " & KUL.tfrm & "men_tanim WHERE a_id = 1", "T", False, False, False)
+        Dim DT As New DataTable
+        DT.Columns.Add("Alan") : DT.Columns.Add("Aciklama") : DT.Columns.Add("Deger")
+        For Each A In Ayarlar
+            Dim P() As String = A.Split("|"c)
+            DT.Rows.Add(P(0), P(1), NULA(Satir, 0, P(0)))
+        Next
+        DT.AcceptChanges()
+        Dim FNT As New Font("Arial", 10, FontStyle.Bold)
+        DGV1.DataSource = Nothing
+        DGV1.Columns.Clear()
+        With New IZGARA2
+            .Kolon_Ekle(DGV1, "T", 0, "Tanım", "Aciklama", 450, 0, "", "", 0, True, True, Color.WhiteSmoke, Color.Black, DataGridViewColumnSortMode.NotSortable, FNT)
+            .Kolon_Ekle(DGV1, "T", 1, "Değer", "Deger", 300, 100, "", "", 0, False, True, Color.White, Color.Black, DataGridViewColumnSortMode.NotSortable, FNT)
+        End With
+        DGV1.AllowUserToAddRows = False
+        DGV1.DataSource = DT
     End Sub
 
-    'Form, bileşen listesini temizler.
-    <System.Diagnostics.DebuggerNonUserCode()>
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
+    ''' <summary>Writes the changed settings into row 1, creating the row first when there is none.</summary>
+    Public Function Kaydet() As Boolean
+        DGV1.EndEdit()
+        Dim Tamam As Boolean = True
+        If Satir.Rows.Count = 0 Then Tamam = SQL_KOS("INSERT INTO " & KUL.tfrm & "men_tanim (a_id) VALUES (1)", New Dictionary(Of String, Object))
+        For Each R As DataRow In CType(DGV1.DataSource, DataTable).Rows
+            If R.RowState <> DataRowState.Modified Then Continue For
+            Dim Alan As String = R("Alan").ToString, Deger As Object = Trim(R("Deger").ToString)
+            If Deger = "" Then
+                Deger = DBNull.Value
+            ElseIf Satir.Columns(Alan).DataType IsNot GetType(String) Then
+                Deger = CInt(Val(Deger))
             End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
+            Tamam = SQL_KOS("UPDATE " & KUL.tfrm & "men_tanim SET " & Alan & " = @v WHERE a_id = 1", New Dictionary(Of String, Object) From {{"@v", Deger}}) And Tamam
+        Next
+        If Not Tamam Then MKUTU("Kayıt tamamlanamadı: " & X_SQL_HATASI.Hata_Metni, "T", "Uyarı")
+        Return Tamam
+    End Function
+
+    Private Sub Tanim_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Listele()
+        Lisan_Yukle(B_PRJ, Me)
     End Sub
 
-    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
-    <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponent()
-        Me.SuspendLayout()
-        '
-        'Tanim
-        '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 600)
-        Me.Name = "Tanim"
-        Me.Text = "Tanımlar"
-        Me.ResumeLayout(False)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        If Kaydet() Then Listele()
+    End Sub
 
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Close()
     End Sub
 End Class

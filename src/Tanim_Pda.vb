@@ -1,41 +1,34 @@
+Imports eyaz.eyazdll4
+
 ''' <summary>
-''' PDA Tanımları (menu A04_10): hand terminals (pda_tanim). Only declared for now: the screen itself comes with a later issue.
+''' PDA Tanımları (menu A04_10): the hand terminals (pda_tanim), keyed by their name, with their
+''' port, branch and folder.
 ''' </summary>
 Public Class Tanim_Pda
-    Inherits System.Windows.Forms.Form
 
-    'Windows Form Tasarımcısı için gerekli
-    Private components As System.ComponentModel.IContainer
-
-    Public Sub New()
-        InitializeComponent()
+    Public Sub Listele()
+        Liste_Yukle(DGV1, KUL.tfrm & "pda_tanim", "a_adi", {"a_adi|Adı", "a_port|Port", "a_sube|Şube", "a_yol|Yol"},
+            New Dictionary(Of String, String) From {{"a_sube", "SELECT a_id, a_adi FROM " & KUL.tfrm & "sube ORDER BY a_adi"}})
     End Sub
 
-    'Form, bileşen listesini temizler.
-    <System.Diagnostics.DebuggerNonUserCode()>
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-            End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
+    Private Sub Tanim_Pda_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Listele()
+        Lisan_Yukle(B_PRJ, Me)
     End Sub
 
-    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
-    <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponent()
-        Me.SuspendLayout()
-        '
-        'Tanim_Pda
-        '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 600)
-        Me.Name = "Tanim_Pda"
-        Me.Text = "PDA Tanımları"
-        Me.ResumeLayout(False)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Satir_Ekle(DGV1)
+    End Sub
 
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Satir_Sil(DGV1)
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        If Liste_Kaydet(DGV1, KUL.tfrm & "pda_tanim", "a_adi") Then Listele()
+    End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Close()
     End Sub
 End Class

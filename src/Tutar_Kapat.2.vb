@@ -10,7 +10,7 @@ Partial Public Class Tutar_Kapat
   ''' fiscal receipt. It then archives the order lines and frees this table and every table joined
   ''' to it.
   ''' </summary>
-  Private Sub Button1_Click(sender As Object, e As EventArgs)
+  Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
     Dim L_Iskonto_Tutar As Double
     ' Label25 is compared with LTOPLAM both ways, so the bill closes only when they are equal. For
     ' example, 150 against 120 stops here with "30 TL" still to collect.

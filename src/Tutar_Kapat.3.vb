@@ -241,7 +241,7 @@ Partial Public Class Tutar_Kapat
     ''' Fills the points field only when it is enabled and still 0, so an amount already typed there
     ''' is never overwritten.
     ''' </summary>
-    Private Sub SimpleButton3_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub SimpleButton3_Click(sender As System.Object, e As System.EventArgs) Handles SimpleButton3.Click
         If TPuan.Enabled Then
             If TPuan.D_Deger = 0 Then
                 Dim D As Double
@@ -263,49 +263,49 @@ Partial Public Class Tutar_Kapat
     ''' Selecting on both press and release keeps the whole amount selected after the click, so
     ''' typing replaces it.
     ''' </summary>
-    Private Sub TKASA1_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TKASA1_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TKASA1.xEYAZ_MouseDown
         TKASA1.TextBox1.SelectAll()
     End Sub
-    Private Sub TBANKA1_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TBANKA1_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TBANKA1.xEYAZ_MouseDown
         TBANKA1.TextBox1.SelectAll()
     End Sub
-    Private Sub TBANKA2_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TBANKA2_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TBANKA2.xEYAZ_MouseDown
         TBANKA2.TextBox1.SelectAll()
     End Sub
-    Private Sub TBANKA3_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TBANKA3_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TBANKA3.xEYAZ_MouseDown
         TBANKA3.TextBox1.SelectAll()
     End Sub
-    Private Sub TPuan_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TPuan_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TPuan.xEYAZ_MouseDown
         TPuan.TextBox1.SelectAll()
     End Sub
-    Private Sub TACIK1_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TACIK1_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TACIK1.xEYAZ_MouseDown
         TACIK1.TextBox1.SelectAll()
     End Sub
 
-    Private Sub TISK1_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TISK1_xEYAZ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TISK1.xEYAZ_MouseDown
         TISK1.TextBox1.SelectAll()
     End Sub
 
-    Private Sub TKASA1_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TKASA1_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TKASA1.xEYAZ_MouseUp
         TKASA1.TextBox1.SelectAll()
     End Sub
-    Private Sub TBANKA1_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TBANKA1_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TBANKA1.xEYAZ_MouseUp
         TBANKA1.TextBox1.SelectAll()
     End Sub
-    Private Sub TBANKA2_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TBANKA2_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TBANKA2.xEYAZ_MouseUp
         TBANKA2.TextBox1.SelectAll()
     End Sub
-    Private Sub TBANKA3_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TBANKA3_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TBANKA3.xEYAZ_MouseUp
         TBANKA3.TextBox1.SelectAll()
     End Sub
-    Private Sub TPuan_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TPuan_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TPuan.xEYAZ_MouseUp
         TPuan.TextBox1.SelectAll()
     End Sub
-    Private Sub TACIK1_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TACIK1_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TACIK1.xEYAZ_MouseUp
         TACIK1.TextBox1.SelectAll()
     End Sub
 
-    Private Sub TISK1_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TISK1_xEYAZ_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TISK1.xEYAZ_MouseUp
         TISK1.TextBox1.SelectAll()
     End Sub
 
@@ -313,26 +313,26 @@ Partial Public Class Tutar_Kapat
     ''' A change to any of the seven payment fields reruns HESAPLA, so the total updates on each
     ''' keystroke.
     ''' </summary>
-    Private Sub TKASA1_xEYAZ_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub TKASA1_xEYAZ_TextChanged(sender As Object, e As System.EventArgs) Handles TKASA1.xEYAZ_TextChanged
         HESAPLA()
     End Sub
-    Private Sub TBANKA1_xEYAZ_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub TBANKA1_xEYAZ_TextChanged(sender As Object, e As System.EventArgs) Handles TBANKA1.xEYAZ_TextChanged
         HESAPLA()
     End Sub
-    Private Sub TBANKA2_xEYAZ_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub TBANKA2_xEYAZ_TextChanged(sender As Object, e As System.EventArgs) Handles TBANKA2.xEYAZ_TextChanged
         HESAPLA()
     End Sub
-    Private Sub TBANKA3_xEYAZ_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub TBANKA3_xEYAZ_TextChanged(sender As Object, e As System.EventArgs) Handles TBANKA3.xEYAZ_TextChanged
         HESAPLA()
     End Sub
-    Private Sub TPuan_xEYAZ_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub TPuan_xEYAZ_TextChanged(sender As Object, e As System.EventArgs) Handles TPuan.xEYAZ_TextChanged
         HESAPLA()
     End Sub
-    Private Sub TACIK1_xEYAZ_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub TACIK1_xEYAZ_TextChanged(sender As Object, e As System.EventArgs) Handles TACIK1.xEYAZ_TextChanged
         HESAPLA()
     End Sub
 
-    Private Sub TISK1_xEYAZ_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub TISK1_xEYAZ_TextChanged(sender As Object, e As System.EventArgs) Handles TISK1.xEYAZ_TextChanged
         HESAPLA()
     End Sub
 End Class

@@ -184,7 +184,7 @@ Public Class YemekSepetiOzet
         '' restoran menüsünü yap 
         Dim resultty = From c In menuLeftJoin
                  From result In c.results.DefaultIfEmpty(New YemekSepetiStok() With {.StokId = 0, .StokKodu = String.Empty, .StokAdi = String.Empty, .YemekSepetiStokId = String.Empty, .StokTuru = String.Empty})
-                        Select c.m.Id, c.m.Name, c.m.Title, c.m.Price, c.m.Description, stkod = result.StokKodu, stadi = result.StokAdi, stid = result.StokId, sttur = result.StokTuru
+                        Select New With {c.m.Id, c.m.Name, c.m.Title, c.m.Price, c.m.Description, .stkod = result.StokKodu, .stadi = result.StokAdi, .stid = result.StokId, .sttur = result.StokTuru}
 
 
         ' Each menu item appears once for every matching men_ysstok row. Items with no match get
@@ -326,6 +326,9 @@ Public Class YemekSepetiOzet
             ' SQL_KOS returns False when the batch fails.
             If Not eyazdll4.SQL_KOS(stamam) Then eyazdll4.MKUTU("Yemek Sepeti stok eşlemesi kaydedilirken bir hata oluştu.", "T", "Hata")
 
+        Else
+            ' The other tabs send the restaurant state and service time chosen on the first tab.
+            If Not Genel.yemekSepetiRestorani.SendChanges() Then eyazdll4.MKUTU("Değişiklikler yemeksepetine gönderilemedi.", "T", "Hata")
         End If
 
 

@@ -257,7 +257,8 @@ Tekrar:
                             ' This warning does not stop the call below, which is still made with
                             ' XMUTFAK set to 0.
                             If XMUTFAK = 0 Then eyaz.eyazdll4.MKUTU(UID.Name & " hangi mutfakta üretileceği belirtilmemiştir." & vbCrLf & "ÜRÜN ADİSYONA EKLENMEYECEKTİR", "T", "Uyarı")
-                            Genel.AdsUrunEkle("*", A_Masa_ID, stokRow("a_stokid"), UID.Quantity, UID.Quantity, UID.Price, UID.Options, "Paket Adisyon", eyaz.eyazdll4.XL_Bekleyen, cari.Id, eyaz.eyazdll4.KUL.ID_SUBE, XMUTFAK, 0, 0, 0, 0, A_ADS_ID)
+                            ' The ordered quantity is the piece count; the portion is 1 (AdsUrunEkle multiplies the two).
+                            Genel.AdsUrunEkle("*", A_Masa_ID, stokRow("a_stokid"), UID.Quantity, 1, UID.Price, UID.Options, "Paket Adisyon", eyaz.eyazdll4.XL_Bekleyen, cari.Id, eyaz.eyazdll4.KUL.ID_SUBE, XMUTFAK, 0, 0, 0, 0, A_ADS_ID)
 
                         Else
 

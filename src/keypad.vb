@@ -1,8 +1,8 @@
 ''' <summary>
-''' Numeric keypad of the room-bill screen (Satis_Oda). Only declared for now: the screen itself comes with a later issue.
+''' Numeric keypad of the room-bill screen (Satis_Oda): the keys of ButKlv.
 ''' </summary>
 Public Class keypad
-    Inherits System.Windows.Forms.UserControl
+    Inherits ButKlv
 
     'Windows Form Tasarımcısı için gerekli
     Private components As System.ComponentModel.IContainer

@@ -20,7 +20,7 @@ Partial Public Class satis
     ''' applies the chosen action (SİL, MİKTAR, ÖZELLİK) to men_adisyon. Lines are matched by a_mid
     ''' plus a_sira, and deletions are also matched on the open bill number in L_ANOSU.
     ''' </summary>
-    Private Sub XGrid1_XGrid_RowCellClick(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs)
+    Private Sub XGrid1_XGrid_RowCellClick(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Handles XGrid1.XGrid_RowCellClick
 
         Dim TMPTBL As New DataTable
 

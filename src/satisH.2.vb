@@ -17,7 +17,7 @@ Partial Public Class satisH
     Dim GenelIskOran As Double
     Dim GenelIskTutar As Double
     Private SilinecekDosyaYolu As String
-    Private Sub T_BARKOD_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub T_BARKOD_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles T_BARKOD.KeyPress
 
         ' Only Enter starts a lookup; scanners send it after the code.
         If e.KeyChar = Chr(13) Then
@@ -375,10 +375,10 @@ Partial Public Class satisH
 
         End If
     End Sub
-    Private Sub T_BARKOD_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub T_BARKOD_MouseDown(sender As Object, e As MouseEventArgs) Handles T_BARKOD.MouseDown
         T_BARKOD.SelectAll()
     End Sub
-    Private Sub T_BARKOD_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub T_BARKOD_MouseUp(sender As Object, e As MouseEventArgs) Handles T_BARKOD.MouseUp
         T_BARKOD.SelectAll()
     End Sub
 
@@ -480,7 +480,7 @@ Partial Public Class satisH
 
     End Sub
 
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         PaketGetir()
         Dim WSQL As String = ""
         If Val(Label2.Tag) = 0 Then

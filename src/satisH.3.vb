@@ -4,10 +4,11 @@ Imports eyaz.eyazdll4.KUL
 Partial Public Class satisH
     Inherits System.Windows.Forms.Form
 
-    Private Sub SimpleButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SimpleButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimpleButton1.Click
         Dim SQL$ = ""
         Dim DT, DTM As DataTable
         Dim MID% = 0
+        Siparis_Gonder()
         SQL = "Select a_id, a_adi from " & tfrm & "cari where a_id = (select a_cari_id from " & tfrm & "sube where a_id =" & Val(ComboBox2.SelectedValue) & ")"
         DT = SQL_TABLO(SQL)
         Label2.Text = NULA(DT, 0, "a_adi")

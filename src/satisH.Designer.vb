@@ -41,6 +41,9 @@ Partial Class satisH
         Me.Tb_Adet = New System.Windows.Forms.TextBox()
         Me.Tb_Porsiyon = New System.Windows.Forms.TextBox()
         Me.Button1 = New System.Windows.Forms.Button()
+        Me.SimpleButton1 = New DevExpress.XtraEditors.SimpleButton()
+        Me.B_TutarKapat = New System.Windows.Forms.Button()
+        Me.B_UrunKapat = New System.Windows.Forms.Button()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
         Me.PanelPaket = New System.Windows.Forms.Panel()
@@ -59,7 +62,7 @@ Partial Class satisH
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(100, 20)
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = ""
+        Me.Label1.Text = "Masa"
         '
         'SMASA
         '
@@ -99,7 +102,7 @@ Partial Class satisH
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(100, 20)
         Me.Label5.TabIndex = 5
-        Me.Label5.Text = ""
+        Me.Label5.Text = "Toplam"
         '
         'Label6
         '
@@ -107,7 +110,8 @@ Partial Class satisH
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(100, 20)
         Me.Label6.TabIndex = 6
-        Me.Label6.Text = ""
+        Me.Label6.Text = "0"
+        Me.Label6.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Bold)
         '
         'Label10
         '
@@ -170,13 +174,38 @@ Partial Class satisH
         Me.Button1.TabIndex = 14
         Me.Button1.Text = "Ekle"
         '
+        'SimpleButton1
+        '
+        Me.SimpleButton1.Location = New System.Drawing.Point(653, 33)
+        Me.SimpleButton1.Name = "SimpleButton1"
+        Me.SimpleButton1.Size = New System.Drawing.Size(110, 30)
+        Me.SimpleButton1.TabIndex = 21
+        Me.SimpleButton1.Text = "Yeni Satış"
+        '
+        'B_TutarKapat
+        '
+        Me.B_TutarKapat.Location = New System.Drawing.Point(769, 33)
+        Me.B_TutarKapat.Name = "B_TutarKapat"
+        Me.B_TutarKapat.Size = New System.Drawing.Size(110, 30)
+        Me.B_TutarKapat.TabIndex = 22
+        Me.B_TutarKapat.Text = "Tutarı Kapat"
+        '
+        'B_UrunKapat
+        '
+        Me.B_UrunKapat.Location = New System.Drawing.Point(885, 33)
+        Me.B_UrunKapat.Name = "B_UrunKapat"
+        Me.B_UrunKapat.Size = New System.Drawing.Size(110, 30)
+        Me.B_UrunKapat.TabIndex = 23
+        Me.B_UrunKapat.Text = "Ürünleri Kapat"
+        '
         'TabControl1
         '
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage2)
+        Me.TabControl1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.TabControl1.Location = New System.Drawing.Point(6, 70)
         Me.TabControl1.Name = "TabControl1"
-        Me.TabControl1.Size = New System.Drawing.Size(680, 620)
+        Me.TabControl1.Size = New System.Drawing.Size(1000, 620)
         Me.TabControl1.TabIndex = 15
         '
         'TabPage1
@@ -219,6 +248,7 @@ Partial Class satisH
         Me.ButKlv1.Name = "ButKlv1"
         Me.ButKlv1.Size = New System.Drawing.Size(316, 316)
         Me.ButKlv1.TabIndex = 20
+        Me.ButKlv1.Visible = False
         '
         'satisH
         '
@@ -228,6 +258,9 @@ Partial Class satisH
         Me.Controls.Add(Me.ButKlv1)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.SimpleButton1)
+        Me.Controls.Add(Me.B_TutarKapat)
+        Me.Controls.Add(Me.B_UrunKapat)
         Me.Controls.Add(Me.Tb_Porsiyon)
         Me.Controls.Add(Me.Tb_Adet)
         Me.Controls.Add(Me.T_BARKOD)
@@ -254,4 +287,7 @@ Partial Class satisH
     End Sub
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents B_TutarKapat As System.Windows.Forms.Button
+    Friend WithEvents B_UrunKapat As System.Windows.Forms.Button
 End Class

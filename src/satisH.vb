@@ -20,7 +20,7 @@ Partial Public Class satisH
 
 #Region "GİRİŞ"
 
-    Private Sub XGrid1_XGrid_RowCellClick(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs)
+    Private Sub XGrid1_XGrid_RowCellClick(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Handles XGrid1.XGrid_RowCellClick
         Dim TBLC As New DataTable, SQL As String = "", I As Integer = 0
         Dim S_ID As Long = 0, S_ADI As String = ""
         Dim MIK As Double = 0, E_MIK As Double = 0, ADET As Double = 0, PORSYN As Double = 0, BRF As Double = 0
@@ -390,38 +390,38 @@ Partial Public Class satisH
     ''' TX records which of the two keypad fields last took focus. The keypad is shown on mouse
     ''' press and release and hidden when the field loses focus.
     ''' </summary>
-    Private Sub Tb_Adet_GotFocus(sender As Object, e As EventArgs)
+    Private Sub Tb_Adet_GotFocus(sender As Object, e As EventArgs) Handles Tb_Adet.GotFocus
         TX = Tb_Adet
     End Sub
 
-    Private Sub Tb_Adet_LostFocus(sender As Object, e As EventArgs)
+    Private Sub Tb_Adet_LostFocus(sender As Object, e As EventArgs) Handles Tb_Adet.LostFocus
         ButKlv1.Visible = False
     End Sub
 
-    Private Sub Tb_Adet_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Tb_Adet_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Tb_Adet.MouseDown
         Tb_Adet.SelectAll()
         ButKlv1.Visible = True
     End Sub
 
-    Private Sub Tb_Adet_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub Tb_Adet_MouseUp(sender As Object, e As MouseEventArgs) Handles Tb_Adet.MouseUp
         Tb_Adet.SelectAll()
         ButKlv1.Visible = True
     End Sub
 
-    Private Sub Tb_Porsiyon_GotFocus(sender As Object, e As EventArgs)
+    Private Sub Tb_Porsiyon_GotFocus(sender As Object, e As EventArgs) Handles Tb_Porsiyon.GotFocus
         TX = Tb_Porsiyon
     End Sub
 
-    Private Sub Tb_Porsiyon_LostFocus(sender As Object, e As EventArgs)
+    Private Sub Tb_Porsiyon_LostFocus(sender As Object, e As EventArgs) Handles Tb_Porsiyon.LostFocus
         ButKlv1.Visible = False
     End Sub
 
-    Private Sub Tb_Porsiyon_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Tb_Porsiyon_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Tb_Porsiyon.MouseDown
         Tb_Porsiyon.SelectAll()
         ButKlv1.Visible = True
     End Sub
 
-    Private Sub Tb_Porsiyon_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub Tb_Porsiyon_MouseUp(sender As Object, e As MouseEventArgs) Handles Tb_Porsiyon.MouseUp
         Tb_Porsiyon.SelectAll()
         ButKlv1.Visible = True
     End Sub

@@ -1,42 +1,32 @@
+Imports eyaz.eyazdll4
+
 ''' <summary>
-''' Ürün Detay Tanımları (menu A01_13): the note options of each product (men_urundetay),
-''' which Ozellik lists. Only declared for now: the screen itself comes with a later issue.
+''' Ürün Detay Tanımları (menu A01_13): the note options of each product (men_urundetay), which
+''' Ozellik lists when a bill line's note is chosen.
 ''' </summary>
 Public Class urundetay
-    Inherits System.Windows.Forms.Form
+    Private ReadOnly BT As New BagliTanim
 
-    'Windows Form Tasarımcısı için gerekli
-    Private components As System.ComponentModel.IContainer
-
-    Public Sub New()
-        InitializeComponent()
+    Private Sub urundetay_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        BT.Yukle(DGV1, "men_urundetay", "a_sid, a_not", "a_not")
+        BT.Kolon(DGV1, "Ürün", "a_sid", 300, "SELECT a_id, a_adi FROM " & KUL.tfrm & "stok ORDER BY a_adi")
+        BT.Kolon(DGV1, "Ürün Detayı", "a_not", 400)
+        Lisan_Yukle(B_PRJ, Me)
     End Sub
 
-    'Form, bileşen listesini temizler.
-    <System.Diagnostics.DebuggerNonUserCode()>
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-            End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        BT.Ekle()
     End Sub
 
-    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
-    <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponent()
-        Me.SuspendLayout()
-        '
-        'urundetay
-        '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 600)
-        Me.Name = "urundetay"
-        Me.Text = "Ürün Detay Tanımları"
-        Me.ResumeLayout(False)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        BT.Sil()
+    End Sub
 
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        BT.Kaydet()
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Close()
     End Sub
 End Class

@@ -24,13 +24,14 @@ Public Class BaslangicTestleri
 
     <Fact>
     Public Sub Basarisiz_cumle_hata_listesine_ulasir()
-        ' A second schema run: its CREATE TABLEs fail on the existing tables, and the SQL error
-        ' thread that Ana_Load started collects them into Genel.SQL_RC.
+        ' A second schema run: its CREATE/ALTER statements fail on the existing tables, and the SQL
+        ' error thread that Ana_Load started collects them into Genel.SQL_RC.
+        Dim once As Integer = ADISYON.Genel.SQL_RC.Count
         ADISYON.dbmodul.ADISYON_DBUPDATE()
         Dim bitis As Date = Now.AddSeconds(5)
-        Do While Now < bitis AndAlso Not ADISYON.Genel.SQL_RC.ToArray().Any(Function(h) h IsNot Nothing AndAlso h.Hata_SQL_Cumlesi.Contains("CREATE"))
+        Do While Now < bitis AndAlso ADISYON.Genel.SQL_RC.Count <= once
             Threading.Thread.Sleep(100)
         Loop
-        Assert.Contains(ADISYON.Genel.SQL_RC.ToArray(), Function(h) h IsNot Nothing AndAlso h.Hata_SQL_Cumlesi.Contains("CREATE"))
+        Assert.Contains("tbl_001_", ADISYON.Genel.SQL_RC(ADISYON.Genel.SQL_RC.Count - 1).Hata_SQL_Cumlesi)
     End Sub
 End Class

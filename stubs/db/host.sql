@@ -577,7 +577,6 @@ CREATE TABLE tbl_001_cari (
     a_stel             varchar(250),
     a_sulke            varchar(250),
     a_sweb             varchar(250),
-    a_tut              double precision,
     a_unvan1           varchar(250),
     a_unvan2           varchar(250),
     a_vd               varchar(250),
@@ -602,8 +601,8 @@ CREATE TABLE tbl_001_cariht (
 CREATE TABLE tbl_001_fisdizmas (
     a_aciklama         varchar(250),
     a_kid              integer,
-    a_ondeger          varchar(250),
-    a_sql              varchar(250),
+    a_ondeger          text,
+    a_sql              text,
     a_tur              integer,
     a_yazdosya         varchar(250)
 );
@@ -1056,6 +1055,8 @@ INSERT INTO tbl_001_sube_kul (a_subeid, a_userid) VALUES (1, 1);
 INSERT INTO tbl_001_kasa (a_id, a_kod, a_adi) VALUES (1, '1', 'Merkez Kasa');
 INSERT INTO tbl_001_banka (a_id, a_kod, a_adi) VALUES (1, '1', 'Banka');
 INSERT INTO tbl_001_ambar (a_id, a_kod, a_adi, a_subeid) VALUES (1, '1', 'Merkez Depo', 1);
+-- Payment types of the split payment (tahsilat ComboBox9).
+INSERT INTO tbl_001_odetur (a_id, a_adi) VALUES (1, 'NAKİT'), (2, 'KREDİ KARTI TEK'), (3, 'KREDİ KARTI TAKSİT'), (4, 'PUAN İLE ÖDEME');
 INSERT INTO tbl_001_01_maxid (a_id, a_tur, a_kod, a_adi, a_gc, a_sayac) VALUES
     (10, 'FAT', '10', 'Satış Faturası', 'C', 0),
     (23, 'CARI', '23', 'Cari Hesap Fişi', '', 0),
@@ -1066,7 +1067,10 @@ INSERT INTO tbl_001_01_maxid (a_id, a_tur, a_kod, a_adi, a_gc, a_sayac) VALUES
     (64, 'URET', '64', 'Üretim Fişi', 'G', 0),
     (65, 'BANKA', '65', 'Kredi Kartı Tahsilatı', 'G', 0),
     (66, 'BANKA', '66', 'Kredi Kartı Komisyonu', 'C', 0),
-    (70, 'DIST', '70', 'Depo İstek Fişi', '', 0);
+    (50, 'STOK', '50', 'Depo Transfer Fişi', 'C', 0),
+    (89, 'DIST', '89', 'Depo Transfer İstek Fişi', '', 0);
+-- Shipment state of a transfer request (depistmas.a_statu; a new request has 0).
+INSERT INTO tbl_sevk_statu (a_id, a_adi) VALUES (0, 'Bekliyor');
 
 -- Current-account movements (TERS_ISLEM).
 CREATE TABLE tbl_001_01_carihar (

@@ -555,6 +555,14 @@ Namespace eyaz
                 End If
                 SQL_KOS("UPDATE " & KUL.tper & "stkcdet SET a_kesin = " & kesin & kosul, False)
                 If onceki <> (kesin = 1) Then
+                    ' The approved invoice is also the stock movement (stkhmas / stkhdet, gc "C"),
+                    ' which printing, points and the reports read; the cancel removes it.
+                    SQL_KOS("DELETE FROM " & KUL.tper & "stkhdet" & kosul, False)
+                    SQL_KOS("DELETE FROM " & KUL.tper & "stkhmas" & kosul, False)
+                    If kesin = 1 Then
+                        SQL_KOS("INSERT INTO " & KUL.tper & "stkhmas (a_gc, " & HMAS & ") SELECT 'C', " & HMAS & " FROM " & KUL.tper & "stkcmas" & kosul, False)
+                        SQL_KOS("INSERT INTO " & KUL.tper & "stkhdet (a_gc, " & HDET & ") SELECT 'C', " & HDET & " FROM " & KUL.tper & "stkcdet" & kosul, False)
+                    End If
                     ' The program makes only sales invoices and receipts: the stock goes out.
                     Dim yon As String = If(kesin = 1, "C+", "C-")
                     Dim D As DataTable = Satir_Tablosu()
@@ -565,6 +573,9 @@ Namespace eyaz
                 End If
                 Return True
             End Function
+
+            Private Const HMAS As String = "a_tur, a_id, a_kod, a_bno, a_ack, a_tarih, a_cari_id, a_ambar_id, a_giskonto, a_isktop, a_kdvtop, a_tuttop, a_cuser, a_cdate, a_ctime, a_muser, a_mdate, a_mtime, a_bloke, a_kesin, a_fcari, a_fadres1, a_fadres2, a_fvno, a_fvda, a_ka, a_irsaliye, a_irsaliyetar, a_fattur, a_katur, a_kayer, a_taksay, a_dkatur, a_dkayer, a_dtaksay, a_harpuan, a_kdvtevora, a_kdvtevtut, a_otvtop, a_vadetarihi, a_sube_id, a_var_id"
+            Private Const HDET As String = "a_tur, a_id, a_sira, a_tarih, a_cari_id, a_stok_id, a_ambar_id, a_mik, a_brmfiy, a_kdv, a_kdvtut, a_isk, a_isk1, a_isk2, a_isktut, a_tutar, a_ack, a_bloke, a_kesin, a_otv, a_otvtut, a_fattur, a_fatid, a_perid, a_sbrm, a_sbrmcrp, a_sbrmmik, a_sbrmfiy, a_sube_id"
 
             Private Function Onayli_Mi() As Boolean
                 Return Val(VT_BILGI_Tur(F_Tur, F_Id)) = 1

@@ -1,0 +1,108 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class A_SOZLUK
+    Inherits System.Windows.Forms.Form
+
+    'Form, bileşen listesini temizler.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows Form Tasarımcısı için gerekli
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Button1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents Button2 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents Button3 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents Button4 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents DGV1 As System.Windows.Forms.DataGridView
+
+    'NOT: Aşağıdaki yordam Windows Form Tasarımcısı için gereklidir.
+    'Windows Form Tasarımcısı kullanılarak değiştirilebilir.
+    'Kod düzenleyicisini kullanarak değiştirmeyin.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.Button1 = New DevExpress.XtraEditors.SimpleButton()
+        Me.Button2 = New DevExpress.XtraEditors.SimpleButton()
+        Me.Button3 = New DevExpress.XtraEditors.SimpleButton()
+        Me.Button4 = New DevExpress.XtraEditors.SimpleButton()
+        Me.DGV1 = New System.Windows.Forms.DataGridView()
+        Me.Panel1.SuspendLayout()
+        CType(Me.DGV1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.Button1)
+        Me.Panel1.Controls.Add(Me.Button2)
+        Me.Panel1.Controls.Add(Me.Button3)
+        Me.Panel1.Controls.Add(Me.Button4)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(1000, 48)
+        Me.Panel1.TabIndex = 0
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(8, 6)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(110, 36)
+        Me.Button1.TabIndex = 0
+        Me.Button1.Text = "Satır &Ekle"
+        '
+        'Button2
+        '
+        Me.Button2.Location = New System.Drawing.Point(124, 6)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(110, 36)
+        Me.Button2.TabIndex = 1
+        Me.Button2.Text = "Satır &Sil"
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(240, 6)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(110, 36)
+        Me.Button3.TabIndex = 2
+        Me.Button3.Text = "&Kaydet"
+        '
+        'Button4
+        '
+        Me.Button4.Location = New System.Drawing.Point(356, 6)
+        Me.Button4.Name = "Button4"
+        Me.Button4.Size = New System.Drawing.Size(110, 36)
+        Me.Button4.TabIndex = 3
+        Me.Button4.Text = "Kapa&t"
+        '
+        'DGV1
+        '
+        Me.DGV1.BackgroundColor = System.Drawing.Color.LightSteelBlue
+        Me.DGV1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DGV1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DGV1.Name = "DGV1"
+        Me.DGV1.TabIndex = 1
+        '
+        'A_SOZLUK
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1000, 600)
+        Me.Controls.Add(Me.DGV1)
+        Me.Controls.Add(Me.Panel1)
+        Me.Name = "A_SOZLUK"
+        Me.Text = "Lisan Dosyasını Düzenle"
+        Me.Panel1.ResumeLayout(False)
+        CType(Me.DGV1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

@@ -1,0 +1,166 @@
+Imports Xunit
+Imports eyaz.eyazdll4
+
+''' <summary>The main window ANA: exit, about, version check, menu rights, maintenance, language, keyboard.</summary>
+Public Class AnaPencereTestleri
+    Private ReadOnly A As ADISYON.ANA = ADISYON.Genel.F_Ana
+
+    Public Sub New()
+        Ortam.Baslat()
+    End Sub
+
+    Private Shared Function Deger(sql As String) As Double
+        Return NULD(Ortam.Tablo(sql), 0, "n")
+    End Function
+
+    <Fact>
+    Public Sub Cikis_sorar_hayir_denince_pencere_kapanmaz()
+        OTOMATIK_CEVAP = XL_Hayir
+        Try
+            A.A05_02.PerformClick()
+            A.B_Kapat.PerformClick()
+            A.Close()
+            Assert.Equal("Programdan Çıkmak İstiyor musunuz ?", SON_MESAJ)
+            Assert.NotEqual("ÇIK", A.Tag)
+            Assert.True(A.Visible)
+        Finally
+            OTOMATIK_CEVAP = XL_Evet
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Hakkinda_surumu_gosterir_lisans_yokken_bos()
+        Using F As New ADISYON.A_HAK
+            F.Show()
+            Assert.Contains("(DB " & ADISYON.Genel.DB_VER & ")", F.Label1.Text)
+            Assert.Contains("Firma : " & vbCrLf, F.Label1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerKon_eski_semayi_gunceller()
+        SQL_KOS("UPDATE tbl_dbver SET a_nosu = 24 WHERE a_modul = 'ADISYON'")
+        Call New ADISYON.A_VerKon().Form_Init()
+        Assert.Equal(CDbl(ADISYON.Genel.DB_VER), Deger("SELECT a_nosu AS n FROM tbl_dbver WHERE a_modul = 'ADISYON'"))
+    End Sub
+
+    <Fact>
+    Public Sub Yetki_satirlari_olan_kullanici_yalniz_izinli_menuleri_gorur()
+        SQL_KOS("INSERT INTO tbl_001_men_yetki_resto (a_userid, a_name, a_menukod, a_yetki) VALUES (77, 'A01', 'A01', 'E'), (77, 'A01_06', 'A01_06', 'E'), (77, 'A02', 'A02', 'H')")
+        ' as at load: no maximised window's buttons in the menu bar
+        For Each C As Form In A.MdiChildren
+            C.WindowState = FormWindowState.Normal
+        Next
+        Try
+            A.yetki_sifirla()
+            A.yetki_getir(77)
+            Assert.True(A.A01.Available And A.A01_06.Available)
+            Assert.False(A.A01_04.Available Or A.A02.Available Or A.A05.Available)
+        Finally
+            SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid = 77")
+            A.yetki_sifirla()
+            A.yetki_getir(1)
+        End Try
+        Assert.True(A.A02.Available And A.A05_02.Available)
+    End Sub
+
+    <Fact>
+    Public Sub A_YETKI_kaydi_Menu_Yetkisi_Varmi_sonucunu_degistirir()
+        SQL_KOS("INSERT INTO tbl_user (a_id, a_kod, a_adi) VALUES (77, '77', 'Garson 77')")
+        Try
+            A.A04_12.PerformClick()
+            Dim F As ADISYON.A_YETKI = A.MdiChildren.OfType(Of ADISYON.A_YETKI).Last
+            F.K_Combo.SelectedItem = F.K_Combo.Items.Cast(Of String).First(Function(s) Val(Mid(s, 111)) = 77)
+            F.Button1.PerformClick()
+            F.Button4.PerformClick()
+            F.Button3.PerformClick()
+            Assert.True(A.Menu_Yetkisi_Varmi(77, "A02_04"))
+            F.Button5.PerformClick()
+            F.Button3.PerformClick()
+            Assert.False(A.Menu_Yetkisi_Varmi(77, "A02_04"))
+            F.Close()
+        Finally
+            SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid = 77")
+            SQL_KOS("DELETE FROM tbl_user WHERE a_id = 77")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Kullanici_yetkileri_kaydedilir()
+        A.A01_18.PerformClick()
+        Dim F As ADISYON.Yetki = A.MdiChildren.OfType(Of ADISYON.Yetki).Last
+        F.DGV1.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("a_id").Value = 1).Cells("a_caller").Value = "Hayır"
+        F.B_Sec.PerformClick()
+        F.Close()
+        Assert.Equal("Hayır", NULA(Ortam.Tablo("SELECT a_caller FROM tbl_001_men_yetki_user WHERE a_userid = 1"), 0, "a_caller"))
+    End Sub
+
+    <Fact>
+    Public Sub Tablo_olustur_eksik_tabloyu_yaratir()
+        SQL_KOS("DROP TABLE tbl_001_men_mail")
+        A.A04_01.PerformClick()
+        Assert.Equal(1.0, Deger("SELECT COUNT(*) AS n FROM information_schema.tables WHERE table_name = 'tbl_001_men_mail'"))
+    End Sub
+
+    <Fact>
+    Public Sub Stok_ve_fatura_bakimi()
+        SQL_KOS("INSERT INTO tbl_001_men_adisyon (a_mid, a_sira, a_sid) VALUES (9901, 1, 999999)")
+        SQL_KOS("INSERT INTO tbl_001_01_stkhmas (a_gc, a_tur, a_id) VALUES ('C', 10, 9901)")
+        SQL_KOS("INSERT INTO tbl_001_01_stkhdet (a_gc, a_tur, a_id, a_sira, a_mik, a_brmfiy, a_kdv) VALUES ('C', 10, 9901, 1, 2, 118, 18)")
+        A.A04_07.PerformClick()
+        A.A04_08.PerformClick()
+        Assert.Equal(0.0, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_adisyon WHERE a_mid = 9901"))
+        Assert.Equal(36.0, Deger("SELECT a_kdvtut AS n FROM tbl_001_01_stkhdet WHERE a_id = 9901"))
+        Assert.Equal(36.0, Deger("SELECT a_kdvtop AS n FROM tbl_001_01_stkhmas WHERE a_id = 9901"))
+    End Sub
+
+    <Fact>
+    Public Sub Menuler_sozluk_dosyasiyla_cevrilir_dosya_yoksa_kalir()
+        Dim Dosya As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Lisan.txt")
+        Dim Eski As String = If(IO.File.Exists(Dosya), IO.File.ReadAllText(Dosya), Nothing)
+        IO.File.WriteAllText(Dosya, "Çıkış=Exit" & vbLf)
+        Try
+            Lisan_FYukle("Lisan")
+            Using Y As New ADISYON.ANA
+                Y.Menu_Lisan(Y.MenuStrip1.Items)
+                Assert.Equal("Exit", Y.A05_02.Text)
+                Assert.Equal("Tanımlar", Y.A01.Text)
+            End Using
+            IO.File.Delete(Dosya)
+            Lisan_FYukle("Lisan")
+            Assert.Equal("Çıkış", Sozlukde_Bul("Çıkış", L_LISAN))
+        Finally
+            If Eski IsNot Nothing Then IO.File.WriteAllText(Dosya, Eski)
+            Lisan_FYukle("Lisan")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Klavye_gizlenir_gosterilir_ve_odaktaki_kutuya_yazar()
+        A.A04_05.PerformClick()
+        Assert.True(A.Btn_Klavye1.Visible)
+        A.A04_04.PerformClick()
+        Assert.False(A.Btn_Klavye1.Visible)
+        Using F As New ADISYON.musteri
+            F.Show()
+            F.TextBox1.Focus()
+            For Each K As String In {"A", "5", "Sil", "Ş"}
+                Dim B As Control = F.Btn_Klavye1.Controls.Cast(Of Control).First(Function(c) c.Text = K)
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(B, {EventArgs.Empty})
+            Next
+            Assert.Equal("AŞ", F.TextBox1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Menuler_pencerelerini_acar()
+        A.A04_15.PerformClick()
+        A.A04_17.PerformClick()
+        A.MasaSatışOrtalamasıToolStripMenuItem.PerformClick()
+        Dim Acilan = {A.MdiChildren.OfType(Of ADISYON.SQL_HATA).Last, A.MdiChildren.OfType(Of ADISYON.BELGE_KILIT).Last, A.MdiChildren.OfType(Of ADISYON.Rapor_Tah_Sat).Last}
+        Assert.Equal(3, CType(Acilan(2), ADISYON.Rapor_Tah_Sat).ComboBox1.SelectedIndex)
+        For Each F As Form In Acilan
+            F.Close()
+        Next
+    End Sub
+End Class

@@ -1,0 +1,221 @@
+Imports System.Reflection
+Imports Xunit
+Imports eyaz.eyazdll4
+Imports ADISYON
+
+''' <summary>
+''' Each report through its own handler, on bills and sales made here: branch 7101 with tables 7101
+''' (empty) and 7102 (full, an open line of 30); on 15.06.2021 bill 7101 at table 7101 (lines 60 with
+''' discount 10 and 40, fiscal, paid 90 in cash) and delivery bill 7102 at table 7102 (50, paid 50).
+''' </summary>
+Public Class RaporTestleri
+    Implements IDisposable
+    Private Const Gun As String = "15.06.2021"
+    Private Shared Hazir As Boolean
+
+    Public Sub New()
+        Ortam.Baslat()
+        If Hazir Then Return
+        Hazir = True
+        Dim d As New Dictionary(Of String, Object) From {{"d", #6/15/2021#}, {"s", #6/15/2021 12:00:00 PM#}, {"c", #1/1/1900 12:00:00 PM#}}
+        For Each s In {"INSERT INTO tbl_001_sube (a_id, a_kod, a_adi) VALUES (7101, 'S901', 'Rapor Şube')",
+            "INSERT INTO tbl_001_men_masayer (a_id, a_kod, a_adi, a_sube) VALUES (7101, 'Y901', 'Rapor Salon', 7101)",
+            "INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_yerid, a_durum, a_sube, a_kisisay) VALUES (7101, 'M901', 'Rapor Masa 1', 7101, 'BOŞ', 7101, 0), (7102, 'M902', 'Rapor Masa 2', 7101, 'DOLU', 7101, 3)",
+            "INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_grup1, a_grup2, a_grup3, a_grup4, a_grup5, a_grup6) VALUES (7101, 'RPT1', 'Rapor Çorba', 'G', 'G', 'G', 'G', 'G', 'G'), (7102, 'RPT2', 'Rapor Tatlı', 'G', 'G', 'G', 'G', 'G', 'G')",
+            "INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) VALUES (7101, 'C901', 'Rapor Müşteri')",
+            "INSERT INTO tbl_001_kasa (a_id, a_kod, a_adi) VALUES (7101, 'K901', 'Rapor Kasa')",
+            "INSERT INTO tbl_001_men_adisyonmas (a_id, a_tarih, a_saat, a_mid, a_subeid) VALUES (7101, @d, @s, 7101, 7101), (7102, @d, @s, 7102, 7101)",
+            "INSERT INTO tbl_001_men_adisyon (a_mid, a_sira, a_sid, a_mik, a_tut, a_subeid, a_master_id) VALUES (7102, 1, 7102, 1, 30, 7101, 7103)",
+            "INSERT INTO tbl_001_01_stkhmas (a_gc, a_tur, a_id, a_tarih, a_ctime, a_cari_id, a_sube_id, a_tuttop, a_isktop) VALUES ('C', 10, 7101, @d, @c, 7101, 7101, 100, 10), ('C', 10, 7102, @d, @c, 7101, 7101, 50, 0)",
+            "INSERT INTO tbl_001_01_stkhdet (a_gc, a_tur, a_id, a_stok_id, a_mik, a_tutar) VALUES ('C', 10, 7101, 7101, 2, 60), ('C', 10, 7101, 7102, 1, 40), ('C', 10, 7102, 7101, 1, 50)",
+            "INSERT INTO tbl_001_men_adskapat (a_adid, a_adsira, a_mid, a_sid, a_mik, a_tut, a_isktutar, a_tarih, a_ktarih, a_ksaat, a_subeid, a_yer, a_fatid, a_fattur, a_master_id, a_adsnosu, a_mali, a_satdurum, a_userid, a_cid) VALUES" &
+            " (7101, 1, 7101, 7101, 2, 60, 10, @d, @d, @s, 7101, 'Masa Adisyon', 7101, 10, 7101, 7101, 1, 0, 1, 7101), (7101, 2, 7101, 7102, 1, 40, 0, @d, @d, @s, 7101, 'Masa Adisyon', 7101, 10, 7101, 7101, 1, 0, 1, 7101)," &
+            " (7102, 1, 7102, 7101, 1, 50, 0, @d, @d, @s, 7101, 'Paket Adisyon', 7102, 10, 7102, 7102, 0, 0, 1, 7101)",
+            "INSERT INTO tbl_001_01_faturakapat (a_ftur, a_fid, a_etur, a_refid, a_eid, a_evrak, a_tutar, a_tarih, a_sira) VALUES (10, 7101, 29, 7101, 1, 'E1', 90, @d, 1), (10, 7102, 29, 7101, 2, 'E2', 50, @d, 1)",
+            "INSERT INTO tbl_001_men_silinen (a_id, a_sirax, a_sid, a_mik, a_tut, a_tarih, a_saat, a_userid, a_subeid, a_adsyaz) VALUES (7101, 1, 7102, 1, 40, @d, @s, 1, 7101, 1)",
+            "INSERT INTO tbl_001_men_telefon (a_hat, a_telefon, a_tarih, a_saat, a_tarsa, a_durum) VALUES ('1', '5559010901', @d, @c, @s, 'Cevap'), ('1', '5559010901', @d, @c, @s, 'Cevap')"}
+            Assert.True(SQL_KOS(s, d), s)
+        Next
+    End Sub
+
+    ''' <summary>Runs a report job and returns the viewer it opened; none of its statements may fail.</summary>
+    Private Shared Function Rapor(is_ As Action) As FR_Goster
+        Dim hata = X_SQL_HATASI.Hata_Id
+        is_()
+        Assert.True(hata = X_SQL_HATASI.Hata_Id, X_SQL_HATASI.Hata_Metni & " : " & X_SQL_HATASI.Hata_SQL_Cumlesi)
+        Return Application.OpenForms.OfType(Of FR_Goster)().Last()
+    End Function
+
+    Private Shared Sub Menu(ad As String)
+        GetType(ANA).GetMethod(ad, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Genel.F_Ana, {Nothing, EventArgs.Empty})
+    End Sub
+
+    Private ReadOnly Acilan As New List(Of Form)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Acilan.Concat(Application.OpenForms.OfType(Of FR_Goster)()).ToList() : f.Dispose() : Next
+    End Sub
+
+    Private Function Ac(Of T As {Form, New})() As T
+        Dim f As New T With {.MdiParent = Genel.F_Ana}
+        Acilan.Add(f)
+        f.Show()
+        Return f
+    End Function
+
+    ''' <summary>The button's click handler, also while a dialog left open elsewhere disables the main window.</summary>
+    Private Shared Sub Tikla(b As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Top(t As DataTable, kolon As String, Optional filtre As String = "") As Double
+        Return CDbl(t.Compute("SUM(" & kolon & ")", filtre))
+    End Function
+
+    <Fact>
+    Public Sub Sube_listesi_bos_ve_dolu_masalari_sayar()
+        Dim r = Rapor(Sub() Menu("KasaDurumuToolStripMenuItem_Click")).R_VERI.Select("a_id = 7101")(0)
+        Assert.Equal({1, 1}, {CInt(r!Bos), CInt(r!Dolu)})
+    End Sub
+
+    <Fact>
+    Public Sub Mekan_listesi_masalari_duruma_gore_sayar()
+        Dim t = Rapor(Sub() Menu("A03_04_Click")).R_VERI
+        Assert.Equal(2.0, Top(t, "Adet", "a_id = 7101"))
+        Assert.Equal(2, t.Select("a_id = 7101").Length)
+    End Sub
+
+    <Fact>
+    Public Sub Masa_listesi_acik_adisyon_tutarini_verir()
+        Dim t = Rapor(Sub() Menu("A03_05_Click")).R_VERI
+        Assert.Equal(30.0, Top(t, "a_tutar", "Masa_Adi = 'Rapor Masa 2'"))
+        Assert.Equal(3L, CLng(t.Select("Masa_Adi = 'Rapor Masa 2'")(0)!a_kisisay))
+    End Sub
+
+    <Fact>
+    Public Sub Masa_tutar_grafigi_net_tutari_toplar()
+        Dim f = Rapor(Sub() Menu("A03_08_01_Click"))
+        Assert.Equal(90.0, Top(f.R_VERI, "TOP_TUT", "a_adi = 'Rapor Masa 1'"))
+        Assert.Equal(50.0, Top(f.R_VERI1, "TOP_TUT", "a_adi = 'Rapor Masa 2'"))
+    End Sub
+
+    <Fact>
+    Public Sub Masa_kullanim_grafigi_adisyonlari_sayar()
+        Dim t = Rapor(Sub() Menu("A03_08_02_Click")).R_VERI
+        Assert.Equal(2.0, Top(t, "Adet", "Subesi = 'Rapor Şube'"))
+    End Sub
+
+    <Fact>
+    Public Sub Gunluk_satislar_yaziciya_siraya_girer()
+        Dim d As New Dictionary(Of String, Object) From {{"d", Date.Today}}
+        Assert.True(SQL_KOS("INSERT INTO tbl_001_01_stkhmas (a_gc, a_tur, a_id, a_tarih) VALUES ('C', 10, 7103, @d)", d))
+        Assert.True(SQL_KOS("INSERT INTO tbl_001_01_stkhdet (a_gc, a_tur, a_id, a_stok_id, a_mik, a_tutar) VALUES ('C', 10, 7103, 7102, 3, 45)", d))
+        Assert.True(SQL_KOS("INSERT INTO tbl_001_men_adskapat (a_adid, a_adsira, a_ktarih, a_fatid) VALUES (7103, 1, @d, 7103)", d))
+        Menu("A03_02_01_Click")
+        Dim veri = NULA(SQL_TABLO("SELECT a_veri FROM tbl_001_men_pserver WHERE a_tur = 'RAPOR' AND a_komut = 'YAZ.BAT'"), 0, "a_veri")
+        Assert.Matches("Rapor Tatl. +3 +45", veri)
+    End Sub
+
+    <Fact>
+    Public Sub Restorant_satislari_iki_tarih_arasi()
+        Dim f = Ac(Of Rapor_restorant2)()
+        f.TbTarih1.TextBox1.Text = Gun : f.TbTarih2.TextBox1.Text = Gun
+        Dim r = Rapor(Sub() Tikla(f.Button1))
+        Assert.Equal({150.0, 10.0}, {Top(r.R_VERI, "tut_top"), Top(r.R_VERI, "isk_top")})
+        Assert.Equal(50.0, Top(r.R_VERI1, "tut_top", "a_yer = 'Paket Adisyon'"))
+    End Sub
+
+    <Fact>
+    Public Sub Restorant_gun_sonu_ve_grup_adisyon_sayilari()
+        Dim f = Ac(Of Rapor_restorant)()
+        f.TbTarih1.TextBox1.Text = Gun : f.Tbtextbox2.TextBox1.Text = Gun
+        Dim r = Rapor(Sub() Tikla(f.Button1))
+        Assert.Equal({150.0, 10.0}, {Top(r.R_VERI, "tut_top"), Top(r.R_VERI, "isk_top")})
+        Assert.Equal(140.0, Top(r.R_VERI4, "a_tutar"))
+        Assert.Equal({1, 1}, r.R_VERI9.Select("", "a_yer").Select(Function(x) CInt(x!adssay)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Isletme_gun_sonu_satislar_ve_en_cok_satan()
+        Dim f = Ac(Of Rapor_isletme)()
+        f.TbTarih1.TextBox1.Text = Gun : f.TbTarih2.TextBox1.Text = Gun
+        Dim r = Rapor(Sub() Tikla(f.Button1))
+        Assert.Equal({150.0, 2.0}, {Top(r.R_VERI, "TOP_SAT", "a_tur = 10"), Top(r.R_VERI, "ADET", "a_tur = 10")})
+        Assert.Equal("RPT1", r.R_VERI6.Rows(0)!a_kod)
+        Assert.Equal(110.0, CDbl(r.R_VERI6.Rows(0)!top_tutar))
+    End Sub
+
+    Private Function TahSat(secim As Integer) As FR_Goster
+        Dim f = Ac(Of Rapor_Tah_Sat)()
+        f.TbTarih1.TextBox1.Text = Gun : f.TbTarih2.TextBox1.Text = Gun
+        f.ComboBox1.SelectedIndex = secim
+        Return Rapor(Sub() Tikla(f.Button1))
+    End Function
+
+    <Fact>
+    Public Sub Satis_tahsilat_gun_bazli_kasa_toplami()
+        Assert.Equal(140.0, Top(TahSat(1).R_VERI, "Tut_Top", "a_refkod = 'K901'"))
+        Assert.Equal(140.0, Top(TahSat(0).R_VERI, "a_tutar", "sube_adi = 'Rapor Şube'"))
+    End Sub
+
+    <Fact>
+    Public Sub Masa_satis_ortalamasi_masa_basina_net()
+        Dim t = TahSat(3).R_VERI
+        Assert.Equal({90.0, 50.0}, {Top(t, "a_tutar", "a_adi = 'Rapor Masa 1'"), Top(t, "a_tutar", "a_adi = 'Rapor Masa 2'")})
+    End Sub
+
+    <Fact>
+    Public Sub Gun_sonu_ozeti_is_tablolarindan()
+        TahSat(1)
+        Dim f = Ac(Of gunsonu)()
+        f.TbTarih1.TextBox1.Text = Gun
+        Dim r = Rapor(Sub() Tikla(f.Button1))
+        Assert.Equal(2.0, Top(r.R_VERI, "Adet"))
+        Assert.Equal(90.0, Top(r.R_VERI1, "Tut_Top", "a_islemyer = 'Masa Adisyon'"))
+    End Sub
+
+    <Fact>
+    Public Sub Sevkiyat_paket_adisyonlari()
+        Dim f = Ac(Of R_Sevkiyat)()
+        f.TbTarih1.TextBox1.Text = Gun : f.TbTarih2.TextBox1.Text = Gun
+        Dim r = Rapor(Sub() Tikla(f.Button1)).R_VERI.Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"7102", "Rapor Müşteri", "50"}, {r!a_adsnosu.ToString(), r!a_adi.ToString(), r!a_tutar.ToString()})
+    End Sub
+
+    <Fact>
+    Public Sub Silinen_urunler()
+        Dim f = Ac(Of Rapor_Silinen)()
+        f.TbTarih1.TextBox1.Text = Gun : f.TbTarih2.TextBox1.Text = Gun
+        Dim r = Rapor(Sub() Tikla(f.Button1)).R_VERI.Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"Rapor Tatlı", "40", "YAZDIRILDI"}, {r!STOK.ToString(), r!a_tut.ToString(), r!a_durum.ToString()})
+    End Sub
+
+    <Fact>
+    Public Sub Mali_adisyon_listesi()
+        Dim f = Ac(Of Rapor_AdisyonMali)()
+        f.TbTarih1.TextBox1.Text = Gun : f.Tbtextbox2.TextBox1.Text = Gun
+        Dim r = Rapor(Sub() Tikla(f.Button1)).R_VERI.Rows.Cast(Of DataRow).Single()
+        Assert.Equal({90.0, 10.0, 100.0}, {CDbl(r!a_nettop), CDbl(r!a_isktop), CDbl(r!a_tuttop)})
+    End Sub
+
+    <Fact>
+    Public Sub Telefon_aramalari()
+        Dim f = Ac(Of Rapor_Telefon)()
+        f.TbTarih1.TextBox1.Text = Gun : f.Tbtextbox2.TextBox1.Text = Gun
+        Tikla(f.B_BUL)
+        Assert.Equal(2, CType(f.XGrid1.DataSource, DataTable).Rows.Count)
+        Assert.Equal(2L, CLng(CType(f.XGrid2.DataSource, DataTable).Rows(0)!a_toplam))
+    End Sub
+
+    <Fact>
+    Public Sub Yazdir_onizlemesiz_dosyaya_yazar()
+        Dim t As New DataTable
+        t.Columns.Add("a_kod") : t.Rows.Add("YAZ-7101")
+        Dim f As New FR_Goster With {.R_TUR = "DATA", .R_DOSYA = "res_sevkiyat.frx", .R_VERI = t, .R_YAZDIR = True}
+        f.Show()
+        Application.DoEvents()
+        Assert.False(f.Visible)
+        Dim yazi = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rapor_yazici.txt"))
+        Assert.Matches("Sevkiyat Raporu .*\s+a_kod\s+YAZ-7101\s*$", yazi)
+    End Sub
+End Class
