@@ -12,7 +12,9 @@ Public Class Ortam
     Private Shared Basladi As Boolean
 
     Public Shared Sub Baslat()
-        If Basladi Then Return
+        ' Under Mono a modal form that a test's path hides instead of closing leaves the main window
+        ' disabled; each test class starts with it usable again.
+        If Basladi Then ADISYON.Genel.F_Ana.Enabled = True : Return
         Basladi = True
         OTOMATIK_CEVAP = XL_Evet
         ADISYON.My.MyApplication.Ayarlari_Oku()

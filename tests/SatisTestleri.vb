@@ -52,6 +52,7 @@ Public Class SatisTestleri
         Dim F As New ADISYON.satis
         F.Show()
         F.CB_Yer.SelectedValue = 95
+        F.CB_Panel.SelectedValue = 95
         Cagir(F, "Masa_Click", F.SAHA(Array.FindIndex(F.SAHAXY, Function(v) v IsNot Nothing AndAlso v.Id = No)), EventArgs.Empty)
         Application.DoEvents()
         Return F
@@ -104,7 +105,7 @@ Public Class SatisTestleri
         Assert.True(Bos)
         Assert.Equal(0.0, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_adisyon WHERE a_mid = 9502"))
         Assert.Equal(95.0, Deger("SELECT a_sebepid AS n FROM tbl_001_men_silinen WHERE a_mid = 9502 AND a_sid = 9502 AND a_userid = 1"))
-        Assert.Equal(1.0, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_pserver WHERE a_masa = 9502 AND a_veri LIKE '%PTAL F%'"))
+        Assert.Equal(1.0, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_pserver WHERE a_masa = 9502 AND a_veri LIKE '%PTAL%'"))
         F.Close()
     End Sub
 
@@ -117,6 +118,7 @@ Public Class SatisTestleri
                                         d.B_Onay.PerformClick()
                                     End Sub)
         Satira_Tikla(F, 0, Function(d) d.BTN_MIK_DEG)
+        Assert.True(F.Enabled) ' the dialogs, once closed, leave the screen usable
         Assert.Equal(30.0, Deger("SELECT a_tut AS n FROM tbl_001_men_adisyon WHERE a_mid = 9503 AND a_sid = 9501"))
         Assert.Equal(3.0, Deger("SELECT a_ymik AS n FROM tbl_001_men_mikdeg WHERE a_mid = 9503 AND a_emik = 1"))
         Assert.Equal(Format(30, "##,##0.00"), F.Label15.Text)

@@ -15,8 +15,6 @@ Public Class TanimTestleri2
     End Sub
 
     Private Shared Function Ac(Of T As Form)(Oge As ToolStripMenuItem) As T
-        ' a dialog of another test, hidden instead of closed, can leave the main window disabled under Mono
-        ADISYON.Genel.F_Ana.Enabled = True
         Oge.PerformClick()
         Application.DoEvents()
         Return ADISYON.Genel.F_Ana.MdiChildren.OfType(Of T).Last
