@@ -160,8 +160,8 @@ Public Class Tanim_PSERVER2
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Dim aTcpClient As System.Net.Sockets.TcpClient
         ' Port 9100 is the usual raw print port. The text is sent as it is, with no print driver
-        ' in between.
-        aTcpClient = New System.Net.Sockets.TcpClient("192.168.2.73", 9100)
+        ' in between. The printer's address is the setting PSERVER_Yazici_Adresi.
+        aTcpClient = New System.Net.Sockets.TcpClient(My.Settings.PSERVER_Yazici_Adresi, 9100)
         Dim networkStream As System.Net.Sockets.NetworkStream = aTcpClient.GetStream()
         Dim AsnMesaj As String = ""
         Dim bSend() As Byte

@@ -49,6 +49,15 @@ Namespace My
                 Return CType(Me("ADISYON_com_yemeksepeti_messaging_Integration"),String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("192.168.2.73")>  _
+        Public ReadOnly Property PSERVER_Yazici_Adresi() As String
+            Get
+                Return CType(Me("PSERVER_Yazici_Adresi"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
