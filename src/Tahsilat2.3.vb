@@ -481,9 +481,9 @@ Partial Public Class Tahsilat2
             End If
             FaturaYaz_Goster()
         Else
-            ' When the whole order is closed, the form hides unless invoice printing is set.
+            ' When the whole order is closed, the form closes unless invoice printing is set.
             If acikfis = 0 Then
-                Me.Visible = False
+                Me.Close()
             Else
                 FaturaYaz_Goster()
             End If

@@ -225,8 +225,8 @@ Partial Public Class Tahsilat2
             ButMasaPan1.Focus()
 
         ElseIf SON = "ONAYLA_TUM" Then
-            ' The form is hidden rather than closed, so it can be shown again later.
-            Me.Visible = False
+            ' Closing ends the dialog; under Mono a hidden one would leave the other windows disabled.
+            Me.Close()
         End If
     End Sub
 

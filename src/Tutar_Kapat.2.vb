@@ -439,7 +439,7 @@ Partial Public Class Tutar_Kapat
         GroupBox1.SendToBack()
       End If
       SON = "ONAYLA_TUM"
-      MyBase.Dispose()
+      Close()
     End If
   End Sub
 End Class

@@ -288,6 +288,16 @@ Partial Public Class satis
         Masa_Ac(Val(SMASA.Tag))
     End Sub
 
+    ''' <summary>The split payment (tahsilat) of the bill.</summary>
+    Private Sub B_Parcali_Click(sender As Object, e As EventArgs) Handles B_Parcali.Click
+        If Val(L_ANOSU.Text) = 0 Then Exit Sub
+        Siparis_Gonder()
+        Dim F As tahsilat = Genel.Parcali_Tahsilat(Val(SMASA.Tag), Val(L_ANOSU.Text), Val(Label2.Tag))
+        F.ShowDialog()
+        F.Dispose()
+        Masa_Ac(Val(SMASA.Tag))
+    End Sub
+
     ''' <summary>Masa_Sec lists the tables not merged yet; the chosen one takes the bill.</summary>
     Private Sub B_Tasi_Click(sender As Object, e As EventArgs) Handles B_Tasi.Click
         If Val(L_ANOSU.Text) = 0 Then Exit Sub

@@ -33,6 +33,7 @@ Partial Class satis
         Me.B_Yazdir = New System.Windows.Forms.Button()
         Me.B_TutarKapat = New System.Windows.Forms.Button()
         Me.B_UrunKapat = New System.Windows.Forms.Button()
+        Me.B_Parcali = New System.Windows.Forms.Button()
         Me.PanelUst.SuspendLayout()
         Me.PanelHarita.SuspendLayout()
         Me.PanelAdisyon.SuspendLayout()
@@ -201,8 +202,16 @@ Partial Class satis
         Me.B_UrunKapat.Size = New System.Drawing.Size(150, 48)
         Me.B_UrunKapat.Text = "Ürünleri Kapat"
         '
+        'B_Parcali
+        '
+        Me.B_Parcali.Location = New System.Drawing.Point(786, 6)
+        Me.B_Parcali.Name = "B_Parcali"
+        Me.B_Parcali.Size = New System.Drawing.Size(150, 48)
+        Me.B_Parcali.Text = "Parçalı Öde"
+        '
         'PanelButon
         '
+        Me.PanelButon.Controls.Add(Me.B_Parcali)
         Me.PanelButon.Controls.Add(Me.B_UrunKapat)
         Me.PanelButon.Controls.Add(Me.B_TutarKapat)
         Me.PanelButon.Controls.Add(Me.B_Yazdir)
@@ -275,4 +284,5 @@ Partial Class satis
     Friend WithEvents B_Yazdir As System.Windows.Forms.Button
     Friend WithEvents B_TutarKapat As System.Windows.Forms.Button
     Friend WithEvents B_UrunKapat As System.Windows.Forms.Button
+    Friend WithEvents B_Parcali As System.Windows.Forms.Button
 End Class
