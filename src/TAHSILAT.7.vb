@@ -89,7 +89,7 @@ Partial Public Class tahsilat
             SONUC = True
         End If
         If DGV1.Rows.Count <= 0 Then
-            Me.Close()
+            Me.Visible = False
         End If
     End Sub
     ''' <summary>
@@ -249,7 +249,7 @@ Partial Public Class tahsilat
             SONUC = True
         End If
         If DGV1.Rows.Count <= 0 Then
-            Me.Close()
+            Me.Visible = False
         End If
     End Sub
     Private Sub Button12_Click(sender As System.Object, e As System.EventArgs) Handles Button12.Click

@@ -293,9 +293,9 @@ Partial Public Class satis
         If Val(L_ANOSU.Text) = 0 Then Exit Sub
         Siparis_Gonder()
         Dim F As tahsilat = Genel.Parcali_Tahsilat(Val(SMASA.Tag), Val(L_ANOSU.Text), Val(Label2.Tag))
-        F.ShowDialog()
-        F.Dispose()
-        Masa_Ac(Val(SMASA.Tag))
+        ' tahsilat never closes: it hides itself once the bill is paid, then the table shows again.
+        AddHandler F.VisibleChanged, Sub() If Not F.Visible Then Masa_Ac(Val(SMASA.Tag))
+        F.Show(Me)
     End Sub
 
     ''' <summary>Masa_Sec lists the tables not merged yet; the chosen one takes the bill.</summary>
