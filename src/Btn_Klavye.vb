@@ -59,27 +59,30 @@ Public Class Btn_Klavye
         Diz()
     End Sub
 
-    ''' <summary>The focused control of the keyboard's window, down through nested containers.</summary>
-    Private Function Odak() As Control
-        Dim F As Form = FindForm()
-        If F Is Nothing Then Return Nothing
+    ''' <summary>
+    ''' Types Tus (a character, or vbBack to delete the one before the cursor) into the focused box
+    ''' of Klavye's window, found down through nested containers; also used by the keypad ButKlv.
+    ''' </summary>
+    Friend Shared Sub Yaz(Klavye As Control, Tus As String)
+        Dim F As Form = Klavye.FindForm()
+        If F Is Nothing Then Exit Sub
         If F.ActiveMdiChild IsNot Nothing Then F = F.ActiveMdiChild
         Dim C As Control = F
         Do While TypeOf C Is ContainerControl AndAlso CType(C, ContainerControl).ActiveControl IsNot Nothing
             C = CType(C, ContainerControl).ActiveControl
         Loop
-        Return C
-    End Function
-
-    Private Sub Tus_Click(sender As Object, e As EventArgs)
-        Dim T As TextBoxBase = TryCast(Odak(), TextBoxBase)
+        Dim T As TextBoxBase = TryCast(C, TextBoxBase)
         If T Is Nothing OrElse T.ReadOnly Then Exit Sub
-        If sender.Tag = vbBack Then
+        If Tus = vbBack Then
             If T.SelectionLength = 0 And T.SelectionStart > 0 Then T.Select(T.SelectionStart - 1, 1)
             T.SelectedText = ""
         Else
-            T.SelectedText = sender.Tag
+            T.SelectedText = Tus
         End If
+    End Sub
+
+    Private Sub Tus_Click(sender As Object, e As EventArgs)
+        Yaz(Me, sender.Tag)
     End Sub
 
     'UserControl parçacığı bileşen listesini temizler.

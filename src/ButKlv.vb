@@ -38,20 +38,7 @@ Public Class ButKlv
     End Sub
 
     Private Sub Tus_Click(sender As Object, e As EventArgs)
-        Dim F As Form = FindForm()
-        If F Is Nothing Then Exit Sub
-        Dim C As Control = F
-        Do While TypeOf C Is ContainerControl AndAlso CType(C, ContainerControl).ActiveControl IsNot Nothing
-            C = CType(C, ContainerControl).ActiveControl
-        Loop
-        Dim T As TextBoxBase = TryCast(C, TextBoxBase)
-        If T Is Nothing OrElse T.ReadOnly Then Exit Sub
-        If sender.Tag = vbBack Then
-            If T.SelectionLength = 0 And T.SelectionStart > 0 Then T.Select(T.SelectionStart - 1, 1)
-            T.SelectedText = ""
-        Else
-            T.SelectedText = sender.Tag
-        End If
+        Btn_Klavye.Yaz(Me, sender.Tag)
     End Sub
 
     'Windows Form Tasarımcısı için gerekli
