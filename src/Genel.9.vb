@@ -174,4 +174,21 @@ Partial Module Genel
         M.Show(B, 0, B.Height)
     End Sub
 
+    ''' <summary>
+    ''' The lines of bill AdisyonNo on table MasaId into the sale screen's grid; returns the bill's
+    ''' total (lines less their discounts).
+    ''' </summary>
+    Public Function Adisyon_Satirlari(ByVal MasaId As Long, ByVal AdisyonNo As Long, ByVal XGrid1 As eyaz.XGrid) As Double
+        Dim SQL As String = "SELECT A.a_yildiz, A.a_mid, A.a_sira, A.a_sid, S.a_adi, A.a_adet, A.a_porsiyon, A.a_mik, A.a_brf, A.a_tut, A.a_isktutar, A.a_not, A.a_menuid"
+        SQL &= " FROM " & KUL.tfrm & "men_adisyon AS A LEFT JOIN " & KUL.tfrm & "stok AS S ON S.a_id = A.a_sid"
+        SQL &= " WHERE A.a_mid = @m AND A.a_master_id = @a ORDER BY A.a_sira"
+        Dim T As DataTable = SQL_TABLO(SQL, New Dictionary(Of String, Object) From {{"@m", CInt(MasaId)}, {"@a", CInt(AdisyonNo)}})
+        XGrid1.DataSource = T
+        Dim TOP As Double = 0
+        For I As Integer = 0 To T.Rows.Count - 1
+            TOP += NULD(T, I, "a_tut") - NULD(T, I, "a_isktutar")
+        Next
+        Return TOP
+    End Function
+
 End Module

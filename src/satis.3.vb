@@ -115,16 +115,7 @@ Partial Public Class satis
     ''' their discounts) into Label15.
     ''' </summary>
     Public Sub Masa_Adisyon(ByVal MasaId As Long, ByVal AdisyonNo As Long)
-        Dim SQL As String = "SELECT A.a_yildiz, A.a_mid, A.a_sira, A.a_sid, S.a_adi, A.a_adet, A.a_porsiyon, A.a_mik, A.a_brf, A.a_tut, A.a_isktutar, A.a_not, A.a_menuid"
-        SQL &= " FROM " & KUL.tfrm & "men_adisyon AS A LEFT JOIN " & KUL.tfrm & "stok AS S ON S.a_id = A.a_sid"
-        SQL &= " WHERE A.a_mid = @m AND A.a_master_id = @a ORDER BY A.a_sira"
-        Dim T As DataTable = SQL_TABLO(SQL, New Dictionary(Of String, Object) From {{"@m", CInt(MasaId)}, {"@a", CInt(AdisyonNo)}})
-        XGrid1.DataSource = T
-        Dim TOP As Double = 0
-        For I As Integer = 0 To T.Rows.Count - 1
-            TOP += NULD(T, I, "a_tut") - NULD(T, I, "a_isktutar")
-        Next
-        Label15.Text = Format(TOP, "##,##0.00")
+        Label15.Text = Format(Genel.Adisyon_Satirlari(MasaId, AdisyonNo, XGrid1), "##,##0.00")
     End Sub
 
     Private Sub CB_Panel_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CB_Panel.SelectedIndexChanged

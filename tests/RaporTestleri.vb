@@ -40,9 +40,12 @@ Public Class RaporTestleri
 
     ''' <summary>Runs a report job and returns the viewer it opened; none of its statements may fail.</summary>
     Private Shared Function Rapor(is_ As Action) As FR_Goster
-        Dim hata = X_SQL_HATASI.Hata_Id
+        ' new SQL errors: those the error thread moved into SQL_RC meanwhile and the one still waiting
+        Dim n = Genel.SQL_RC.Count, once = X_SQL_HATASI.Hata_SQL_Hata_SYNC
         is_()
-        Assert.True(hata = X_SQL_HATASI.Hata_Id, X_SQL_HATASI.Hata_Metni & " : " & X_SQL_HATASI.Hata_SQL_Cumlesi)
+        Dim yeni = Genel.SQL_RC.ToArray().Skip(n).Where(Function(h) h.Hata_SQL_Hata_SYNC <> once).Select(Function(h) h.Hata_Metni).ToList()
+        If X_SQL_HATASI.Hata_SQL_Hata_SYNC <> "" AndAlso X_SQL_HATASI.Hata_SQL_Hata_SYNC <> once Then yeni.Add(X_SQL_HATASI.Hata_Metni)
+        Assert.Empty(yeni)
         Return Application.OpenForms.OfType(Of FR_Goster)().Last()
     End Function
 
