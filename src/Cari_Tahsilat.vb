@@ -96,7 +96,7 @@ Public Class Cari_Tahsilat
     End Sub
 
     ' The cash voucher (29 collection, 30 payment) of the account in LCari; its id, 0 when not written.
-    Private Function Kasa_Fisi(ByVal Tur As Long) As Integer
+    Protected Function Kasa_Fisi(ByVal Tur As Long) As Integer
         If Val(LCari.Tag) = 0 Or TTutar.D_Deger = 0 Or Val(KASA1.Tag) = 0 Then
             MKUTU("Lütfen Cari Hesap, Tutar ve Kasa Seçimi Yapınız.", "T", "Uyarı")
             Return 0
@@ -121,7 +121,7 @@ Public Class Cari_Tahsilat
     ''' "Kaydet": a cash collection voucher (29) from the customer, its account entry, and the
     ''' collection row in men_caritahsil.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Protected Overridable Sub Kaydet()
         Dim Id As Integer = Kasa_Fisi(29)
         If Id = 0 Then Exit Sub
         Dim TRS As New TERS_ISLEM
@@ -138,5 +138,9 @@ Public Class Cari_Tahsilat
         SQL_KOS("INSERT INTO " & KUL.tfrm & "men_caritahsil (a_tur, a_id, a_cid, a_tarih, a_tutar) VALUES (29, @i, @c, @t, @m)", New Dictionary(Of String, Object) From {{"i", Id}, {"c", CLng(Val(LCari.Tag))}, {"t", Today}, {"m", TTutar.D_Deger}})
         TTutar.TextBox1.Text = ""
         TAck.Text = ""
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Kaydet()
     End Sub
 End Class
