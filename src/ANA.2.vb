@@ -19,14 +19,9 @@ Partial Public Class ANA
                 Me.Tag = "ÇIK"
                 ' A failure while disposing the caller window must not stop the exit.
                 Try : TEL_YAKALA.Dispose() : Catch ex As Exception : End Try
-                Try
-                    ' Application.Exit raises FormClosing again, which now passes because of the
-                    ' tag. End then stops the process at once, including the SQL_Hatalarini_Yakala
-                    ' thread.
-                    Application.Exit()
-                    End
-                Catch ex As Exception
-                End Try
+                ' As the "Programı Kapat" button: End stops the process at once, including the
+                ' SQL_Hatalarini_Yakala thread.
+                End
         End Select
     End Sub
     Private Sub MasaTanımlarıToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles A01_06.Click
@@ -53,11 +48,8 @@ Partial Public Class ANA
     ''' the two exit handlers (menu A05_02 and button B_Kapat) set that tag.
     ''' </summary>
     Private Sub ANA_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Me.Tag = "ÇIK" Then
-            Application.Exit()
-        Else
-            e.Cancel = True
-        End If
+        ' The program is already ending when the tag is set: closing again must not exit again.
+        If Me.Tag <> "ÇIK" Then e.Cancel = True
     End Sub
 
     Private Sub ANA_HandleDestroyed(sender As Object, e As EventArgs) Handles Me.HandleDestroyed

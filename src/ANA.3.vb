@@ -384,7 +384,8 @@ Partial Public Class ANA
 
     End Sub
     ''' <summary>
-    ''' This returns True only when the first row found for this user and a_name has a_yetki "E".
+    ''' This returns True when the first row found for this user and a_name has a_yetki "E", or when
+    ''' the user has no rights rows at all.
     ''' </summary>
     Public Function Menu_Yetkisi_Varmi(U_ID As Int64, M_KOD As String) As Boolean
         Dim YT As New DataTable
@@ -395,6 +396,8 @@ Partial Public Class ANA
         SQL += " WHERE a_userid = " & U_ID & " AND a_name = N'" & Replace(M_KOD, "'", "''") & "'"
         SQL += " ORDER BY a_menukod"
         YT = SQL_TABLO(B_SQL, SQL, "T", False, False, False)
+        ' As for the menus (YETKILI_MI): a user with no rights rows at all may use everything.
+        If YT.Rows.Count = 0 AndAlso SQL_TABLO("SELECT a_name FROM " & KUL.tfrm & "men_yetki_resto WHERE a_userid = @id", New Dictionary(Of String, Object) From {{"@id", U_ID}}).Rows.Count = 0 Then Return True
         If NULA(YT, 0, "a_yetki") = "E" Then Return True Else Return False
     End Function
 

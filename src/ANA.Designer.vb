@@ -229,12 +229,14 @@ Partial Class ANA
         '
         Me.AdisyonListesiToolStripMenuItem.Name = "AdisyonListesiToolStripMenuItem"
         Me.AdisyonListesiToolStripMenuItem.Size = New System.Drawing.Size(266, 38)
+        Me.AdisyonListesiToolStripMenuItem.Tag = "A03_14"
         Me.AdisyonListesiToolStripMenuItem.Text = "Mali Adisyon Listesi"
         '
         'TelefonAramaKayıtlarıToolStripMenuItem
         '
         Me.TelefonAramaKayıtlarıToolStripMenuItem.Name = "TelefonAramaKayıtlarıToolStripMenuItem"
         Me.TelefonAramaKayıtlarıToolStripMenuItem.Size = New System.Drawing.Size(266, 38)
+        Me.TelefonAramaKayıtlarıToolStripMenuItem.Tag = "A03_15"
         Me.TelefonAramaKayıtlarıToolStripMenuItem.Text = "Telefon Arama Kayıtları"
         '
         'A04
@@ -667,7 +669,7 @@ Partial Class ANA
         Me.A02_05.Name = "A02_05"
         Me.A02_05.Size = New System.Drawing.Size(269, 44)
         Me.A02_05.Tag = "A02_05"
-        Me.A02_05.Text = "Hızlı Adisyon "
+        Me.A02_05.Text = "Hızlı Adisyon"
         '
         'A02_13
         '

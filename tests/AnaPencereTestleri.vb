@@ -163,4 +163,77 @@ Public Class AnaPencereTestleri
             F.Close()
         Next
     End Sub
+
+    <Fact>
+    Public Sub Kisayol_dugmeleri_menuleriyle_gorunur_ve_acar_H_satiri_acmaz()
+        Dim Dugmeler = {A.B_Paket, A.B_Hizli, A.B_Masa, A.B_Yerles, A.B_Siptakip}
+        For Each B In Dugmeler : B.Visible = False : Next
+        A.yetki_sifirla()
+        A.yetki_getir(1) ' user 1 has no rights rows: everything allowed
+        For Each B In Dugmeler
+            Assert.True(B.Visible, B.Name)
+            Dim Once As Form() = Application.OpenForms.Cast(Of Form).ToArray
+            B.PerformClick()
+            Dim Yeni As Form() = Application.OpenForms.Cast(Of Form).Except(Once).ToArray
+            Assert.True(Yeni.Length > 0, B.Name)
+            For Each F In Yeni : F.Dispose() : Next
+        Next
+        SQL_KOS("INSERT INTO tbl_001_men_yetki_resto (a_userid, a_name, a_menukod, a_yetki) VALUES (1, 'A02_04', 'A02_04', 'H')")
+        Try
+            Dim Sayi As Integer = Application.OpenForms.Count
+            A.B_Paket.PerformClick()
+            Assert.Equal(Sayi, Application.OpenForms.Count)
+        Finally
+            SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid = 1")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Telefon_ve_mali_adisyon_raporlari_yetkiyle_verilir_ve_gorunur()
+        SQL_KOS("INSERT INTO tbl_user (a_id, a_kod, a_adi) VALUES (78, '78', 'Garson 78')")
+        Try
+            A.A04_12.PerformClick()
+            Dim F As ADISYON.A_YETKI = A.MdiChildren.OfType(Of ADISYON.A_YETKI).Last
+            F.K_Combo.SelectedItem = F.K_Combo.Items.Cast(Of String).First(Function(s) Val(Mid(s, 111)) = 78)
+            F.Button1.PerformClick()
+            F.Button4.PerformClick()
+            F.Button3.PerformClick()
+            F.Close()
+            A.yetki_sifirla()
+            A.yetki_getir(78)
+            Assert.True(A.AdisyonListesiToolStripMenuItem.Available And A.TelefonAramaKayıtlarıToolStripMenuItem.Available)
+            A.AdisyonListesiToolStripMenuItem.PerformClick()
+            A.TelefonAramaKayıtlarıToolStripMenuItem.PerformClick()
+            Dim Acilan As Form() = {Application.OpenForms.OfType(Of ADISYON.Rapor_AdisyonMali).Last, Application.OpenForms.OfType(Of ADISYON.Rapor_Telefon).Last}
+            For Each R In Acilan : R.Close() : Next
+        Finally
+            SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid = 78")
+            SQL_KOS("DELETE FROM tbl_user WHERE a_id = 78")
+            A.yetki_sifirla()
+            A.yetki_getir(1)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' End stops the whole process, so a second run of this test runner does the exit (with a
+    ''' definition window open) and this test watches how that process ends.
+    ''' </summary>
+    <Fact>
+    Public Sub Menu_cikisi_tanim_penceresi_acikken_programi_bitirir()
+        If Environment.GetEnvironmentVariable("ADISYON_CIKIS") = "1" Then
+            A.A01_06.PerformClick()
+            A.A05_02.PerformClick()
+            Environment.Exit(3) ' not ended by the menu
+        End If
+        Dim Bilgi As New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" -method ADISYON.Tests.AnaPencereTestleri.Menu_cikisi_tanim_penceresi_acikken_programi_bitirir",
+                                                              Environment.GetCommandLineArgs()(0), IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "tests.dll"))) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Bilgi.EnvironmentVariables("ADISYON_CIKIS") = "1"
+        Using P As Process = Process.Start(Bilgi)
+            Dim Hata = P.StandardError.ReadToEndAsync()
+            Dim Cikti As String = P.StandardOutput.ReadToEnd() & Hata.Result
+            Assert.True(P.WaitForExit(120000))
+            Assert.DoesNotContain("Stack overflow", Cikti)
+            Assert.Equal(0, P.ExitCode)
+        End Using
+    End Sub
 End Class
