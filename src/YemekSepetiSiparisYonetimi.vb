@@ -177,8 +177,8 @@ Public Class YemekSepetiSiparisYonetimi
                 ' The trailing comma is removed, so 'A1','B''2', becomes 'A1','B''2'.
                 XIDSTL = IIf(XIDSTL(XIDSTL.Length - 1) = ",", XIDSTL.Substring(0, XIDSTL.Length - 1), XIDSTL)
 
-                ' UidC is the number of product ids in the list. Splitting 'A1','B''2' gives 2.
-                UidC = XIDSTL.Split(",").Length
+                ' UidC is the number of distinct product ids in the list: 'A1','B''2','A1' gives 2.
+                UidC = XIDSTL.Split(",").Distinct().Count()
 
                 Dim XSQL As String = String.Empty
                 XSQL = " SELECT a_stokid,a_stoktur,a_ysstokid FROM " & eyaz.eyazdll4.KUL.tfrm & "men_ysstok WHERE a_ysstokid IN ( " & XIDSTL & " ) "
@@ -248,38 +248,40 @@ Tekrar:
                     eyaz.eyazdll4.SQL_KOS(XSQLT, False)
 
                     For Each stokRow As DataRow In tbl.Rows
-                        ' An a_stoktur of 0 is a single product. Any other value is a menu, whose
-                        ' parts come from men_menudet.
-                        If stokRow("a_stoktur") = 0 Then
-                            Dim UID As YemekSepetiUrun = siparis.Products.Where(Function(x) x.id = stokRow("a_ysstokid")).FirstOrDefault
-                            XMUTFAK = Genel.MUTFAK_BUL(stokRow("a_stokid"), eyaz.eyazdll4.KUL.ID_SUBE, A_Masa_ID)
+                        ' A product ordered on several lines (other options) goes on the bill once per line.
+                        For Each UID As YemekSepetiUrun In siparis.Products.Where(Function(x) x.id = stokRow("a_ysstokid"))
+                            ' An a_stoktur of 0 is a single product. Any other value is a menu, whose
+                            ' parts come from men_menudet.
+                            If stokRow("a_stoktur") = 0 Then
+                                XMUTFAK = Genel.MUTFAK_BUL(stokRow("a_stokid"), eyaz.eyazdll4.KUL.ID_SUBE, A_Masa_ID)
 
-                            ' This warning does not stop the call below, which is still made with
-                            ' XMUTFAK set to 0.
-                            If XMUTFAK = 0 Then eyaz.eyazdll4.MKUTU(UID.Name & " hangi mutfakta üretileceği belirtilmemiştir." & vbCrLf & "ÜRÜN ADİSYONA EKLENMEYECEKTİR", "T", "Uyarı")
-                            ' The ordered quantity is the piece count; the portion is 1 (AdsUrunEkle multiplies the two).
-                            Genel.AdsUrunEkle("*", A_Masa_ID, stokRow("a_stokid"), UID.Quantity, 1, UID.Price, UID.Options, "Paket Adisyon", eyaz.eyazdll4.XL_Bekleyen, cari.Id, eyaz.eyazdll4.KUL.ID_SUBE, XMUTFAK, 0, 0, 0, 0, A_ADS_ID)
+                                ' This warning does not stop the call below, which is still made with
+                                ' XMUTFAK set to 0.
+                                If XMUTFAK = 0 Then eyaz.eyazdll4.MKUTU(UID.Name & " hangi mutfakta üretileceği belirtilmemiştir." & vbCrLf & "ÜRÜN ADİSYONA EKLENMEYECEKTİR", "T", "Uyarı")
+                                ' The ordered quantity is the piece count; the portion is 1 (AdsUrunEkle multiplies the two).
+                                Genel.AdsUrunEkle("*", A_Masa_ID, stokRow("a_stokid"), UID.Quantity, 1, UID.Price, UID.Options, "Paket Adisyon", eyaz.eyazdll4.XL_Bekleyen, cari.Id, eyaz.eyazdll4.KUL.ID_SUBE, XMUTFAK, 0, 0, 0, 0, A_ADS_ID)
 
-                        Else
+                            Else
 
-                            Dim XSQLM As String = String.Empty
-                            XSQLM = " SELECT MDET.a_sid AS a_id, MDET.a_mik AS a_miktar, 0.00 as a_fiyat FROM " & eyaz.eyazdll4.KUL.tfrm & "men_menumas AS MMAS " & vbCrLf
-                            XSQLM &= " INNER JOIN " & eyaz.eyazdll4.KUL.tfrm & "men_menudet AS MDET " & vbCrLf
-                            XSQLM &= " ON MMAS.a_id = MDET.a_id"
+                                Dim XSQLM As String = String.Empty
+                                XSQLM = " SELECT MDET.a_sid AS a_id, MDET.a_mik AS a_miktar, 0.00 as a_fiyat FROM " & eyaz.eyazdll4.KUL.tfrm & "men_menumas AS MMAS " & vbCrLf
+                                XSQLM &= " INNER JOIN " & eyaz.eyazdll4.KUL.tfrm & "men_menudet AS MDET " & vbCrLf
+                                XSQLM &= " ON MMAS.a_id = MDET.a_id"
 
-                            XSQLM += " WHERE  MDET.a_id=" & stokRow("a_stokid")
-                            Dim TBLM As DataTable = eyaz.eyazdll4.SQL_TABLO_2005(XSQLM)
+                                XSQLM += " WHERE  MDET.a_id=" & stokRow("a_stokid")
+                                Dim TBLM As DataTable = eyaz.eyazdll4.SQL_TABLO_2005(XSQLM)
 
-                            Dim UIDX As YemekSepetiUrun = siparis.Products.Where(Function(x) x.id = stokRow("a_ysstokid")).FirstOrDefault
+                                Dim UIDX As YemekSepetiUrun = UID
 
-                            ' The whole menu price goes on the first part row, and the other parts
-                            ' keep the 0.00 from the query. For example, a price of 12.50 and a
-                            ' quantity of 2 put 25.00 on row 0.
-                            TBLM.Rows(0)("a_fiyat") = UIDX.Price * UIDX.Quantity
-                            Genel.AdsMenuEkle(A_Masa_ID, TBLM, "Paket Adisyon", cari.Id, eyaz.eyazdll4.KUL.ID_SUBE, 0, A_ADS_ID)
+                                ' The whole menu price goes on the first part row, and the other parts
+                                ' keep the 0.00 from the query. For example, a price of 12.50 and a
+                                ' quantity of 2 put 25.00 on row 0.
+                                TBLM.Rows(0)("a_fiyat") = UIDX.Price * UIDX.Quantity
+                                Genel.AdsMenuEkle(A_Masa_ID, TBLM, "Paket Adisyon", cari.Id, eyaz.eyazdll4.KUL.ID_SUBE, 0, A_ADS_ID)
 
-                        End If
+                            End If
 
+                        Next
                     Next
 
                     ' The order is printed before its state is sent as OnDelivery together with

@@ -13,6 +13,15 @@ Public Class AnaPencereTestleri
         Return NULD(Ortam.Tablo(sql), 0, "n")
     End Function
 
+    ''' <summary>The user's menu rights as at load: no maximised window's buttons in the menu bar.</summary>
+    Private Sub Yetkiler(kullanici As Long)
+        For Each C As Form In A.MdiChildren
+            C.WindowState = FormWindowState.Normal
+        Next
+        A.yetki_sifirla()
+        A.yetki_getir(kullanici)
+    End Sub
+
     <Fact>
     Public Sub Cikis_sorar_hayir_denince_pencere_kapanmaz()
         OTOMATIK_CEVAP = XL_Hayir
@@ -47,19 +56,13 @@ Public Class AnaPencereTestleri
     <Fact>
     Public Sub Yetki_satirlari_olan_kullanici_yalniz_izinli_menuleri_gorur()
         SQL_KOS("INSERT INTO tbl_001_men_yetki_resto (a_userid, a_name, a_menukod, a_yetki) VALUES (77, 'A01', 'A01', 'E'), (77, 'A01_06', 'A01_06', 'E'), (77, 'A02', 'A02', 'H')")
-        ' as at load: no maximised window's buttons in the menu bar
-        For Each C As Form In A.MdiChildren
-            C.WindowState = FormWindowState.Normal
-        Next
         Try
-            A.yetki_sifirla()
-            A.yetki_getir(77)
+            Yetkiler(77)
             Assert.True(A.A01.Available And A.A01_06.Available)
             Assert.False(A.A01_04.Available Or A.A02.Available Or A.A05.Available)
         Finally
             SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid = 77")
-            A.yetki_sifirla()
-            A.yetki_getir(1)
+            Yetkiler(1)
         End Try
         Assert.True(A.A02.Available And A.A05_02.Available)
     End Sub
@@ -168,8 +171,7 @@ Public Class AnaPencereTestleri
     Public Sub Kisayol_dugmeleri_menuleriyle_gorunur_ve_acar_H_satiri_acmaz()
         Dim Dugmeler = {A.B_Paket, A.B_Hizli, A.B_Masa, A.B_Yerles, A.B_Siptakip}
         For Each B In Dugmeler : B.Visible = False : Next
-        A.yetki_sifirla()
-        A.yetki_getir(1) ' user 1 has no rights rows: everything allowed
+        Yetkiler(1) ' user 1 has no rights rows: everything allowed
         For Each B In Dugmeler
             Assert.True(B.Visible, B.Name)
             Dim Once As Form() = Application.OpenForms.Cast(Of Form).ToArray
@@ -199,8 +201,7 @@ Public Class AnaPencereTestleri
             F.Button4.PerformClick()
             F.Button3.PerformClick()
             F.Close()
-            A.yetki_sifirla()
-            A.yetki_getir(78)
+            Yetkiler(78)
             Assert.True(A.AdisyonListesiToolStripMenuItem.Available And A.TelefonAramaKayıtlarıToolStripMenuItem.Available)
             A.AdisyonListesiToolStripMenuItem.PerformClick()
             A.TelefonAramaKayıtlarıToolStripMenuItem.PerformClick()
@@ -209,8 +210,7 @@ Public Class AnaPencereTestleri
         Finally
             SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid = 78")
             SQL_KOS("DELETE FROM tbl_user WHERE a_id = 78")
-            A.yetki_sifirla()
-            A.yetki_getir(1)
+            Yetkiler(1)
         End Try
     End Sub
 

@@ -92,6 +92,23 @@ Public Class YemekSepetiTestleri
     End Sub
 
     <Fact>
+    Public Sub Ayni_urun_iki_satirda_kabul_edilir()
+        Dim masterId = Kabul("Iki Lahmacun", True)
+        Dim satirlar = Ortam.Tablo("SELECT a_sid, a_adet, a_tut FROM tbl_001_men_adisyon WHERE a_master_id = " & masterId & " ORDER BY a_sid, a_adet")
+        Assert.Equal("9101:1:45 9101:2:80 9102:1:90", String.Join(" ", satirlar.Rows.Cast(Of DataRow).Select(Function(r) r("a_sid") & ":" & r("a_adet") & ":" & r("a_tut"))))
+    End Sub
+
+    <Fact>
+    Public Sub Ozet_etiketleri_tam_metinlerini_gosterir()
+        ADISYON.Genel.F_Ana.RestoranÖzetiToolStripMenuItem.PerformClick()
+        Dim frm = ADISYON.Genel.F_Ana.MdiChildren.OfType(Of ADISYON.YemekSepetiOzet).Last
+        For Each L In {frm.lblRestoranAdi, frm.lblHiz, frm.lblServis, frm.lblRestoranPuani}
+            Assert.True(L.Width >= TextRenderer.MeasureText(L.Text, L.Font).Width - 6, L.Name & " " & L.Width & " " & L.Text)
+        Next
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub Red_bos_nedenle_servise_gider()
         SiparisBirak("Red Edilen")
         Dim frm = SiparisleriAc()
@@ -155,9 +172,9 @@ Public Class YemekSepetiTestleri
     End Sub
 
     ''' <summary>Drops an order and accepts it on the orders screen; returns the bill id recorded for it.</summary>
-    Private Function Kabul(musteri As String) As Long
+    Private Function Kabul(musteri As String, Optional tekrar As Boolean = False) As Long
         Stoklar()
-        SiparisBirak(musteri)
+        SiparisBirak(musteri, tekrar)
         Dim frm = SiparisleriAc()
         Dugme(frm, musteri, "ACCEPTED")
         frm.Close()
@@ -166,11 +183,12 @@ Public Class YemekSepetiTestleri
         Return NULN(Ortam.Tablo("SELECT MenId FROM tbl_001_men_yssiparis WHERE Id = '" & Siparis(musteri).@Id & "' AND Durum = 'OnDelivery'"), 0, "MenId")
     End Function
 
-    Private Sub SiparisBirak(musteri As String)
+    Private Sub SiparisBirak(musteri As String, Optional tekrar As Boolean = False)
         Dim tel = "0555" & (musteri.GetHashCode() And &HFFFFFF).ToString("D8")
         Call <order CustomerName=<%= musteri %> CustomerPhone=<%= tel %> Address="Deneme Sok. 1" OrderTotal="170" Currency="TL">
                  <product id="1001" Name="Lahmacun" Quantity="2" Price="40" Options="" OrderIndex="1"/>
                  <product id="1002" Name="Kaşarlı Pide" Quantity="1" Price="90" Options="" OrderIndex="2"/>
+                 <%= If(tekrar, <product id="1001" Name="Lahmacun" Quantity="1" Price="45" Options="Acılı" OrderIndex="3"/>, Nothing) %>
              </order>.Save(Path.Combine(Veri, "orders", musteri & ".xml"))
     End Sub
 
