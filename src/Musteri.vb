@@ -81,7 +81,7 @@ Public Class musteri
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Label1.Text = ""
         Label1.Tag = ""
-        Visible = False
+        Close()
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -173,9 +173,9 @@ Public Class musteri
             Label1.Tag = ""
         End Try
 
-        ' The form is hidden, not closed. The caller reads Label1.Text and Label1.Tag, and an
-        ' empty Text means nothing was chosen.
-        Visible = False
+        ' The dialog closes (under Mono a hidden one would leave the other windows disabled). The
+        ' caller reads Label1.Text and Label1.Tag, and an empty Text means nothing was chosen.
+        Close()
     End Sub
 
     Private Sub DGV1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)

@@ -18,8 +18,13 @@ Partial Public Class Tutar_Kapat
         Hesap_Sec(BANKA3, "banka", True)
         CHB_Yazarkasa.Visible = SERI_KASA
         CHB_Yazarkasa.Checked = SERI_KASA
+        Puan_Oku()
+        TPuan.Enabled = False
+        HESAPLA()
+    End Sub
 
-        ' Points as in Tahsilat2: on only when psis says so and the bill has a customer.
+    ''' <summary>Points as in Tahsilat2: on only when psis says so and the bill has a customer.</summary>
+    Private Sub Puan_Oku()
         Dim T As DataTable = SQL_TABLO("SELECT a_durum, a_puan, a_ytl, a_puanyer FROM " & KUL.tfrm & "psis", "T", False, False, False)
         PUAN = NULD(T, 0, "a_durum") = 5478520 And Val(LCari_Hesap.Tag) > 1
         If PUAN Then
@@ -28,8 +33,25 @@ Partial Public Class Tutar_Kapat
             PUANYER = NULN(T, 0, "a_puanyer")
             Label30.Text = Format(Genel.PUAN_BUL(Val(LCari_Hesap.Tag)), "##,###.#0")
         End If
-        TPuan.Enabled = False
-        HESAPLA()
+    End Sub
+
+    ''' <summary>
+    ''' The customer label, as in Tahsilat2: the customer picked in musteri takes the table, the
+    ''' bill's lines and its header, and the points are read for it.
+    ''' </summary>
+    Private Sub LCari_Hesap_Click(sender As Object, e As EventArgs) Handles LCari_Hesap.Click
+        Dim C As New musteri
+        C.ShowDialog()
+        If Val(C.Label1.Tag) <> 0 Then
+            LCari_Hesap.Text = C.Label1.Text
+            LCari_Hesap.Tag = Val(C.Label1.Tag)
+            Dim P As New Dictionary(Of String, Object) From {{"c", CLng(Val(C.Label1.Tag))}, {"m", CLng(Val(SMASA.Tag))}, {"a", CLng(Val(L_ANOSU.Text))}}
+            SQL_KOS("UPDATE " & KUL.tfrm & "men_masa SET a_cariid = @c WHERE a_id = @m", P)
+            SQL_KOS("UPDATE " & KUL.tfrm & "men_adisyon SET a_cid = @c WHERE a_mid = @m AND a_master_id = @a", P)
+            SQL_KOS("UPDATE " & KUL.tfrm & "men_adisyonmas SET a_cari_id = @c WHERE a_id = @a", P)
+            Puan_Oku()
+        End If
+        C.Dispose()
     End Sub
 
     ''' <summary>
