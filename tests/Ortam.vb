@@ -20,6 +20,7 @@ Public Class Ortam
         ADISYON.My.MyApplication.Ayarlari_Oku()
         Dim db As String = Environment.GetEnvironmentVariable("ADISYON_TEST_DB")
         If db <> "" Then B_SQL = B_SQL.Replace("Database=adisyon_test", "Database=" & db)
+        ADISYON.My.MyApplication.Kullanici_Oku()
         ADISYON.Genel.Lisan_Aktivasyon()
         ADISYON.Genel.Versiyon_Kontrol()
         ADISYON.Genel.F_Ana.Show()
