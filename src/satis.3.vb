@@ -284,9 +284,26 @@ Partial Public Class satis
         If Val(L_ANOSU.Text) = 0 Then Exit Sub
         Siparis_Gonder()
         Dim F As tahsilat = Genel.Parcali_Tahsilat(Val(SMASA.Tag), Val(L_ANOSU.Text), Val(Label2.Tag))
-        ' tahsilat never closes: it hides itself once the bill is paid, then the table shows again.
-        AddHandler F.VisibleChanged, Sub() If Not F.Visible Then Masa_Ac(Val(SMASA.Tag))
+        ' tahsilat never closes: it hides itself (SONUC True once every line is paid: the table is
+        ' freed and the bill closed here), then the table shows again.
+        AddHandler F.VisibleChanged, Sub()
+                                         If F.Visible Then Exit Sub
+                                         If F.SONUC Then Masa_Bosalt(F.MAID, F.FIS_NO)
+                                         Masa_Ac(Val(SMASA.Tag))
+                                     End Sub
         F.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' The bill AdisyonNo of table MasaId is paid: the table and the tables merged into it become
+    ''' empty and the bill header is closed, as Tutar_Kapat and Tahsilat2 do after their last line.
+    ''' </summary>
+    Private Sub Masa_Bosalt(ByVal MasaId As Long, ByVal AdisyonNo As Long)
+        Dim PRM As New Dictionary(Of String, Object) From {{"@m", CInt(MasaId)}, {"@a", CInt(AdisyonNo)}, {"@b", XL_BOS}}
+        SQL_KOS("UPDATE " & KUL.tfrm & "men_masa SET a_durum = @b, a_adsbas = 0, a_kisisay = 1, a_cariid = 0 WHERE a_id = @m", PRM)
+        SQL_KOS("UPDATE " & KUL.tfrm & "men_masa SET a_durum = @b, a_adsbas = 0, a_adsnosu = 0 WHERE a_id IN (SELECT a_ymid FROM " & KUL.tfrm & "men_masbir WHERE a_amid = @m AND a_ymid <> @m)", PRM)
+        SQL_KOS("DELETE FROM " & KUL.tfrm & "men_masbir WHERE a_amid = @m", PRM)
+        SQL_KOS("UPDATE " & KUL.tfrm & "men_adisyonmas SET a_durum = 1 WHERE a_id = @a", PRM)
     End Sub
 
     ''' <summary>Masa_Sec lists the tables not merged yet; the chosen one takes the bill.</summary>
