@@ -380,7 +380,10 @@ Namespace eyaz
             ''' <summary>
             ''' Saves header and lines unapproved (a_kesin 0) and returns the new id; 0 when the save
             ''' failed, the reason in Hata_text. Line amounts: quantity × price less the line
-            ''' discounts (in turn) and the general line discount; VAT and ÖTV on that net.
+            ''' discounts (in turn) and the general line discount; VAT and ÖTV on that net. An invoice
+            ''' (10) is made from a bill whose prices include VAT (the callers pass the bill's price and
+            ''' the invoice print takes VAT out of a_brmfiy and a_tutar): its VAT is inside the line
+            ''' amount. A receipt (70) gets prices without VAT, and its VAT comes on top.
             ''' </summary>
             Public Function Fatura_Ekle() As Long
                 Hata_text = ""
@@ -390,6 +393,7 @@ Namespace eyaz
                 If id <= 0 Then id = tc_Sonraki_Id(KUL.tper & "stkcmas", tur)
                 Dim tarih As String = tc_Tarih(B.Tarihi)
                 Dim iskTop, kdvTop, otvTop, tutTop As Double
+                Dim kdvIcinde As Boolean = tur = 10
                 Dim sira As Integer = 0
                 For Each vd As Veri_Detay In Satirlar
                     sira += 1
@@ -401,8 +405,8 @@ Namespace eyaz
                     net -= vd.Satir_Genel_İskonto_Tutari
                     Dim isk As Double = kurus(brut - net, 2)
                     Dim otv As Double = kurus(net * vd.Satir_Ozel_Tuketim_Vergisi_Orani / 100, 2)
-                    Dim kdv As Double = kurus((net + otv) * vd.Satir_Kdv_Orani / 100, 2)
-                    iskTop += isk : kdvTop += kdv : otvTop += otv : tutTop += net + otv + kdv
+                    Dim kdv As Double = If(kdvIcinde, kurus(net - net / (1 + vd.Satir_Kdv_Orani / 100), 2), kurus((net + otv) * vd.Satir_Kdv_Orani / 100, 2))
+                    iskTop += isk : kdvTop += kdv : otvTop += otv : tutTop += net + otv + If(kdvIcinde, 0, kdv)
 
                     Dim s As New List(Of KeyValuePair(Of String, String))
                     tc_K(s, "a_tur", CStr(tur)) : tc_K(s, "a_id", CStr(id)) : tc_K(s, "a_fattur", CStr(tur)) : tc_K(s, "a_fatid", CStr(id))
