@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports Xunit
 Imports eyaz.eyazdll4
 
@@ -9,7 +10,7 @@ Public Class OdemeTestleri
         Ortam.Baslat()
         If Hazir Then Return
         Hazir = True
-        SQL_KOS("INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_birim, a_sfiyat, a_sakdvor, a_puan) VALUES (951, 'O01', 'Köfte', 'AD', 10, 0, 10), (952, 'O02', 'Ayran', 'AD', 5, 0, 10)")
+        SQL_KOS("INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_birim, a_sfiyat, a_sakdvor, a_puan) VALUES (951, 'O01', 'Köfte', 'AD', 10, 0, 10), (952, 'O02', 'Ayran', 'AD', 5, 0, 10), (953, 'O03', 'Pide', 'AD', 60, 20, 0)")
         SQL_KOS("INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) VALUES (951, 'C951', 'Ali')")
         SQL_KOS("INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) SELECT 1, '1', 'Perakende' WHERE NOT EXISTS (SELECT 1 FROM tbl_001_cari WHERE a_id = 1)")
         SQL_KOS("INSERT INTO tbl_001_sube (a_id, a_kod, a_adi) VALUES (9, '9', 'Teras')")
@@ -26,16 +27,39 @@ Public Class OdemeTestleri
         Return D("SELECT MAX(a_fatid) AS d FROM tbl_001_men_adskapat WHERE a_mid = " & masa)
     End Function
 
-    ''' <summary>Table Masa with an open bill: Köfte 2 × 10 and Ayran 1 × 5 (25). Returns the bill id.</summary>
-    Private Shared Function Masa_Ac(masa As Long, Optional cari As Long = 0) As Long
+    ''' <summary>
+    ''' Table Masa with an open bill: Köfte 2 × 10 and Ayran 1 × 5 (25), or Pide 2 × 60 (120, VAT
+    ''' 20 % inside). Returns the bill id.
+    ''' </summary>
+    Private Shared Function Masa_Ac(masa As Long, Optional cari As Long = 0, Optional pide As Boolean = False) As Long
         Dim A As New ADISYON.Genel.Adisyon_Fisleri With {.Kayit_Masa_Id = masa, .Kayit_Sube_Id = 9, .Kayit_Kullanici_Bilgisi = 1, .Kayit_Cari_Id = cari, .Kayit_Tarihi = TTAR.TARIH, .Kayit_Saati = TTAR.SAAT}
         Dim ads As Long = A.Ekle()
         SQL_KOS("DELETE FROM tbl_001_men_masa WHERE a_id = " & masa)
         SQL_KOS("INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_durum, a_sube, a_adsnosu, a_cariid) VALUES (" & masa & ", 'M" & masa & "', 'Masa', '" & XL_DOLU & "', 9, " & ads & ", " & cari & ")")
+        If pide Then
+            ADISYON.Genel.AdsUrunEkle("", masa, 953, 2, 1, 60, "", "Masa", "", cari, 9, 0, 0, 0, 0, 0, ads)
+            Return ads
+        End If
         ADISYON.Genel.AdsUrunEkle("", masa, 951, 2, 1, 10, "", "Masa", "", cari, 9, 0, 0, 0, 0, 0, ads)
         ADISYON.Genel.AdsUrunEkle("", masa, 952, 1, 1, 5, "", "Masa", "", cari, 9, 0, 0, 0, 0, 0, ads)
         Return ads
     End Function
+
+    ''' <summary>Customer Ali is picked in the musteri dialog that the click ad of form F (of type T) opens.</summary>
+    Private Shared Sub Ali_Sec(Of T As Form)(F As T, ad As String)
+        Dim zaman As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler zaman.Tick, Sub()
+                                   Dim M = Application.OpenForms.OfType(Of ADISYON.musteri).FirstOrDefault
+                                   If M Is Nothing OrElse Not M.Visible Then Return
+                                   zaman.Stop()
+                                   M.TextBox1.Text = "Ali"
+                                   M.Button1.PerformClick()
+                                   M.Button2.PerformClick()
+                               End Sub
+        zaman.Start()
+        GetType(T).GetMethod(ad, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {F, EventArgs.Empty})
+        Assert.True(F.Enabled And ADISYON.Genel.F_Ana.Enabled) ' the closed dialog leaves the program usable
+    End Sub
 
     ''' <summary>Tutar_Kapat as the bill screen opens it.</summary>
     Private Shared Function Tutar(masa As Long, ads As Long, Optional cari As Long = 0) As ADISYON.Tutar_Kapat
@@ -135,29 +159,96 @@ Public Class OdemeTestleri
         Assert.Equal(stok - 2, D("SELECT a_cikan AS d FROM tbl_001_stok WHERE a_id = 951"))
     End Sub
 
+    <Fact>
+    Public Sub Musteri_tutar_ve_urun_kapatmada_secilir()
+        Dim ads = Masa_Ac(607)
+        Dim T = Tutar(607, ads)
+        Ali_Sec(T, "LCari_Hesap_Click")
+        Assert.Equal(951.0, Val(T.LCari_Hesap.Tag))
+        Assert.True(T.PUAN) ' the picked customer collects points
+        Assert.Equal(951.0, D("SELECT a_cari_id AS d FROM tbl_001_men_adisyonmas WHERE a_id = " & ads))
+        T.Close()
+        Dim U As New ADISYON.Tahsilat2
+        U.L_ANOSU.Text = ads
+        U.SMASA.Tag = 607
+        U.Show()
+        Ali_Sec(U, "LCari_Hesap_Click")
+        Assert.Equal(951.0, Val(U.LCari_Hesap.Tag))
+        U.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Fatura_KDV_icinde_fis_KDV_ustune_odenen_kadar()
+        ' Tutarı Kapat, invoice: Pide 2 × 60 is 120 with its 20 % VAT (20) inside, closed by its payment.
+        Dim F = Tutar(608, Masa_Ac(608, pide:=True))
+        F.R_Fat.Checked = True
+        F.TL_K1.PerformClick()
+        F.Button1.PerformClick()
+        Dim fat As Long = Fatura(608)
+        Assert.Equal(120.0, D("SELECT a_tuttop AS d FROM tbl_001_01_stkcmas WHERE a_tur = 10 AND a_kdvtop = 20 AND a_id = " & fat))
+        Assert.Equal(120.0, D("SELECT SUM(a_tutar) AS d FROM tbl_001_01_faturakapat WHERE a_ftur = 10 AND a_fid = " & fat))
+        ' Ürünleri Kapat, receipt: 100 without VAT and 20 on top.
+        Dim ads = Masa_Ac(609, pide:=True)
+        Dim U As New ADISYON.Tahsilat2
+        U.L_ANOSU.Text = ads
+        U.SMASA.Tag = 609
+        U.Show()
+        CType(U.ButMasaPan1.FLP.Controls(0), Button).PerformClick()
+        U.TL_K1.PerformClick()
+        U.Button1.PerformClick()
+        Assert.Equal(120.0, D("SELECT a_tuttop AS d FROM tbl_001_01_stkcmas WHERE a_tur = 70 AND a_kdvtop = 20 AND a_id = " & Fatura(609)))
+    End Sub
+
     ''' <summary>
-    ''' Split payment: Ayran alone, then the rest. The demo check counts stkhmas rows, so the rows of
-    ''' the other tests are set aside for this test and put back after it.
+    ''' Split payment from the table bill (Ayran, Ayran, Köfte) for a picked customer: an Ayran by
+    ''' card, the other by points, Köfte in cash on the user's register; the last group frees the
+    ''' table and the table merged into it. The demo check counts stkhmas rows, so the rows of the other tests are set aside for
+    ''' this test and put back after it.
     ''' </summary>
     <Fact>
-    Public Sub Parcali_odeme_ve_demo_siniri()
+    Public Sub Parcali_odeme_kart_puan_nakit_ve_demo_siniri()
         SQL_KOS("CREATE TABLE odeme_yedek AS SELECT * FROM tbl_001_01_stkhmas")
         SQL_KOS("DELETE FROM tbl_001_01_stkhmas")
         Try
             Dim ads = Masa_Ac(606)
-            Dim F = ADISYON.Genel.Parcali_Tahsilat(606, ads, 1)
-            F.Show()
-            F.DGV2.Item("a_sec", 1).Value = -1 ' Load put every line into the group: Köfte back
+            ADISYON.Genel.AdsUrunEkle("", 606, 952, 1, 1, 5, "", "Masa", "", 0, 9, 0, 0, 0, 0, 0, ads)
+            SQL_KOS("INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_durum, a_sube, a_adsnosu) VALUES (610, 'M610', 'Masa', '" & XL_DOLU & "', 9, " & ads & ")")
+            SQL_KOS("INSERT INTO tbl_001_men_masbir (a_amid, a_ymid) VALUES (606, 610)") ' table 610 merged into 606
+            Dim S As New ADISYON.satis
+            S.Show()
+            S.Masa_Ac(606)
+            S.B_Parcali.PerformClick()
+            Dim F = S.OwnedForms.OfType(Of ADISYON.tahsilat).Single
+            Ali_Sec(F, "PictureBox3_Click")
+            Dim Son = Function() D("SELECT MAX(a_id) AS d FROM tbl_001_01_stkcmas WHERE a_tur = 10 AND a_cari_id = 951 AND a_ack LIKE '606 Nolu%'")
+            F.DGV2.Item("a_sec", 1).Value = -1 ' Load put every line into the group: all but an Ayran back
+            F.DGV2.Item("a_sec", 2).Value = -1
             F.Button2.PerformClick()
-            F.Button4.PerformClick()
-            Assert.Equal(5.0, D("SELECT a_tuttop AS d FROM tbl_001_01_stkcmas WHERE a_tur = 10 AND a_cari_id = 1 AND a_ack LIKE '606 Nolu%'"))
-            Assert.Equal(1.0, D("SELECT COUNT(*) AS d FROM tbl_001_men_adisyon WHERE a_mid = 606"))
             SQL_KOS("INSERT INTO tbl_001_01_stkhmas (a_gc, a_tur, a_id) SELECT 'C', 99, g FROM generate_series(1, 11) g")
+            F.Button4.PerformClick()           ' demo: "10 dan fazla kayıt eklenemez"
+            Assert.Equal(0.0, Son())
+            SQL_KOS("DELETE FROM tbl_001_01_stkhmas")
+            F.ComboBox9.SelectedItem = "KREDİ KARTI TEK"
+            F.Button4.PerformClick()
+            Assert.Equal(1.0, D("SELECT COUNT(*) AS d FROM tbl_001_01_stkcdet WHERE a_tur = 10 AND a_id = " & Son()))
+            Assert.Equal(5.0, D("SELECT a_mebla AS d FROM tbl_001_01_nakitgc WHERE a_tur = 65 AND a_yertur = 10 AND a_banka_id = 1 AND a_yerid = " & Son()))
+            F.DGV1.Item("a_sec", 0).Value = -1 ' Ayran, not Köfte
+            F.Button1.PerformClick()
+            F.ComboBox9.SelectedItem = "PUAN İLE ÖDEME"
+            F.TextBox23.Text = "5"
+            F.Button4.PerformClick()
+            Assert.Equal(5.0, D("SELECT a_tuttop AS d FROM tbl_001_01_stkcmas WHERE a_tur = 10 AND a_id = " & Son()))
+            Assert.Equal(5.0, D("SELECT a_mebla AS d FROM tbl_001_01_carihar WHERE a_tur = 23 AND a_islemno LIKE 'PÖ-%' AND a_yerid = " & Son()))
+            Assert.Equal(XL_DOLU, NULA(Ortam.Tablo("SELECT a_durum FROM tbl_001_men_masa WHERE a_id = 606"), 0, "a_durum"))
             F.SEC()
             F.Button1.PerformClick()
-            F.Button4.PerformClick()           ' demo: "10 dan fazla kayıt eklenemez"
-            Assert.Equal(1.0, D("SELECT COUNT(*) AS d FROM tbl_001_01_stkcmas WHERE a_ack LIKE '606 Nolu%'"))
-            Assert.Equal(1.0, D("SELECT COUNT(*) AS d FROM tbl_001_men_adisyon WHERE a_mid = 606"))
+            F.ComboBox9.SelectedItem = "NAKİT"
+            F.Button4.PerformClick()
+            Assert.Equal(20.0, D("SELECT a_mebla AS d FROM tbl_001_01_nakitgc WHERE a_tur = 29 AND a_kasa_id = 1 AND a_yertur = 10 AND a_yerid = " & Son()))
+            Assert.Equal(2.0, D("SELECT COUNT(*) AS d FROM tbl_001_men_masa WHERE a_id IN (606, 610) AND a_durum = '" & XL_BOS & "'"))
+            Assert.Equal(1.0, D("SELECT a_durum AS d FROM tbl_001_men_adisyonmas WHERE a_id = " & ads))
+            Assert.Equal("0", S.L_ANOSU.Text)
+            S.Close()
         Finally
             SQL_KOS("DELETE FROM tbl_001_01_stkhmas")
             SQL_KOS("INSERT INTO tbl_001_01_stkhmas SELECT * FROM odeme_yedek")
@@ -169,13 +260,13 @@ Public Class OdemeTestleri
     Public Sub Tahsilat_gider_ve_fire_kaydedilir()
         Dim C As New ADISYON.Cari_Tahsilat
         C.Show()
-        C.LCari.Tag = 951
+        Ali_Sec(C, "LCari_Click")
         C.TTutar.TextBox1.Text = "40"
         C.Button1.PerformClick()
         Assert.Equal(40.0, D("SELECT N.a_mebla AS d FROM tbl_001_men_caritahsil T JOIN tbl_001_01_nakitgc N ON N.a_tur = T.a_tur AND N.a_id = T.a_id WHERE T.a_cid = 951"))
         Dim G As New ADISYON.Gider
         G.Show()
-        G.LCari.Tag = 951
+        Ali_Sec(Of ADISYON.Cari_Tahsilat)(G, "LCari_Click")
         G.TTutar.TextBox1.Text = "15"
         G.Button1.PerformClick()
         Assert.Equal(15.0, D("SELECT N.a_mebla AS d FROM tbl_001_men_gider G JOIN tbl_001_01_nakitgc N ON N.a_tur = G.a_ngc_tur AND N.a_id = G.a_ngc_id WHERE N.a_tur = 30 AND G.a_cid = 951"))
