@@ -150,9 +150,25 @@ Public Class Miktar
         B_Bedelsiz.Visible = DEGIS
         T_Miktar.Focus()
         T_Miktar.SelectAll()
+        ILK = {T_Miktar.Text, T_Fiyat.Text}
+    End Sub
+
+    ' The boxes' texts at opening: the callers convert both boxes after the dialog, however it was
+    ' left, so a box that holds no number then gets its opening text back.
+    Private ILK() As String
+
+    Private Sub Miktar_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If Not Double.TryParse(T_Miktar.Text, Nothing) Then T_Miktar.Text = ILK(0)
+        If Not Double.TryParse(T_Fiyat.Text, Nothing) Then T_Fiyat.Text = ILK(1)
     End Sub
 
     Private Sub B_Onay_Click(sender As Object, e As EventArgs) Handles B_Onay.Click
+        Dim MIK As Double
+        If Not Double.TryParse(T_Miktar.Text, MIK) OrElse MIK <= 0 Then
+            eyaz.eyazdll4.MKUTU("Miktar sıfırdan büyük bir sayı olmalı.", "T", "Uyarı")
+            T_Miktar.Focus()
+            Exit Sub
+        End If
         SON = "ONAY"
         Me.Close()
     End Sub

@@ -110,18 +110,33 @@ Public Class SatisTestleri
     End Sub
 
     <Fact>
-    Public Sub Miktar_degisir()
+    Public Sub Miktar_bos_harf_ve_sifir_reddedilir_gecerli_miktar_degisir()
         Dim F = Masa(9503)
         Urun(F, "Çay")
+        Dim Kaldi As New List(Of Boolean)
         Dialogda(Of ADISYON.Miktar)(Sub(d)
+                                        For Each M In {"", "abc", "0"}
+                                            d.T_Miktar.Text = M
+                                            d.B_Onay.PerformClick()
+                                            Kaldi.Add(d.Visible)
+                                        Next
                                         d.T_Miktar.Text = "3"
                                         d.B_Onay.PerformClick()
                                     End Sub)
         Satira_Tikla(F, 0, Function(d) d.BTN_MIK_DEG)
+        Assert.Equal({True, True, True}, Kaldi)
         Assert.True(F.Enabled) ' the dialogs, once closed, leave the screen usable
         Assert.Equal(30.0, Deger("SELECT a_tut AS n FROM tbl_001_men_adisyon WHERE a_mid = 9503 AND a_sid = 9501"))
         Assert.Equal(3.0, Deger("SELECT a_ymik AS n FROM tbl_001_men_mikdeg WHERE a_mid = 9503 AND a_emik = 1"))
         Assert.Equal(Format(30, "##,##0.00"), F.Label15.Text)
+        ' left without confirming, with an empty box: the line stays as it was
+        Dialogda(Of ADISYON.Miktar)(Sub(d)
+                                        d.T_Miktar.Text = ""
+                                        d.B_Cikis.PerformClick()
+                                    End Sub)
+        Satira_Tikla(F, 0, Function(d) d.BTN_MIK_DEG)
+        Assert.Equal(30.0, Deger("SELECT a_tut AS n FROM tbl_001_men_adisyon WHERE a_mid = 9503 AND a_sid = 9501"))
+        Assert.Equal(1.0, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_mikdeg WHERE a_mid = 9503"))
         F.Close()
     End Sub
 
