@@ -119,6 +119,7 @@ Partial Public Class ANA
         Else
             Vardiya_Kullanim = False
         End If
+        Yazici_Ayarlari_Oku()
 
 
         Dim XCTG As A_VerKon = New A_VerKon

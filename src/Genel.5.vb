@@ -6,6 +6,19 @@ Partial Module Genel
 
 #Region "ADISYONLAR"
     ''' <summary>
+    ''' The printer settings of Tanımlar (men_tanim row 1) that shape the printed bills and the day
+    ''' end: a_yazici the printer kind (Yazici_Turleri), a_esc1 the code of a closing command
+    ''' character, a_esc2 the text after it, a_bekle the wait. The start (Ana_Load) reads them.
+    ''' </summary>
+    Public Sub Yazici_Ayarlari_Oku()
+        Dim T As DataTable = SQL_TABLO("SELECT a_yazici, a_esc1, a_esc2, a_bekle FROM " & KUL.tfrm & "men_tanim WHERE a_id = 1", "T", False, False, False)
+        PRNADI = NULA(T, 0, "a_yazici")
+        PRNcm0 = NULN(T, 0, "a_esc1")
+        PRNcm1 = NULA(T, 0, "a_esc2")
+        PRNbek = NULN(T, 0, "a_bekle")
+    End Sub
+
+    ''' <summary>
     ''' Builds the bill text into AdisyonText and queues it for printing. Yer picks the item table:
     ''' "TAHSILAT" reads men_adisyong, "GUNSONU" reads men_adskapat, and anything else reads
     ''' men_adisyon. "SIPARIS" returns once the text is built, so it neither queues a job nor clears
@@ -72,9 +85,10 @@ Partial Module Genel
             MSBE = Sbe
         End If
 
-        ' The body is built only for this printer name. For any other printer the text stays
-        ' empty, yet a job is still queued below unless Yer is "SIPARIS".
-        If PRNADI = "Termal Yazıcı" Then
+        ' The bill has one layout, built for every printer kind the code knows (an empty PRNADI
+        ' is the barcode printer, as in the day end). For any other name the text stays empty,
+        ' yet a job is still queued below unless Yer is "SIPARIS".
+        If PRNADI = "" Or Yazici_Turleri.Contains(PRNADI) Then
 
             komut = ""
             komut = "SELECT A.a_mid, A.a_sid, A.a_not, S.a_adi, A.a_master_id, SUM(A.a_mik) AS a_mik, A.a_brf, SUM(A.a_tut) AS a_tut, A.a_satdurum"

@@ -45,6 +45,8 @@ Partial Module Genel
     Public SQL_RC As New List(Of eyaz.eyazdll4.SQL_Hatalari)
 
     Public PRNADI As String = ""
+    ' The printer kinds (PRNADI) that the bill and the day end print for; Tanımlar offers them.
+    Public ReadOnly Yazici_Turleri() As String = {"Termal Yazıcı", "Barkod Yazıcı"}
     Public PRNcm0 As Integer = 0
     Public PRNcm1 As String = ""
     Public PRNbek As Integer = 0

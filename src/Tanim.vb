@@ -36,11 +36,18 @@ Public Class Tanim
         End With
         DGV1.AllowUserToAddRows = False
         DGV1.DataSource = DT
+        ' Yazıcı (the first line) offers the printer kinds the prints know.
+        Dim Yazici As New DataGridViewComboBoxCell
+        Yazici.Items.AddRange(Yazici_Turleri)
+        If NULA(Satir, 0, "a_yazici") <> "" And Not Yazici.Items.Contains(NULA(Satir, 0, "a_yazici")) Then Yazici.Items.Add(NULA(Satir, 0, "a_yazici"))
+        DGV1.Rows(0).Cells("Deger") = Yazici
     End Sub
 
     ''' <summary>Writes the changed settings into row 1, creating the row first when there is none.</summary>
     Public Function Kaydet() As Boolean
         DGV1.EndEdit()
+        ' Mono's grid leaves the row of the last edited cell in edit (not yet Modified).
+        DGV1.BindingContext(DGV1.DataSource).EndCurrentEdit()
         Dim Tamam As Boolean = True
         If Satir.Rows.Count = 0 Then Tamam = SQL_KOS("INSERT INTO " & KUL.tfrm & "men_tanim (a_id) VALUES (1)", New Dictionary(Of String, Object))
         For Each R As DataRow In CType(DGV1.DataSource, DataTable).Rows

@@ -10,10 +10,10 @@ Public Class SatisTestleri
         Ortam.Baslat()
         If Tanimli Then Return
         Tanimli = True
-        ' area 95 with tables 9501-9506, kitchen 95 for the products, a panel of three products
+        ' area 95 with tables 9501-9507, kitchen 95 for the products, a panel of three products
         ' (9503 is a choice menu of one group with dish 9504), a cancel reason
         For Each S In {"INSERT INTO tbl_001_men_masayer (a_id, a_kod, a_adi, a_sira) VALUES (95, 'S', 'Salon', 1)",
-                       "INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_yerid, a_sira, a_durum, a_sube) VALUES (9501, 'M1', 'Masa 1', 95, 1, 'BOŞ', 1), (9502, 'M2', 'Masa 2', 95, 2, 'BOŞ', 1), (9503, 'M3', 'Masa 3', 95, 3, 'BOŞ', 1), (9504, 'M4', 'Masa 4', 95, 4, 'BOŞ', 1), (9505, 'M5', 'Masa 5', 95, 5, 'BOŞ', 1), (9506, 'M6', 'Masa 6', 95, 6, 'BOŞ', 1)",
+                       "INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_yerid, a_sira, a_durum, a_sube) VALUES (9501, 'M1', 'Masa 1', 95, 1, 'BOŞ', 1), (9502, 'M2', 'Masa 2', 95, 2, 'BOŞ', 1), (9503, 'M3', 'Masa 3', 95, 3, 'BOŞ', 1), (9504, 'M4', 'Masa 4', 95, 4, 'BOŞ', 1), (9505, 'M5', 'Masa 5', 95, 5, 'BOŞ', 1), (9506, 'M6', 'Masa 6', 95, 6, 'BOŞ', 1), (9507, 'M7', 'Masa 7', 95, 7, 'BOŞ', 1)",
                        "INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_sfiyat) VALUES (9501, '00951', 'Çay', 10), (9502, '00952', 'Tost', 20), (9503, '00953', 'Menü', 50), (9504, '00954', 'Köfte', 0)",
                        "INSERT INTO tbl_001_men_mutfak (a_id, a_kod, a_adi, a_yazyol, a_sube) VALUES (95, 'MT', 'Mutfak', 'YAZ.BAT', 1)",
                        "INSERT INTO tbl_001_men_urunmutfak (a_mid, a_sid, a_noprn) VALUES (95, 9501, 0), (95, 9502, 0), (95, 9503, 0), (95, 9504, 0)",
@@ -191,6 +191,31 @@ Public Class SatisTestleri
         Assert.Equal(0.0, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_adisyon WHERE a_mid = 9505"))
         Assert.Equal(ADS, Deger("SELECT a_adsnosu AS n FROM tbl_001_men_masa WHERE a_id = 9506 AND a_durum = 'DOLU'"))
         Assert.Equal("BOŞ", NULA(Ortam.Tablo("SELECT a_durum FROM tbl_001_men_masa WHERE a_id = 9505"), 0, "a_durum"))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Adisyon_her_yazici_turunde_satirlari_ve_tutari_yazdirir()
+        Dim F = Masa(9507)
+        Urun(F, "Tost")
+        For Each Tur In {"Termal Yazıcı", "Barkod Yazıcı"}
+            ' Tanımlar → Yazıcı offers the kind; the start reads it
+            ADISYON.Genel.F_Ana.A04_09.PerformClick()
+            Dim T = ADISYON.Genel.F_Ana.MdiChildren.OfType(Of ADISYON.Tanim).Last
+            T.DGV1.CurrentCell = T.DGV1.Rows(0).Cells("Deger")
+            T.DGV1.BeginEdit(False)
+            CType(T.DGV1.EditingControl, ComboBox).SelectedItem = Tur
+            T.Button2.PerformClick()
+            T.Close()
+            ADISYON.Genel.Yazici_Ayarlari_Oku()
+            Assert.Equal(Tur, ADISYON.Genel.PRNADI)
+            F.B_Yazdir.PerformClick()
+        Next
+        Dim Q = Ortam.Tablo("SELECT a_veri FROM tbl_001_men_pserver WHERE a_masa = 9507 AND a_tur = 'ADİSYON'")
+        Assert.Equal(2, Q.Rows.Count)
+        For Each R As DataRow In Q.Rows
+            Assert.Matches("Tost +1 +20 +20\r?\n[^\n]*\n *Tutar : +20", R("a_veri").ToString)
+        Next
         F.Close()
     End Sub
 End Class
