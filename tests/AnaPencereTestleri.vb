@@ -86,13 +86,31 @@ Public Class AnaPencereTestleri
     End Sub
 
     <Fact>
-    Public Sub Kullanici_yetkileri_kaydedilir()
-        A.A01_18.PerformClick()
-        Dim F As ADISYON.Yetki = A.MdiChildren.OfType(Of ADISYON.Yetki).Last
-        F.DGV1.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("a_id").Value = 1).Cells("a_caller").Value = "Hayır"
-        F.B_Sec.PerformClick()
-        F.Close()
-        Assert.Equal("Hayır", NULA(Ortam.Tablo("SELECT a_caller FROM tbl_001_men_yetki_user WHERE a_userid = 1"), 0, "a_caller"))
+    Public Sub Kullanici_yetkisi_tek_tek_verilir_ve_geri_alinir()
+        SQL_KOS("INSERT INTO tbl_user (a_id, a_kod, a_adi) VALUES (78, '78', 'Garson 78')")
+        Try
+            For Each Sonra In {"Evet", "Hayır", ""}
+                A.A01_18.PerformClick()
+                Dim F As ADISYON.Yetki = A.MdiChildren.OfType(Of ADISYON.Yetki).Last
+                Dim S = F.DGV1.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("a_id").Value = 78)
+                ' reopened, the box shows what was saved
+                Assert.Equal(Sonra = "Hayır", Equals(S.Cells("a_iptal").FormattedValue, True))
+                If Sonra = "" Then F.Close() : Exit For
+                For Each Hucre In {S.Cells("a_iptal"), S.Cells("a_kod")} ' a click on the box, then on another cell
+                    Dim K = F.DGV1.GetCellDisplayRectangle(Hucre.ColumnIndex, S.Index, False)
+                    Dim E As New MouseEventArgs(MouseButtons.Left, 1, K.X + K.Width \ 2, K.Y + K.Height \ 2, 0)
+                    For Each Olay In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                        GetType(DataGridView).GetMethod(Olay, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.DGV1, {E})
+                    Next
+                Next
+                F.B_Sec.PerformClick()
+                F.Close()
+                Assert.Equal(Sonra, NULA(Ortam.Tablo("SELECT a_iptal FROM tbl_001_men_yetki_user WHERE a_userid = 78"), 0, "a_iptal"))
+            Next
+        Finally
+            SQL_KOS("DELETE FROM tbl_001_men_yetki_user WHERE a_userid = 78")
+            SQL_KOS("DELETE FROM tbl_user WHERE a_id = 78")
+        End Try
     End Sub
 
     <Fact>

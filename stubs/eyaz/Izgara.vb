@@ -86,9 +86,39 @@ Namespace eyaz
 
     End Module
 
-    ''' <summary>Check box cell that shows a number (1 or -1 / 0) or Evet / Hayır as checked / unchecked.</summary>
+    ''' <summary>
+    ''' Check box cell that shows a number (1 or -1 / 0) or Evet / Hayır as checked / unchecked, and
+    ''' writes a tick back as the column's TrueValue / FalseValue when it has them (Evet / Hayır).
+    ''' </summary>
     Friend Class OnayHucresi
         Inherits DataGridViewCheckBoxCell
+
+        ' Mono draws the box, and starts an edit (which a click then toggles), from the raw value,
+        ' where only a Boolean counts as ticked; and it writes a tick back as "True" / "False".
+        ' Here both start from the tick shown, and the tick is written as TrueValue / FalseValue.
+        Public Overrides Sub PrepareEditingCellForEdit(selectAll As Boolean)
+            EditingCellFormattedValue = Equals(FormattedValue, True)
+            EditingCellValueChanged = True
+        End Sub
+
+        Public Overrides Function ParseFormattedValue(formattedValue As Object, cellStyle As DataGridViewCellStyle,
+                                                      formattedValueTypeConverter As System.ComponentModel.TypeConverter,
+                                                      valueTypeConverter As System.ComponentModel.TypeConverter) As Object
+            If TrueValue IsNot Nothing AndAlso TypeOf formattedValue Is Boolean Then Return If(CBool(formattedValue), TrueValue, FalseValue)
+            Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+        End Function
+
+        Protected Overrides Sub Paint(graphics As Graphics, clipBounds As Rectangle, cellBounds As Rectangle, rowIndex As Integer,
+                                      elementState As DataGridViewElementStates, value As Object, formattedValue As Object, errorText As String,
+                                      cellStyle As DataGridViewCellStyle, advancedBorderStyle As DataGridViewAdvancedBorderStyle,
+                                      paintParts As DataGridViewPaintParts)
+            MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, elementState, value, formattedValue, errorText, cellStyle, advancedBorderStyle,
+                         paintParts And Not DataGridViewPaintParts.ContentForeground)
+            If (paintParts And DataGridViewPaintParts.ContentForeground) = 0 Then Return
+            Dim tik As Boolean = Equals(If(IsInEditMode, EditingCellFormattedValue, formattedValue), True)
+            CheckBoxRenderer.DrawCheckBox(graphics, New Point(cellBounds.X + (cellBounds.Width - 13) \ 2, cellBounds.Y + (cellBounds.Height - 13) \ 2),
+                                          If(tik, VisualStyles.CheckBoxState.CheckedNormal, VisualStyles.CheckBoxState.UncheckedNormal))
+        End Sub
 
         Protected Overrides Function GetFormattedValue(value As Object, rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle,
                                                        valueTypeConverter As System.ComponentModel.TypeConverter,
