@@ -27,8 +27,9 @@ Public Class BagliTanim
     Private Son As DataGridView
 
     ''' <summary>
-    ''' Shows table tablo (KUL.tfrm is put in front) sorted by sira in dgv. zorunlu: the column a
-    ''' saved row must fill (its name); sayac: the key column, numbered MAX + 1 for a new row.
+    ''' Shows table tablo (KUL.tfrm is put in front) sorted by sira in dgv. zorunlu: the columns a
+    ''' saved row must fill (its name, others after commas); sayac: the key column, numbered MAX + 1
+    ''' for a new row.
     ''' </summary>
     Public Function Yukle(dgv As DataGridView, tablo As String, sira As String, zorunlu As String, Optional sayac As String = "") As DataTable
         Dim dt As DataTable = SQL_TABLO("SELECT * FROM " & KUL.tfrm & tablo & " ORDER BY " & sira, "T", False, False, False)
@@ -74,6 +75,10 @@ Public Class BagliTanim
         AddHandler dgv.EditingControlShowing, Sub(s, e)
                                                   Dim c As ComboBox = TryCast(e.Control, ComboBox)
                                                   If c Is Nothing Then Exit Sub
+                                                  ' Mono's list opens on the entry chosen last: it shows the cell's own, none on a new row
+                                                  ' (there a first -1 only moves it to the first entry).
+                                                  Dim v As Object = CType(s, DataGridView).CurrentCell.Value
+                                                  If IsDBNull(v) OrElse v Is Nothing Then c.SelectedIndex = -1 : c.SelectedIndex = -1 Else c.SelectedValue = v
                                                   RemoveHandler c.SelectionChangeCommitted, AddressOf Listeden_Secildi
                                                   AddHandler c.SelectionChangeCommitted, AddressOf Listeden_Secildi
                                               End Sub
@@ -169,10 +174,12 @@ Public Class BagliTanim
         For Each k In Kayitlar
             sql &= "DELETE FROM " & KUL.tfrm & k.Tablo & vbCrLf
             For Each r As DataRow In k.Veri.Select()
-                If Trim(r(k.Zorunlu).ToString) = "" Then
-                    MKUTU(k.Izgara.Columns(k.Zorunlu).HeaderText & " boş olan satır kaydedilemez.", "T", "Uyarı")
-                    Return False
-                End If
+                For Each z In k.Zorunlu.Split(","c)
+                    If Trim(r(Trim(z)).ToString) = "" Then
+                        MKUTU(k.Izgara.Columns(Trim(z)).HeaderText & " boş olan satır kaydedilemez.", "T", "Uyarı")
+                        Return False
+                    End If
+                Next
                 Dim alanlar As String = "", degerler As String = ""
                 For Each c As DataColumn In k.Veri.Columns
                     Dim p As String = "@r" & prm.Count & "x"

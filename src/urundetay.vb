@@ -8,7 +8,7 @@ Public Class urundetay
     Private ReadOnly BT As New BagliTanim
 
     Private Sub urundetay_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        BT.Yukle(DGV1, "men_urundetay", "a_sid, a_not", "a_not")
+        BT.Yukle(DGV1, "men_urundetay", "a_sid, a_not", "a_sid, a_not")
         BT.Kolon(DGV1, "Ürün", "a_sid", 300, "SELECT a_id, a_adi FROM " & KUL.tfrm & "stok ORDER BY a_adi")
         BT.Kolon(DGV1, "Ürün Detayı", "a_not", 400)
         Lisan_Yukle(B_PRJ, Me)

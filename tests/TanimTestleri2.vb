@@ -99,6 +99,23 @@ Public Class TanimTestleri2
     End Sub
 
     <Fact>
+    Public Sub Urun_detayi_urunsuz_satirla_kaydedilmez()
+        Dim F = Ac(Of ADISYON.urundetay)(ADISYON.Genel.F_Ana.A01_13)
+        Satir(F.DGV1, "a_not", "Bol Soğanlı")
+        F.DGV1.BeginEdit(False) ' its product chosen from the list
+        Dim L As ComboBox = F.DGV1.EditingControl
+        L.SelectedValue = 9201
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(L, {EventArgs.Empty})
+        Satir(F.DGV1, "a_not", "Sade")
+        F.DGV1.BeginEdit(False)
+        Assert.Equal("", F.DGV1.EditingControl.Text) ' no product shown where none was chosen
+        F.Button3.PerformClick()
+        Assert.Equal("Ürün boş olan satır kaydedilemez.", SON_MESAJ)
+        Assert.Equal(0, Ortam.Tablo("SELECT a_not FROM tbl_001_men_urundetay WHERE a_sid = 9201").Rows.Count)
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub Iptal_nedeni_adi_bos_satirla_kaydedilmez()
         Dim F = Ac(Of ADISYON.Iptal_Neden)(ADISYON.Genel.F_Ana.A01_15)
         Satir(F.DGV1, "a_kod", "T21", "a_adi", "Müşteri vazgeçti")
