@@ -78,6 +78,13 @@ Public Class AnaPencereTestleri
             F.Button4.PerformClick()
             F.Button3.PerformClick()
             Assert.True(A.Menu_Yetkisi_Varmi(77, "A02_04"))
+            ' the two reports joined later are granted and shown like the others
+            Yetkiler(77)
+            Assert.True(A.AdisyonListesiToolStripMenuItem.Available And A.TelefonAramaKayıtlarıToolStripMenuItem.Available)
+            A.AdisyonListesiToolStripMenuItem.PerformClick()
+            A.TelefonAramaKayıtlarıToolStripMenuItem.PerformClick()
+            Application.OpenForms.OfType(Of ADISYON.Rapor_AdisyonMali).Last.Close()
+            Application.OpenForms.OfType(Of ADISYON.Rapor_Telefon).Last.Close()
             F.Button5.PerformClick()
             F.Button3.PerformClick()
             Assert.False(A.Menu_Yetkisi_Varmi(77, "A02_04"))
@@ -85,6 +92,7 @@ Public Class AnaPencereTestleri
         Finally
             SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid = 77")
             SQL_KOS("DELETE FROM tbl_user WHERE a_id = 77")
+            Yetkiler(1)
         End Try
     End Sub
 
@@ -205,30 +213,6 @@ Public Class AnaPencereTestleri
             Assert.Equal(Sayi, Application.OpenForms.Count)
         Finally
             SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid = 1")
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub Telefon_ve_mali_adisyon_raporlari_yetkiyle_verilir_ve_gorunur()
-        SQL_KOS("INSERT INTO tbl_user (a_id, a_kod, a_adi) VALUES (78, '78', 'Garson 78')")
-        Try
-            A.A04_12.PerformClick()
-            Dim F As ADISYON.A_YETKI = A.MdiChildren.OfType(Of ADISYON.A_YETKI).Last
-            F.K_Combo.SelectedItem = F.K_Combo.Items.Cast(Of String).First(Function(s) Val(Mid(s, 111)) = 78)
-            F.Button1.PerformClick()
-            F.Button4.PerformClick()
-            F.Button3.PerformClick()
-            F.Close()
-            Yetkiler(78)
-            Assert.True(A.AdisyonListesiToolStripMenuItem.Available And A.TelefonAramaKayıtlarıToolStripMenuItem.Available)
-            A.AdisyonListesiToolStripMenuItem.PerformClick()
-            A.TelefonAramaKayıtlarıToolStripMenuItem.PerformClick()
-            Dim Acilan As Form() = {Application.OpenForms.OfType(Of ADISYON.Rapor_AdisyonMali).Last, Application.OpenForms.OfType(Of ADISYON.Rapor_Telefon).Last}
-            For Each R In Acilan : R.Close() : Next
-        Finally
-            SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid = 78")
-            SQL_KOS("DELETE FROM tbl_user WHERE a_id = 78")
-            Yetkiler(1)
         End Try
     End Sub
 
