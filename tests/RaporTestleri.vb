@@ -38,7 +38,10 @@ Public Class RaporTestleri
         Next
     End Sub
 
-    ''' <summary>Runs a report job and returns the viewer it opened; none of its statements may fail.</summary>
+    ''' <summary>
+    ''' Runs a report job and returns the viewer it opened; none of its statements may fail. The
+    ''' preview's Print command then appends each row shown to the printer file.
+    ''' </summary>
     Private Shared Function Rapor(is_ As Action) As FR_Goster
         ' new SQL errors: those the error thread moved into SQL_RC meanwhile and the one still waiting
         Dim n = Genel.SQL_RC.Count, once = X_SQL_HATASI.Hata_SQL_Hata_SYNC
@@ -46,7 +49,18 @@ Public Class RaporTestleri
         Dim yeni = Genel.SQL_RC.ToArray().Skip(n).Where(Function(h) h.Hata_SQL_Hata_SYNC <> once).Select(Function(h) h.Hata_Metni).ToList()
         If X_SQL_HATASI.Hata_SQL_Hata_SYNC <> "" AndAlso X_SQL_HATASI.Hata_SQL_Hata_SYNC <> once Then yeni.Add(X_SQL_HATASI.Hata_Metni)
         Assert.Empty(yeni)
-        Return Application.OpenForms.OfType(Of FR_Goster)().Last()
+        Dim f = Application.OpenForms.OfType(Of FR_Goster)().Last()
+        Dim onizleme = f.Controls.OfType(Of FastReport.Preview.PreviewControl)().Single()
+        Dim dosya = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rapor_yazici.txt")
+        Dim boy = If(IO.File.Exists(dosya), IO.File.ReadAllText(dosya).Length, 0)
+        onizleme.Controls.OfType(Of ToolStrip)().Single().Items("Yazdir").PerformClick()
+        Dim yazi = IO.File.ReadAllText(dosya).Substring(boy)
+        For Each g In onizleme.Controls.OfType(Of DataGridView)()
+            For Each r As DataRow In CType(g.DataSource, DataTable).Rows
+                Assert.Contains(String.Join(" | ", r.ItemArray) & Environment.NewLine, yazi)
+            Next
+        Next
+        Return f
     End Function
 
     Private Shared Sub Menu(ad As String)

@@ -2,8 +2,8 @@
 ' Report loads a .frx template: the text of its ReportTitleBand is the title, each DataBand names
 ' a registered data source and shows the columns its TextObjects reference ([VERI.a_kod]).
 ' Prepare takes those columns from the registered tables; ShowPrepared shows them in the
-' PreviewControl (the title, then one grid per band); Print writes them as text to
-' rapor_yazici.txt next to the program (no printer is attached here).
+' PreviewControl (the title, then one grid per band), whose toolbar has FastReport's Print command;
+' Print writes them as text to rapor_yazici.txt next to the program (no printer is attached here).
 Imports System.Text.RegularExpressions
 
 Namespace FastReport
@@ -53,6 +53,7 @@ Namespace FastReport
         End Function
 
         Public Sub ShowPrepared()
+            Preview.Report = Me
             Preview.Goster(Baslik, Hazir)
         End Sub
 
@@ -76,6 +77,9 @@ Namespace FastReport.Preview
     Public Class PreviewControl
         Inherits Panel
 
+        ''' <summary>The report shown; the toolbar's Print command prints it.</summary>
+        Public Property Report As Report
+
         Public Sub New()
             AutoScroll = True
             BackColor = Color.White
@@ -90,6 +94,13 @@ Namespace FastReport.Preview
                 Controls.Add(g)
             Next
             Controls.Add(New Label With {.Dock = DockStyle.Top, .Height = 40, .Text = baslik, .Font = New Font(Font.FontFamily, 14, FontStyle.Bold)})
+            Dim arac As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
+            arac.Items.Add(New ToolStripButton("Yazdır", Nothing, Sub() Print()) With {.Name = "Yazdir"})
+            Controls.Add(arac)
+        End Sub
+
+        Public Sub Print()
+            Report.Print()
         End Sub
     End Class
 
