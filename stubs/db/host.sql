@@ -1059,6 +1059,7 @@ INSERT INTO tbl_001_ambar (a_id, a_kod, a_adi, a_subeid) VALUES (1, '1', 'Merkez
 INSERT INTO tbl_001_odetur (a_id, a_adi) VALUES (1, 'NAKİT'), (2, 'KREDİ KARTI TEK'), (3, 'KREDİ KARTI TAKSİT'), (4, 'PUAN İLE ÖDEME');
 INSERT INTO tbl_001_01_maxid (a_id, a_tur, a_kod, a_adi, a_gc, a_sayac) VALUES
     (10, 'FAT', '10', 'Satış Faturası', 'C', 0),
+    (70, 'FAT', '70', 'Perakende Satış Fişi', 'C', 0),
     (23, 'CARI', '23', 'Cari Hesap Fişi', '', 0),
     (29, 'KASA', '29', 'Kasa Tahsil Fişi', 'G', 0),
     (30, 'KASA', '30', 'Kasa Tediye Fişi', 'C', 0),
