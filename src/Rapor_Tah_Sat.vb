@@ -227,28 +227,29 @@ Public Class Rapor_Tah_Sat
         FARE(Me, 0)
     End Sub
     ''' <summary>
-    ''' Fills both work tables exactly as Rapor_Faaliyet does. It then totals the payments instead
-    ''' of listing bills.
+    ''' Fills both work tables as Rapor_Faaliyet does, with the payments of receipts too; Gün Sonu
+    ''' Özeti runs it for its day.
     ''' </summary>
-    Sub Rapor_GunTop()
+    Sub Is_Tablolarini_Doldur()
         Dim sql As String = ""
         Dim dt_Fatura As New DataTable
         Dim sayac As Integer = 0
         Dim Fatid As Long = 0
         Dim Evrak As String = ""
-        Dim dt_vt As New DataTable
         Dim dt_tamgrup As New DataTable
         sql = "DELETE FROM " & KUL.tfrm & "men_gtblsonfat WHERE a_user = " & Val(KUL.KOD) & ""
         SQL_KOS(sql, False)
 
         sql = ""
-        sql = "Select a_subeid, a_fatid, a_ktarih, a_mid, a_yer"
+        ' Receipts (70) and invoices (10) are numbered apart, so a bill is told by its type too; the
+        ' split payment leaves the type of its invoices empty.
+        sql = "Select a_subeid, a_fatid, ISNULL(a_fattur, 10) AS a_fattur, a_ktarih, a_mid, a_yer"
         sql = sql & " FROM " & KUL.tfrm & "men_adskapat"
         sql = sql & " WHERE (a_ktarih between '" & SQL_Tirnak(TbTarih1.TarihUk) & "' and '" & SQL_Tirnak(TbTarih2.TarihUk) & "')"
         If Val(ComboBox2.Text) <> 0 Then
             sql = sql & " AND (a_subeid = " & Val(ComboBox2.Text) & ")"
         End If
-        sql = sql & " GROUP BY a_fatid, a_subeid, a_ktarih, a_mid, a_yer"
+        sql = sql & " GROUP BY a_fatid, a_fattur, a_subeid, a_ktarih, a_mid, a_yer"
         dt_Fatura = SQL_TABLO(sql, "T", False, False, False)
         sayac = 0
         Do While sayac <= dt_Fatura.Rows.Count - 1
@@ -259,7 +260,7 @@ Public Class Rapor_Tah_Sat
             sql = sql & " " & Val(KUL.KOD) & ", "
             sql = sql & " " & sayac + 1 & ", "
             sql = sql & " " & NULN(dt_Fatura, sayac, "a_subeid") & ", "
-            sql = sql & " " & 10 & ", "
+            sql = sql & " " & NULN(dt_Fatura, sayac, "a_fattur") & ", "
             sql = sql & " " & NULN(dt_Fatura, sayac, "a_fatid") & ", "
             sql = sql & " '" & SQL_Tirnak(TTAR.TR2UK(NULA(dt_Fatura, sayac, "a_ktarih"))) & "', "
             sql = sql & " " & NULN(dt_Fatura, sayac, "a_mid") & ", "
@@ -276,17 +277,16 @@ Public Class Rapor_Tah_Sat
         sql = sql & " FROM " & KUL.tper & "faturakapat AS Kapat INNER JOIN"
         sql = sql & " ("
 
-        sql = sql & " SELECT a_subeid, a_fatid, a_mid, a_ktarih, a_yer"
+        sql = sql & " SELECT a_subeid, a_fatid, ISNULL(a_fattur, 10) AS a_fattur, a_mid, a_ktarih, a_yer"
         sql = sql & " FROM " & KUL.tfrm & "men_adskapat"
         sql = sql & " WHERE (a_ktarih Between '" & SQL_Tirnak(TbTarih1.TarihUk) & "' and '" & SQL_Tirnak(TbTarih2.TarihUk) & "')"
         If Val(ComboBox2.Text) <> 0 Then
             sql = sql & " AND (a_subeid = " & Val(ComboBox2.Text) & ")"
         End If
-        sql = sql & " GROUP BY a_subeid, a_fatid, a_mid, a_ktarih, a_yer "
+        sql = sql & " GROUP BY a_subeid, a_fatid, a_fattur, a_mid, a_ktarih, a_yer "
 
         sql = sql & " )"
-        sql = sql & " AS Fatura ON Kapat.a_fid = Fatura.a_fatid"
-        sql = sql & " WHERE(Kapat.a_ftur = 10)"
+        sql = sql & " AS Fatura ON Kapat.a_fid = Fatura.a_fatid AND Kapat.a_ftur = Fatura.a_fattur"
 
         dt_Fatura = SQL_TABLO(sql, "TAHSIL", True, True, True)
 
@@ -335,6 +335,13 @@ Public Class Rapor_Tah_Sat
 
             sayac += 1
         Loop
+    End Sub
+
+    ''' <summary>Fills both work tables, then totals the payments instead of listing bills.</summary>
+    Sub Rapor_GunTop()
+        Is_Tablolarini_Doldur()
+        Dim sql As String = ""
+        Dim dt_vt As New DataTable
 
         sql = ""
         ' One row per user, branch, day, place and cash/bank account, e.g. two cash payments of 40

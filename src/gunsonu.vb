@@ -2,7 +2,8 @@ Imports eyaz.eyazdll4
 
 ''' <summary>
 ''' Gün Sonu Özeti (menu A03_01): the day-end summary of the work tables men_gtblsonfat (closed
-''' bills) and men_gtblson (their payments) that the sales and collection reports fill for this user.
+''' bills) and men_gtblson (their payments), filled for this user and the chosen day by the sales
+''' and collection report's own routine.
 ''' </summary>
 Public Class gunsonu
     Inherits System.Windows.Forms.Form
@@ -32,6 +33,10 @@ Public Class gunsonu
     ''' bank account.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Using R As New Rapor_Tah_Sat
+            R.TbTarih1.TextBox1.Text = TbTarih1.TextBox1.Text : R.TbTarih2.TextBox1.Text = TbTarih1.TextBox1.Text
+            R.Is_Tablolarini_Doldur()
+        End Using
         Dim SQL As String
         Dim Prm As New Dictionary(Of String, Object) From {{"user", CInt(Val(KUL.KOD))}, {"tarih", CDate(TbTarih1.TarihUk)}}
         SQL = "SELECT a_yer, COUNT(1) AS Adet FROM " & KUL.tfrm & "men_gtblsonfat"

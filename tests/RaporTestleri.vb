@@ -7,6 +7,7 @@ Imports ADISYON
 ''' Each report through its own handler, on bills and sales made here: branch 7101 with tables 7101
 ''' (empty) and 7102 (full, an open line of 30); on 15.06.2021 bill 7101 at table 7101 (lines 60 with
 ''' discount 10 and 40, fiscal, paid 90 in cash) and delivery bill 7102 at table 7102 (50, paid 50).
+''' Branch 7102 (depot 7102) with table 7103 closes bills today through the payment screens.
 ''' </summary>
 Public Class RaporTestleri
     Implements IDisposable
@@ -18,9 +19,10 @@ Public Class RaporTestleri
         If Hazir Then Return
         Hazir = True
         Dim d As New Dictionary(Of String, Object) From {{"d", #6/15/2021#}, {"s", #6/15/2021 12:00:00 PM#}, {"c", #1/1/1900 12:00:00 PM#}}
-        For Each s In {"INSERT INTO tbl_001_sube (a_id, a_kod, a_adi) VALUES (7101, 'S901', 'Rapor Şube')",
+        For Each s In {"INSERT INTO tbl_001_sube (a_id, a_kod, a_adi) VALUES (7101, 'S901', 'Rapor Şube'), (7102, 'S902', 'Kapanış Şube')",
+            "INSERT INTO tbl_001_ambar (a_id, a_kod, a_adi, a_subeid) VALUES (7102, 7102, 'Kapanış Depo', 7102)",
             "INSERT INTO tbl_001_men_masayer (a_id, a_kod, a_adi, a_sube) VALUES (7101, 'Y901', 'Rapor Salon', 7101)",
-            "INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_yerid, a_durum, a_sube, a_kisisay) VALUES (7101, 'M901', 'Rapor Masa 1', 7101, 'BOŞ', 7101, 0), (7102, 'M902', 'Rapor Masa 2', 7101, 'DOLU', 7101, 3)",
+            "INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_yerid, a_durum, a_sube, a_kisisay) VALUES (7101, 'M901', 'Rapor Masa 1', 7101, 'BOŞ', 7101, 0), (7102, 'M902', 'Rapor Masa 2', 7101, 'DOLU', 7101, 3), (7103, 'M903', 'Kapanış Masa', 0, 'BOŞ', 7102, 0)",
             "INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_grup1, a_grup2, a_grup3, a_grup4, a_grup5, a_grup6) VALUES (7101, 'RPT1', 'Rapor Çorba', 'G', 'G', 'G', 'G', 'G', 'G'), (7102, 'RPT2', 'Rapor Tatlı', 'G', 'G', 'G', 'G', 'G', 'G')",
             "INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) VALUES (7101, 'C901', 'Rapor Müşteri')",
             "INSERT INTO tbl_001_kasa (a_id, a_kod, a_adi) VALUES (7101, 'K901', 'Rapor Kasa')",
@@ -86,7 +88,8 @@ Public Class RaporTestleri
     End Sub
 
     Private Shared Function Top(t As DataTable, kolon As String, Optional filtre As String = "") As Double
-        Return CDbl(t.Compute("SUM(" & kolon & ")", filtre))
+        Dim v = t.Compute("SUM(" & kolon & ")", filtre)
+        Return If(IsDBNull(v), 0, CDbl(v))
     End Function
 
     <Fact>
@@ -181,14 +184,35 @@ Public Class RaporTestleri
         Assert.Equal({90.0, 50.0}, {Top(t, "a_tutar", "a_adi = 'Rapor Masa 1'"), Top(t, "a_tutar", "a_adi = 'Rapor Masa 2'")})
     End Sub
 
+    ''' <summary>A bill of Rapor Çorba at table 7103 for the amount, closed in Tutarı Kapat; returns the screen.</summary>
+    Private Shared Function Kapat(tutar As Double, fatura As Boolean, kart As Boolean) As Tutar_Kapat
+        Dim ads = New Genel.Adisyon_Fisleri With {.Kayit_Masa_Id = 7103, .Kayit_Sube_Id = 7102, .Kayit_Kullanici_Bilgisi = 1, .Kayit_Tarihi = TTAR.TARIH, .Kayit_Saati = TTAR.SAAT}.Ekle()
+        Assert.True(SQL_KOS("UPDATE tbl_001_men_masa SET a_durum = @d, a_adsnosu = @a WHERE a_id = 7103", New Dictionary(Of String, Object) From {{"d", XL_DOLU}, {"a", ads}}))
+        Genel.AdsUrunEkle("", 7103, 7101, 1, 1, tutar, "", XL_MasaAdisyon, "", 0, 7102, 0, 0, 0, 0, 0, ads)
+        Dim F As New Tutar_Kapat
+        F.L_ANOSU.Text = ads : F.SMASA.Tag = 7103 : F.LCari_Hesap.Tag = 0
+        F.Show()
+        F.R_Fat.Checked = fatura : F.R_Fis.Checked = Not fatura
+        If kart Then F.Button3.PerformClick() Else F.TL_K1.PerformClick()
+        F.Button1.PerformClick()
+        Return F
+    End Function
+
+    Private Function GunSonu() As FR_Goster
+        Return Rapor(Sub() Tikla(Ac(Of gunsonu)().Button1))
+    End Function
+
     <Fact>
-    Public Sub Gun_sonu_ozeti_is_tablolarindan()
-        TahSat(1)
-        Dim f = Ac(Of gunsonu)()
-        f.TbTarih1.TextBox1.Text = Gun
-        Dim r = Rapor(Sub() Tikla(f.Button1))
-        Assert.Equal(2.0, Top(r.R_VERI, "Adet"))
-        Assert.Equal(90.0, Top(r.R_VERI1, "Tut_Top", "a_islemyer = 'Masa Adisyon'"))
+    Public Sub Gun_sonu_ozeti_ve_isletme_gun_sonu_kapanan_adisyonlardan()
+        Dim once = Top(GunSonu().R_VERI, "Adet", "a_yer = '" & XL_MasaAdisyon & "'")
+        Kapat(30, False, False)   ' a receipt paid in cash
+        Kapat(40, True, True)     ' an invoice paid by card
+        Dim r = GunSonu()
+        Assert.Equal(once + 2, Top(r.R_VERI, "Adet", "a_yer = '" & XL_MasaAdisyon & "'"))
+        Assert.Equal({30.0, 40.0}, {Top(r.R_VERI1, "Tut_Top", "a_subead = 'Kapanış Şube' AND a_refadi = 'Merkez Kasa'"), Top(r.R_VERI1, "Tut_Top", "a_subead = 'Kapanış Şube' AND a_refadi = 'Banka'")})
+        Dim f = Ac(Of Rapor_isletme)()
+        f.TbSaat1.TextBox1.Text = "00:00:00" : f.TbSaat2.TextBox1.Text = "23:59:59"
+        Assert.Equal("Perakende Satış Fişi", Rapor(Sub() Tikla(f.Button1)).R_VERI.Select("a_tur = 70")(0)!a_adi)
     End Sub
 
     <Fact>
