@@ -24,6 +24,7 @@ Public Class RaporTestleri
             "INSERT INTO tbl_001_men_masayer (a_id, a_kod, a_adi, a_sube) VALUES (7101, 'Y901', 'Rapor Salon', 7101)",
             "INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_yerid, a_durum, a_sube, a_kisisay) VALUES (7101, 'M901', 'Rapor Masa 1', 7101, 'BOŞ', 7101, 0), (7102, 'M902', 'Rapor Masa 2', 7101, 'DOLU', 7101, 3), (7103, 'M903', 'Kapanış Masa', 0, 'BOŞ', 7102, 0)",
             "INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_grup1, a_grup2, a_grup3, a_grup4, a_grup5, a_grup6) VALUES (7101, 'RPT1', 'Rapor Çorba', 'G', 'G', 'G', 'G', 'G', 'G'), (7102, 'RPT2', 'Rapor Tatlı', 'G', 'G', 'G', 'G', 'G', 'G')",
+            "INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_birim, a_sakdvor) VALUES (7104, 'RPT4', 'Fatura Çorba', 'AD', 18)",
             "INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) VALUES (7101, 'C901', 'Rapor Müşteri')",
             "INSERT INTO tbl_001_kasa (a_id, a_kod, a_adi) VALUES (7101, 'K901', 'Rapor Kasa')",
             "INSERT INTO tbl_001_men_adisyonmas (a_id, a_tarih, a_saat, a_mid, a_subeid) VALUES (7101, @d, @s, 7101, 7101), (7102, @d, @s, 7102, 7101)",
@@ -130,7 +131,7 @@ Public Class RaporTestleri
         Dim d As New Dictionary(Of String, Object) From {{"d", Date.Today}}
         Assert.True(SQL_KOS("INSERT INTO tbl_001_01_stkhmas (a_gc, a_tur, a_id, a_tarih) VALUES ('C', 10, 7103, @d)", d))
         Assert.True(SQL_KOS("INSERT INTO tbl_001_01_stkhdet (a_gc, a_tur, a_id, a_stok_id, a_mik, a_tutar) VALUES ('C', 10, 7103, 7102, 3, 45)", d))
-        Assert.True(SQL_KOS("INSERT INTO tbl_001_men_adskapat (a_adid, a_adsira, a_ktarih, a_fatid) VALUES (7103, 1, @d, 7103)", d))
+        Assert.True(SQL_KOS("INSERT INTO tbl_001_men_adskapat (a_adid, a_adsira, a_ktarih, a_fatid) VALUES (7100, 1, @d, 7103)", d))
         Menu("A03_02_01_Click")
         Dim veri = NULA(SQL_TABLO("SELECT a_veri FROM tbl_001_men_pserver WHERE a_tur = 'RAPOR' AND a_komut = 'YAZ.BAT'"), 0, "a_veri")
         Assert.Matches("Rapor Tatl. +3 +45", veri)
@@ -184,19 +185,23 @@ Public Class RaporTestleri
         Assert.Equal({90.0, 50.0}, {Top(t, "a_tutar", "a_adi = 'Rapor Masa 1'"), Top(t, "a_tutar", "a_adi = 'Rapor Masa 2'")})
     End Sub
 
-    ''' <summary>A bill of Rapor Çorba at table 7103 for the amount, closed in Tutarı Kapat; returns the screen.</summary>
-    Private Shared Function Kapat(tutar As Double, fatura As Boolean, kart As Boolean) As Tutar_Kapat
+    ''' <summary>A bill at table 7103 today: the stock item, so many at the price; returns its id.</summary>
+    Private Shared Function Adisyon(stok As Long, adet As Integer, fiyat As Double) As Long
         Dim ads = New Genel.Adisyon_Fisleri With {.Kayit_Masa_Id = 7103, .Kayit_Sube_Id = 7102, .Kayit_Kullanici_Bilgisi = 1, .Kayit_Tarihi = TTAR.TARIH, .Kayit_Saati = TTAR.SAAT}.Ekle()
         Assert.True(SQL_KOS("UPDATE tbl_001_men_masa SET a_durum = @d, a_adsnosu = @a WHERE a_id = 7103", New Dictionary(Of String, Object) From {{"d", XL_DOLU}, {"a", ads}}))
-        Genel.AdsUrunEkle("", 7103, 7101, 1, 1, tutar, "", XL_MasaAdisyon, "", 0, 7102, 0, 0, 0, 0, 0, ads)
+        Genel.AdsUrunEkle("", 7103, stok, adet, 1, fiyat, "", XL_MasaAdisyon, "", 0, 7102, 0, 0, 0, 0, 0, ads)
+        Return ads
+    End Function
+
+    ''' <summary>A bill of Rapor Çorba for the amount, closed in Tutarı Kapat.</summary>
+    Private Shared Sub Kapat(tutar As Double, fatura As Boolean, kart As Boolean)
         Dim F As New Tutar_Kapat
-        F.L_ANOSU.Text = ads : F.SMASA.Tag = 7103 : F.LCari_Hesap.Tag = 0
+        F.L_ANOSU.Text = Adisyon(7101, 1, tutar) : F.SMASA.Tag = 7103 : F.LCari_Hesap.Tag = 0
         F.Show()
         F.R_Fat.Checked = fatura : F.R_Fis.Checked = Not fatura
         If kart Then F.Button3.PerformClick() Else F.TL_K1.PerformClick()
         F.Button1.PerformClick()
-        Return F
-    End Function
+    End Sub
 
     Private Function GunSonu() As FR_Goster
         Return Rapor(Sub() Tikla(Ac(Of gunsonu)().Button1))
@@ -204,15 +209,41 @@ Public Class RaporTestleri
 
     <Fact>
     Public Sub Gun_sonu_ozeti_ve_isletme_gun_sonu_kapanan_adisyonlardan()
-        Dim once = Top(GunSonu().R_VERI, "Adet", "a_yer = '" & XL_MasaAdisyon & "'")
+        ' the day's bills at tables, and the branch's payments in cash and by card
+        Dim Ozet = Function(r As FR_Goster) New Double() {Top(r.R_VERI, "Adet", "a_yer = '" & XL_MasaAdisyon & "'"),
+            Top(r.R_VERI1, "Tut_Top", "a_subead = 'Kapanış Şube' AND a_refadi = 'Merkez Kasa'"), Top(r.R_VERI1, "Tut_Top", "a_subead = 'Kapanış Şube' AND a_refadi = 'Banka'")}
+        Dim once = Ozet(GunSonu())
         Kapat(30, False, False)   ' a receipt paid in cash
         Kapat(40, True, True)     ' an invoice paid by card
-        Dim r = GunSonu()
-        Assert.Equal(once + 2, Top(r.R_VERI, "Adet", "a_yer = '" & XL_MasaAdisyon & "'"))
-        Assert.Equal({30.0, 40.0}, {Top(r.R_VERI1, "Tut_Top", "a_subead = 'Kapanış Şube' AND a_refadi = 'Merkez Kasa'"), Top(r.R_VERI1, "Tut_Top", "a_subead = 'Kapanış Şube' AND a_refadi = 'Banka'")})
+        Assert.Equal({once(0) + 2, once(1) + 30, once(2) + 40}, Ozet(GunSonu()))
         Dim f = Ac(Of Rapor_isletme)()
         f.TbSaat1.TextBox1.Text = "00:00:00" : f.TbSaat2.TextBox1.Text = "23:59:59"
         Assert.Equal("Perakende Satış Fişi", Rapor(Sub() Tikla(f.Button1)).R_VERI.Select("a_tur = 70")(0)!a_adi)
+    End Sub
+
+    ''' <summary>Ürünleri Kapat as an invoice with printing set, then Yazdır: 2 × 59 (VAT 18 inside) for 118.</summary>
+    <Fact>
+    Public Sub Urun_kapatmada_yazdirilan_fatura_satirlari()
+        Dim ads = Adisyon(7104, 2, 59)
+        Assert.True(SQL_KOS("INSERT INTO tbl_001_men_tanim (a_id) SELECT 1 WHERE NOT EXISTS (SELECT 1 FROM tbl_001_men_tanim)"))
+        Assert.True(SQL_KOS("UPDATE tbl_001_men_tanim SET a_fatyaz = 1"))
+        Try
+            Dim F As New Tahsilat2
+            Acilan.Add(F)
+            F.L_ANOSU.Text = ads : F.SMASA.Tag = 7103
+            F.Show()
+            CType(F.ButMasaPan1.FLP.Controls(0), Button).PerformClick()
+            F.R_Fat.Checked = True
+            F.TL_K1.PerformClick()
+            F.Button1.PerformClick()
+            Dim dosya = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rapor_yazici.txt")
+            Dim boy = If(IO.File.Exists(dosya), IO.File.ReadAllText(dosya).Length, 0)
+            F.SimpleButton2.PerformClick()
+            Dim yazi = IO.File.ReadAllText(dosya).Substring(boy)
+            Assert.Equal(2, Text.RegularExpressions.Regex.Matches(yazi, "\| Fatura Çorba \|[^|]*\|[^|]*\| 2 \| 59 \| 18 \|([^|]*\|){8} 118 \|").Count)
+        Finally
+            SQL_KOS("UPDATE tbl_001_men_tanim SET a_fatyaz = 0")
+        End Try
     End Sub
 
     <Fact>

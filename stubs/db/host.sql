@@ -944,79 +944,30 @@ CREATE TABLE tbl_dovkur (
     a_x2satis          double precision
 );
 
-CREATE TABLE tbl_fatklm (
-    a_ack              varchar(250),
-    a_adr_adi          varchar(250),
-    a_adr_adres1       varchar(250),
-    a_adr_adres2       varchar(250),
-    a_adr_adres3       varchar(250),
-    a_adr_email        varchar(250),
-    a_adr_fax          varchar(250),
-    a_adr_gsm          varchar(250),
-    a_adr_pkod         varchar(250),
-    a_adr_sehir        varchar(250),
-    a_adr_tel          varchar(250),
-    a_adr_ulke         varchar(250),
-    a_adr_ulkes        varchar(250),
-    a_adr_vdaire       varchar(250),
-    a_adr_vnosu        varchar(250),
-    a_adr_web          varchar(250),
-    a_ambar_id         integer,
-    a_aratoplam        double precision,
-    a_atar             timestamp(0),
-    a_brmfiy           double precision,
-    a_durum            varchar(250),
-    a_fatfiyat         double precision,
-    a_gc               varchar(250),
-    a_id               integer,
-    a_irsaliyeler      varchar(250),
-    a_irsaliyeler1     varchar(250),
-    a_irsaliyeler2     varchar(250),
-    a_irsaliyeler3     varchar(250),
-    a_irsaliyeler4     varchar(250),
-    a_isk              double precision,
-    a_isk1             double precision,
-    a_isk2             double precision,
-    a_isk3             double precision,
-    a_isk4             double precision,
-    a_isk5             double precision,
-    a_isktut           double precision,
-    a_kdv              double precision,
-    a_kdvtut           double precision,
-    a_km1              double precision,
-    a_km2              double precision,
-    a_km3              double precision,
-    a_km4              double precision,
-    a_km5              double precision,
-    a_ko1              integer,
-    a_ko2              integer,
-    a_ko3              integer,
-    a_ko4              integer,
-    a_ko5              integer,
-    a_kt1              double precision,
-    a_kt2              double precision,
-    a_kt3              double precision,
-    a_kt4              double precision,
-    a_kt5              double precision,
-    a_mik              double precision,
-    a_oivt             double precision,
-    a_oivy             double precision,
-    a_otvt             double precision,
-    a_otvy             double precision,
-    a_sbrm             varchar(250),
-    a_sbrmcrp          double precision,
-    a_sbrmfiy          double precision,
-    a_sbrmmik          double precision,
-    a_sira             integer,
-    a_slot1            integer,
-    a_slot2            integer,
-    a_slot3            integer,
-    a_slot4            integer,
-    a_slot5            integer,
-    a_stok_id          integer,
-    a_tur              integer,
-    a_tutar            double precision
-);
+-- The accounting program's print form of invoice lines, read by the invoice print (joined on a_gc,
+-- a_tur, a_id): the lines of tbl_001_01_stkhdet, unit price and amount including VAT. An invoice (10)
+-- made from a bill has its VAT inside the line (the invoice stand-in stores it so); the lines of
+-- other documents get it on top. The form's address, waybill, slot and VAT-breakdown fields have no
+-- source here and stay empty.
+CREATE VIEW tbl_fatklm AS SELECT
+    a_gc, a_tur, a_id, a_sira, a_stok_id, a_ambar_id, a_mik, a_kdv, a_kdvtut,
+    CASE WHEN a_tur = 10 THEN a_brmfiy ELSE a_brmfiy * (100 + a_kdv) / 100 END AS a_brmfiy,
+    CASE WHEN a_tur = 10 THEN a_tutar ELSE a_tutar + a_kdvtut END AS a_tutar,
+    a_isk, a_isk1, a_isk2, a_isk3, a_isk4, a_isk5, a_isktut, a_ack, a_durum, a_atar,
+    a_sbrm, a_sbrmcrp, a_sbrmmik, a_sbrmfiy, a_otv AS a_otvy, a_otvtut AS a_otvt, a_brmfiy AS a_fatfiyat,
+    NULL::double precision AS a_oivy, NULL::double precision AS a_oivt, NULL::double precision AS a_aratoplam,
+    NULL::integer AS a_ko1, NULL::integer AS a_ko2, NULL::integer AS a_ko3, NULL::integer AS a_ko4, NULL::integer AS a_ko5,
+    NULL::double precision AS a_km1, NULL::double precision AS a_km2, NULL::double precision AS a_km3, NULL::double precision AS a_km4, NULL::double precision AS a_km5,
+    NULL::double precision AS a_kt1, NULL::double precision AS a_kt2, NULL::double precision AS a_kt3, NULL::double precision AS a_kt4, NULL::double precision AS a_kt5,
+    NULL::integer AS a_slot1, NULL::integer AS a_slot2, NULL::integer AS a_slot3, NULL::integer AS a_slot4, NULL::integer AS a_slot5,
+    NULL::varchar(250) AS a_irsaliyeler, NULL::varchar(250) AS a_irsaliyeler1, NULL::varchar(250) AS a_irsaliyeler2,
+    NULL::varchar(250) AS a_irsaliyeler3, NULL::varchar(250) AS a_irsaliyeler4,
+    NULL::varchar(250) AS a_adr_adi, NULL::varchar(250) AS a_adr_adres1, NULL::varchar(250) AS a_adr_adres2,
+    NULL::varchar(250) AS a_adr_adres3, NULL::varchar(250) AS a_adr_email, NULL::varchar(250) AS a_adr_fax,
+    NULL::varchar(250) AS a_adr_gsm, NULL::varchar(250) AS a_adr_pkod, NULL::varchar(250) AS a_adr_sehir,
+    NULL::varchar(250) AS a_adr_tel, NULL::varchar(250) AS a_adr_ulke, NULL::varchar(250) AS a_adr_ulkes,
+    NULL::varchar(250) AS a_adr_vdaire, NULL::varchar(250) AS a_adr_vnosu, NULL::varchar(250) AS a_adr_web
+FROM tbl_001_01_stkhdet;
 
 CREATE TABLE tbl_sevk_statu (
     a_adi              varchar(250),
@@ -1051,6 +1002,8 @@ INSERT INTO tbl_user (a_id, a_kod, a_adi, a_grpid, a_perid) VALUES (1, '1', 'Yö
 INSERT INTO tbl_user_grp (a_id, a_tur) VALUES (1, 1);
 INSERT INTO tbl_userfrm (a_userid, a_firma, a_kasaid, a_bankaid, a_depoid, a_bbkod) VALUES (1, 1, 1, 1, 1, 0);
 INSERT INTO tbl_001_sube (a_id, a_kod, a_adi) VALUES (1, '1', 'Merkez');
+-- The walk-in customer, whom the payment screens bill when no customer is chosen.
+INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) VALUES (1, '1', 'Perakende');
 INSERT INTO tbl_001_sube_kul (a_subeid, a_userid) VALUES (1, 1);
 INSERT INTO tbl_001_kasa (a_id, a_kod, a_adi) VALUES (1, '1', 'Merkez Kasa');
 INSERT INTO tbl_001_banka (a_id, a_kod, a_adi) VALUES (1, '1', 'Banka');
