@@ -7,6 +7,7 @@ Imports ADISYON
 ''' Each report through its own handler, on bills and sales made here: branch 7101 with tables 7101
 ''' (empty) and 7102 (full, an open line of 30); on 15.06.2021 bill 7101 at table 7101 (lines 60 with
 ''' discount 10 and 40, fiscal, paid 90 in cash) and delivery bill 7102 at table 7102 (50, paid 50).
+''' Branch 7102 (depot 7102) with table 7103 closes bills today through the payment screens.
 ''' </summary>
 Public Class RaporTestleri
     Implements IDisposable
@@ -18,10 +19,12 @@ Public Class RaporTestleri
         If Hazir Then Return
         Hazir = True
         Dim d As New Dictionary(Of String, Object) From {{"d", #6/15/2021#}, {"s", #6/15/2021 12:00:00 PM#}, {"c", #1/1/1900 12:00:00 PM#}}
-        For Each s In {"INSERT INTO tbl_001_sube (a_id, a_kod, a_adi) VALUES (7101, 'S901', 'Rapor Şube')",
+        For Each s In {"INSERT INTO tbl_001_sube (a_id, a_kod, a_adi) VALUES (7101, 'S901', 'Rapor Şube'), (7102, 'S902', 'Kapanış Şube')",
+            "INSERT INTO tbl_001_ambar (a_id, a_kod, a_adi, a_subeid) VALUES (7102, 7102, 'Kapanış Depo', 7102)",
             "INSERT INTO tbl_001_men_masayer (a_id, a_kod, a_adi, a_sube) VALUES (7101, 'Y901', 'Rapor Salon', 7101)",
-            "INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_yerid, a_durum, a_sube, a_kisisay) VALUES (7101, 'M901', 'Rapor Masa 1', 7101, 'BOŞ', 7101, 0), (7102, 'M902', 'Rapor Masa 2', 7101, 'DOLU', 7101, 3)",
+            "INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_yerid, a_durum, a_sube, a_kisisay) VALUES (7101, 'M901', 'Rapor Masa 1', 7101, 'BOŞ', 7101, 0), (7102, 'M902', 'Rapor Masa 2', 7101, 'DOLU', 7101, 3), (7103, 'M903', 'Kapanış Masa', 0, 'BOŞ', 7102, 0)",
             "INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_grup1, a_grup2, a_grup3, a_grup4, a_grup5, a_grup6) VALUES (7101, 'RPT1', 'Rapor Çorba', 'G', 'G', 'G', 'G', 'G', 'G'), (7102, 'RPT2', 'Rapor Tatlı', 'G', 'G', 'G', 'G', 'G', 'G')",
+            "INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_birim, a_sakdvor) VALUES (7104, 'RPT4', 'Fatura Çorba', 'AD', 18)",
             "INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) VALUES (7101, 'C901', 'Rapor Müşteri')",
             "INSERT INTO tbl_001_kasa (a_id, a_kod, a_adi) VALUES (7101, 'K901', 'Rapor Kasa')",
             "INSERT INTO tbl_001_men_adisyonmas (a_id, a_tarih, a_saat, a_mid, a_subeid) VALUES (7101, @d, @s, 7101, 7101), (7102, @d, @s, 7102, 7101)",
@@ -38,7 +41,10 @@ Public Class RaporTestleri
         Next
     End Sub
 
-    ''' <summary>Runs a report job and returns the viewer it opened; none of its statements may fail.</summary>
+    ''' <summary>
+    ''' Runs a report job and returns the viewer it opened; none of its statements may fail. The
+    ''' preview's Print command then appends each row shown to the printer file.
+    ''' </summary>
     Private Shared Function Rapor(is_ As Action) As FR_Goster
         ' new SQL errors: those the error thread moved into SQL_RC meanwhile and the one still waiting
         Dim n = Genel.SQL_RC.Count, once = X_SQL_HATASI.Hata_SQL_Hata_SYNC
@@ -46,7 +52,18 @@ Public Class RaporTestleri
         Dim yeni = Genel.SQL_RC.ToArray().Skip(n).Where(Function(h) h.Hata_SQL_Hata_SYNC <> once).Select(Function(h) h.Hata_Metni).ToList()
         If X_SQL_HATASI.Hata_SQL_Hata_SYNC <> "" AndAlso X_SQL_HATASI.Hata_SQL_Hata_SYNC <> once Then yeni.Add(X_SQL_HATASI.Hata_Metni)
         Assert.Empty(yeni)
-        Return Application.OpenForms.OfType(Of FR_Goster)().Last()
+        Dim f = Application.OpenForms.OfType(Of FR_Goster)().Last()
+        Dim onizleme = f.Controls.OfType(Of FastReport.Preview.PreviewControl)().Single()
+        Dim dosya = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rapor_yazici.txt")
+        Dim boy = If(IO.File.Exists(dosya), IO.File.ReadAllText(dosya).Length, 0)
+        onizleme.Controls.OfType(Of ToolStrip)().Single().Items("Yazdir").PerformClick()
+        Dim yazi = IO.File.ReadAllText(dosya).Substring(boy)
+        For Each g In onizleme.Controls.OfType(Of DataGridView)()
+            For Each r As DataRow In CType(g.DataSource, DataTable).Rows
+                Assert.Contains(String.Join(" | ", r.ItemArray) & Environment.NewLine, yazi)
+            Next
+        Next
+        Return f
     End Function
 
     Private Shared Sub Menu(ad As String)
@@ -72,7 +89,8 @@ Public Class RaporTestleri
     End Sub
 
     Private Shared Function Top(t As DataTable, kolon As String, Optional filtre As String = "") As Double
-        Return CDbl(t.Compute("SUM(" & kolon & ")", filtre))
+        Dim v = t.Compute("SUM(" & kolon & ")", filtre)
+        Return If(IsDBNull(v), 0, CDbl(v))
     End Function
 
     <Fact>
@@ -113,7 +131,7 @@ Public Class RaporTestleri
         Dim d As New Dictionary(Of String, Object) From {{"d", Date.Today}}
         Assert.True(SQL_KOS("INSERT INTO tbl_001_01_stkhmas (a_gc, a_tur, a_id, a_tarih) VALUES ('C', 10, 7103, @d)", d))
         Assert.True(SQL_KOS("INSERT INTO tbl_001_01_stkhdet (a_gc, a_tur, a_id, a_stok_id, a_mik, a_tutar) VALUES ('C', 10, 7103, 7102, 3, 45)", d))
-        Assert.True(SQL_KOS("INSERT INTO tbl_001_men_adskapat (a_adid, a_adsira, a_ktarih, a_fatid) VALUES (7103, 1, @d, 7103)", d))
+        Assert.True(SQL_KOS("INSERT INTO tbl_001_men_adskapat (a_adid, a_adsira, a_ktarih, a_fatid) VALUES (7100, 1, @d, 7103)", d))
         Menu("A03_02_01_Click")
         Dim veri = NULA(SQL_TABLO("SELECT a_veri FROM tbl_001_men_pserver WHERE a_tur = 'RAPOR' AND a_komut = 'YAZ.BAT'"), 0, "a_veri")
         Assert.Matches("Rapor Tatl. +3 +45", veri)
@@ -167,14 +185,65 @@ Public Class RaporTestleri
         Assert.Equal({90.0, 50.0}, {Top(t, "a_tutar", "a_adi = 'Rapor Masa 1'"), Top(t, "a_tutar", "a_adi = 'Rapor Masa 2'")})
     End Sub
 
+    ''' <summary>A bill at table 7103 today: the stock item, so many at the price; returns its id.</summary>
+    Private Shared Function Adisyon(stok As Long, adet As Integer, fiyat As Double) As Long
+        Dim ads = New Genel.Adisyon_Fisleri With {.Kayit_Masa_Id = 7103, .Kayit_Sube_Id = 7102, .Kayit_Kullanici_Bilgisi = 1, .Kayit_Tarihi = TTAR.TARIH, .Kayit_Saati = TTAR.SAAT}.Ekle()
+        Assert.True(SQL_KOS("UPDATE tbl_001_men_masa SET a_durum = @d, a_adsnosu = @a WHERE a_id = 7103", New Dictionary(Of String, Object) From {{"d", XL_DOLU}, {"a", ads}}))
+        Genel.AdsUrunEkle("", 7103, stok, adet, 1, fiyat, "", XL_MasaAdisyon, "", 0, 7102, 0, 0, 0, 0, 0, ads)
+        Return ads
+    End Function
+
+    ''' <summary>A bill of Rapor Çorba for the amount, closed in Tutarı Kapat.</summary>
+    Private Shared Sub Kapat(tutar As Double, fatura As Boolean, kart As Boolean)
+        Dim F As New Tutar_Kapat
+        F.L_ANOSU.Text = Adisyon(7101, 1, tutar) : F.SMASA.Tag = 7103 : F.LCari_Hesap.Tag = 0
+        F.Show()
+        F.R_Fat.Checked = fatura : F.R_Fis.Checked = Not fatura
+        If kart Then F.Button3.PerformClick() Else F.TL_K1.PerformClick()
+        F.Button1.PerformClick()
+    End Sub
+
+    Private Function GunSonu() As FR_Goster
+        Return Rapor(Sub() Tikla(Ac(Of gunsonu)().Button1))
+    End Function
+
     <Fact>
-    Public Sub Gun_sonu_ozeti_is_tablolarindan()
-        TahSat(1)
-        Dim f = Ac(Of gunsonu)()
-        f.TbTarih1.TextBox1.Text = Gun
-        Dim r = Rapor(Sub() Tikla(f.Button1))
-        Assert.Equal(2.0, Top(r.R_VERI, "Adet"))
-        Assert.Equal(90.0, Top(r.R_VERI1, "Tut_Top", "a_islemyer = 'Masa Adisyon'"))
+    Public Sub Gun_sonu_ozeti_ve_isletme_gun_sonu_kapanan_adisyonlardan()
+        ' the day's bills at tables, and the branch's payments in cash and by card
+        Dim Ozet = Function(r As FR_Goster) New Double() {Top(r.R_VERI, "Adet", "a_yer = '" & XL_MasaAdisyon & "'"),
+            Top(r.R_VERI1, "Tut_Top", "a_subead = 'Kapanış Şube' AND a_refadi = 'Merkez Kasa'"), Top(r.R_VERI1, "Tut_Top", "a_subead = 'Kapanış Şube' AND a_refadi = 'Banka'")}
+        Dim once = Ozet(GunSonu())
+        Kapat(30, False, False)   ' a receipt paid in cash
+        Kapat(40, True, True)     ' an invoice paid by card
+        Assert.Equal({once(0) + 2, once(1) + 30, once(2) + 40}, Ozet(GunSonu()))
+        Dim f = Ac(Of Rapor_isletme)()
+        f.TbSaat1.TextBox1.Text = "00:00:00" : f.TbSaat2.TextBox1.Text = "23:59:59"
+        Assert.Equal("Perakende Satış Fişi", Rapor(Sub() Tikla(f.Button1)).R_VERI.Select("a_tur = 70")(0)!a_adi)
+    End Sub
+
+    ''' <summary>Ürünleri Kapat as an invoice with printing set, then Yazdır: 2 × 59 (VAT 18 inside) for 118.</summary>
+    <Fact>
+    Public Sub Urun_kapatmada_yazdirilan_fatura_satirlari()
+        Dim ads = Adisyon(7104, 2, 59)
+        Assert.True(SQL_KOS("INSERT INTO tbl_001_men_tanim (a_id) SELECT 1 WHERE NOT EXISTS (SELECT 1 FROM tbl_001_men_tanim)"))
+        Assert.True(SQL_KOS("UPDATE tbl_001_men_tanim SET a_fatyaz = 1"))
+        Try
+            Dim F As New Tahsilat2
+            Acilan.Add(F)
+            F.L_ANOSU.Text = ads : F.SMASA.Tag = 7103
+            F.Show()
+            CType(F.ButMasaPan1.FLP.Controls(0), Button).PerformClick()
+            F.R_Fat.Checked = True
+            F.TL_K1.PerformClick()
+            F.Button1.PerformClick()
+            Dim dosya = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rapor_yazici.txt")
+            Dim boy = If(IO.File.Exists(dosya), IO.File.ReadAllText(dosya).Length, 0)
+            F.SimpleButton2.PerformClick()
+            Dim yazi = IO.File.ReadAllText(dosya).Substring(boy)
+            Assert.Equal(2, Text.RegularExpressions.Regex.Matches(yazi, "\| Fatura Çorba \|[^|]*\|[^|]*\| 2 \| 59 \| 18 \|([^|]*\|){8} 118 \|").Count)
+        Finally
+            SQL_KOS("UPDATE tbl_001_men_tanim SET a_fatyaz = 0")
+        End Try
     End Sub
 
     <Fact>
