@@ -271,12 +271,10 @@ Tekrar:
                                 XSQLM += " WHERE  MDET.a_id=" & stokRow("a_stokid")
                                 Dim TBLM As DataTable = eyaz.eyazdll4.SQL_TABLO_2005(XSQLM)
 
-                                Dim UIDX As YemekSepetiUrun = UID
-
                                 ' The whole menu price goes on the first part row, and the other parts
                                 ' keep the 0.00 from the query. For example, a price of 12.50 and a
                                 ' quantity of 2 put 25.00 on row 0.
-                                TBLM.Rows(0)("a_fiyat") = UIDX.Price * UIDX.Quantity
+                                TBLM.Rows(0)("a_fiyat") = UID.Price * UID.Quantity
                                 Genel.AdsMenuEkle(A_Masa_ID, TBLM, "Paket Adisyon", cari.Id, eyaz.eyazdll4.KUL.ID_SUBE, 0, A_ADS_ID)
 
                             End If
