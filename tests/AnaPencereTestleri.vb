@@ -15,8 +15,9 @@ Public Class AnaPencereTestleri
 
     ''' <summary>The user's menu rights as at load: no maximised window's buttons in the menu bar.</summary>
     Private Sub Yetkiler(kullanici As Long)
-        For Each C As Form In A.MdiChildren
-            C.WindowState = FormWindowState.Normal
+        ' Mono can leave a closed maximised window's buttons behind, so they are taken out here
+        For Each I In A.MenuStrip1.Items.Cast(Of ToolStripItem).Where(Function(T) T.GetType.FullName.Contains("MdiControlStrip")).ToArray
+            A.MenuStrip1.Items.Remove(I)
         Next
         A.yetki_sifirla()
         A.yetki_getir(kullanici)

@@ -76,8 +76,8 @@ Public Class TanimTestleri1
         F.Button2.PerformClick()
         Dim Id As Long = Deger("SELECT a_id AS n FROM tbl_001_sube WHERE a_adi = 'Kadıköy'")
         F.DGV1.CurrentCell = F.DGV1.Rows(CType(F.DGV1.DataSource, DataTable).Rows.Count - 1).Cells(0)
-        CType(F.DGV2.DataSource, DataTable).Rows(0)("Sec") = True
-        CType(F.DGV3.DataSource, DataTable).Rows(0)("Sec") = True
+        CType(F.DGV2.DataSource, DataTable).Select("a_id = 1")(0)("Sec") = True
+        CType(F.DGV3.DataSource, DataTable).Select("a_id = 1")(0)("Sec") = True
         F.Button2.PerformClick()
         Assert.Equal(1L, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_sube_user WHERE a_sid = " & Id & " AND a_uid = 1"))
         Assert.Equal(1L, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_sube_depo WHERE a_sid = " & Id & " AND a_did = 1"))
