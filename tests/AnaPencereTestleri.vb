@@ -9,10 +9,6 @@ Public Class AnaPencereTestleri
         Ortam.Baslat()
     End Sub
 
-    Private Shared Function Deger(sql As String) As Double
-        Return NULD(Ortam.Tablo(sql), 0, "n")
-    End Function
-
     ''' <summary>The user's menu rights as at load: no maximised window's buttons in the menu bar.</summary>
     Private Sub Yetkiler(kullanici As Long)
         ' Mono can leave a closed maximised window's buttons behind, so they are taken out here
@@ -112,7 +108,7 @@ Public Class AnaPencereTestleri
                     Dim K = F.DGV1.GetCellDisplayRectangle(Hucre.ColumnIndex, S.Index, False)
                     Dim E As New MouseEventArgs(MouseButtons.Left, 1, K.X + K.Width \ 2, K.Y + K.Height \ 2, 0)
                     For Each Olay In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
-                        GetType(DataGridView).GetMethod(Olay, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.DGV1, {E})
+                        Cagir(F.DGV1, Olay, E)
                     Next
                 Next
                 F.B_Sec.PerformClick()
@@ -176,7 +172,7 @@ Public Class AnaPencereTestleri
             F.TextBox1.Focus()
             For Each K As String In {"A", "5", "Sil", "Ş"}
                 Dim B As Control = F.Btn_Klavye1.Controls.Cast(Of Control).First(Function(c) c.Text = K)
-                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(B, {EventArgs.Empty})
+                Cagir(B, "OnClick", EventArgs.Empty)
             Next
             Assert.Equal("AŞ", F.TextBox1.Text)
         End Using

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Xunit
 Imports eyaz.eyazdll4
 
@@ -25,16 +24,12 @@ Public Class OdaTestleri
         Next
     End Sub
 
-    Private Shared Function Deger(sql As String) As Double
-        Return NULD(Ortam.Tablo(sql), 0, "n")
-    End Function
-
     <Fact>
     Public Sub Oda_Hizmeti_Odaya_Yazilir_Ve_Adisyon_Kapanir()
         Dim F As New ADISYON.Satis_Oda
         F.Show()
         F.TextBox4.Text = "1"
-        F.GetType().GetMethod("TextBox4_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {F.TextBox4, New KeyPressEventArgs(ChrW(13))})
+        Cagir(F, "TextBox4_KeyPress", F.TextBox4, New KeyPressEventArgs(ChrW(13)))
         Assert.True(F.TabControl2.Visible)
         F.X_Komut(F.flw_odalar.Controls.OfType(Of ADISYON.Kontrol_Odalar).First(Function(k) k.Numarasi = "K96"), EventArgs.Empty)
         F.ListBox4.SelectedIndex = F.ListBox4.Items.Cast(Of String).ToList.FindIndex(Function(s) s.EndsWith(" 9601"))

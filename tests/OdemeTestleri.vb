@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Xunit
 Imports eyaz.eyazdll4
 
@@ -47,17 +46,12 @@ Public Class OdemeTestleri
 
     ''' <summary>Customer Ali is picked in the musteri dialog that the click ad of form F (of type T) opens.</summary>
     Private Shared Sub Ali_Sec(Of T As Form)(F As T, ad As String)
-        Dim zaman As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler zaman.Tick, Sub()
-                                   Dim M = Application.OpenForms.OfType(Of ADISYON.musteri).FirstOrDefault
-                                   If M Is Nothing OrElse Not M.Visible Then Return
-                                   zaman.Stop()
-                                   M.TextBox1.Text = "Ali"
-                                   M.Button1.PerformClick()
-                                   M.Button2.PerformClick()
-                               End Sub
-        zaman.Start()
-        GetType(T).GetMethod(ad, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {F, EventArgs.Empty})
+        Dialogda(Of ADISYON.musteri)(Sub(M)
+                                         M.TextBox1.Text = "Ali"
+                                         M.Button1.PerformClick()
+                                         M.Button2.PerformClick()
+                                     End Sub)
+        GetType(T).GetMethod(ad, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F, EventArgs.Empty}) ' Gider runs Cari_Tahsilat's own handler
         Assert.True(F.Enabled And ADISYON.Genel.F_Ana.Enabled) ' the closed dialog leaves the program usable
     End Sub
 

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Xunit
 Imports eyaz.eyazdll4
 Imports ADISYON
@@ -67,7 +66,7 @@ Public Class RaporTestleri
     End Function
 
     Private Shared Sub Menu(ad As String)
-        GetType(ANA).GetMethod(ad, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Genel.F_Ana, {Nothing, EventArgs.Empty})
+        Cagir(Genel.F_Ana, ad, Nothing, EventArgs.Empty)
     End Sub
 
     Private ReadOnly Acilan As New List(Of Form)
@@ -85,7 +84,7 @@ Public Class RaporTestleri
 
     ''' <summary>The button's click handler, also while a dialog left open elsewhere disables the main window.</summary>
     Private Shared Sub Tikla(b As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+        Cagir(b, "OnClick", EventArgs.Empty)
     End Sub
 
     Private Shared Function Top(t As DataTable, kolon As String, Optional filtre As String = "") As Double

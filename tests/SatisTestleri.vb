@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Xunit
 Imports eyaz.eyazdll4
 
@@ -25,26 +24,6 @@ Public Class SatisTestleri
                        "INSERT INTO tbl_001_men_iptal_neden (a_id, a_kod, a_adi) VALUES (95, 'B', 'Bozuk')"}
             Assert.True(SQL_KOS(S, False), S)
         Next
-    End Sub
-
-    Private Shared Function Deger(sql As String) As Double
-        Return NULD(Ortam.Tablo(sql), 0, "n")
-    End Function
-
-    Private Shared Sub Cagir(nesne As Object, ad As String, ParamArray args As Object())
-        nesne.GetType().GetMethod(ad, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nesne, args)
-    End Sub
-
-    ''' <summary>Runs islem on the next modal form of type T once it is open.</summary>
-    Private Shared Sub Dialogda(Of T As Form)(islem As Action(Of T))
-        Dim zaman As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler zaman.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault
-                                   If f Is Nothing OrElse Not f.Visible Then Return
-                                   zaman.Stop()
-                                   islem(f)
-                               End Sub
-        zaman.Start()
     End Sub
 
     ''' <summary>The table screen with table Masa picked on the map of area 95.</summary>

@@ -105,7 +105,7 @@ Public Class TanimTestleri2
         F.DGV1.BeginEdit(False) ' its product chosen from the list
         Dim L As ComboBox = F.DGV1.EditingControl
         L.SelectedValue = 9201
-        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(L, {EventArgs.Empty})
+        Cagir(L, "OnSelectionChangeCommitted", EventArgs.Empty)
         Satir(F.DGV1, "a_not", "Sade")
         F.DGV1.BeginEdit(False)
         Assert.Equal("", F.DGV1.EditingControl.Text) ' no product shown where none was chosen

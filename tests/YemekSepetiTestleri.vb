@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Xunit
 Imports eyaz.eyazdll4
 Imports DevExpress.XtraEditors.Controls
@@ -217,19 +216,4 @@ Public Class YemekSepetiTestleri
               New DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs(frm.XtraTabControl1.CustomHeaderButtons(0)))
     End Sub
 
-    Private Shared Sub Cagir(nesne As Object, ad As String, ParamArray args As Object())
-        nesne.GetType().GetMethod(ad, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nesne, args)
-    End Sub
-
-    ''' <summary>Runs islem on the next modal form of type T once it is open.</summary>
-    Private Shared Sub Dialogda(Of T As Form)(islem As Action(Of T))
-        Dim zaman As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler zaman.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault
-                                   If f Is Nothing OrElse Not f.Visible Then Return
-                                   zaman.Stop()
-                                   islem(f)
-                               End Sub
-        zaman.Start()
-    End Sub
 End Class
