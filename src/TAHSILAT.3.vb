@@ -346,6 +346,7 @@ Partial Public Class tahsilat
             If Val(MYZ.Label1.Tag) <> 0 Then
                 Label5.Text = MYZ.Label1.Text
                 CID = MYZ.Label1.Tag
+                If PUAN Then PUAN_BUL(CID) : PUAN_DUZELT("Kapalı")
                 ' The chosen customer's a_iskoran value is loaded into TNsayi1 before Button3 is
                 ' clicked.
                 TNsayi1.TextBox1.Text = Val(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_iskoran", CID))
@@ -366,6 +367,7 @@ Partial Public Class tahsilat
         Label5.Text = VT_BILGI(KUL.tfrm & "cari", "a_id", "a_adi", 1)
         Label5.Tag = 1
         CID = 1
+        If PUAN Then PUAN_BUL(CID) : PUAN_DUZELT("Kapalı")
         sqlC = ""
         ' Both the table and every bill row of this table (MAID) are switched, so they keep the
         ' same customer.
@@ -472,8 +474,8 @@ Partial Public Class tahsilat
         ' New total = existing balance (Label60) + points earned now (Label59). Example: 350 + 10
         ' = 360.
         Label58.Text = Val(V_SIL(Label60.Text)) + Val(V_SIL(Label59.Text))
-        ' Money value = total points * PYTL * PPUAN.
-        Label57.Text = Val(V_SIL(Label58.Text)) * PYTL * PPUAN
+        ' Money value = total points * PYTL / PPUAN, as PUAN_KAYIT converts.
+        Label57.Text = Val(V_SIL(Label58.Text)) * PYTL / PPUAN
 
     End Sub
 

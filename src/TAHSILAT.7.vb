@@ -166,9 +166,7 @@ Partial Public Class tahsilat
             If Val(TextBox23.Text) = 0 Then
                 MKUTU("Harcanacak Puan YTL girilmemiş lütfen giriş yapınız.", "T", "Dikkat") : TextBox23.Focus() : Exit Sub
             End If
-            ' Here the points limit is checked against Label5, while the LostFocus check uses
-            ' Label8.Tag.
-            If Val(TextBox23.Text) > Val(Label5.Text) Then
+            If Val(TextBox23.Text) > Val(Label8.Tag) Then
                 MKUTU("Harcanacak Puan YTL Alış veriş tutarından büyük olamaz.", "T", "Dikkat") : TextBox23.Focus() : Exit Sub
             End If
         End If
@@ -180,9 +178,9 @@ Partial Public Class tahsilat
         If ComboBox15.Text = "NAKİT" Then
             ' Cash draws from the till list, and every other type from the bank list. Each is
             ' preset to the user's default and then aligned with its parallel list.
-            Label69.Text = "Kasa" : kasa_doldur() : ComboBox16.Text = KUL.ID_KASA : ComboBox16.SelectedIndex = ComboBox16_1.SelectedIndex
+            Label69.Text = "Kasa" : kasa_doldur() : ComboBox16_1.Text = KUL.ID_KASA : ComboBox16.SelectedIndex = ComboBox16_1.SelectedIndex
         Else
-            Label69.Text = "Banka" : banka_doldur() : ComboBox16.Text = KUL.ID_BANKA : ComboBox16.SelectedIndex = ComboBox16_1.SelectedIndex
+            Label69.Text = "Banka" : banka_doldur() : ComboBox16_1.Text = KUL.ID_BANKA : ComboBox16.SelectedIndex = ComboBox16_1.SelectedIndex
         End If
         If ComboBox15.Text = "KREDİ KARTI TAKSİT" Then
             Label70.Visible = True : TextBox27.Visible = True
@@ -194,7 +192,7 @@ Partial Public Class tahsilat
         If ComboBox15.Text = "PUAN İLE ÖDEME" Then ComboBox15.Text = "NAKİT"
     End Sub
     Private Sub ComboBox16_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox16.SelectedIndexChanged
-        ComboBox15_1.SelectedIndex = ComboBox15.SelectedIndex
+        ComboBox16_1.SelectedIndex = ComboBox16.SelectedIndex
 
     End Sub
     ''' <summary>

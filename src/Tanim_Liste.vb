@@ -71,8 +71,10 @@ Public Module Tanim_Liste
     ''' anything is written. False when nothing or not everything was saved.
     ''' </summary>
     Public Function Liste_Kaydet(DGV As DataGridView, Tablo As String, Anahtar As String, Optional Ad As String = "a_adi", Optional Ilk As Dictionary(Of String, Object) = Nothing) As Boolean
-        ' Leaving the current row commits a row still being typed.
+        ' Leaving the current row commits a row still being typed; Mono's grid needs the row's edit
+        ' ended as well, or a value just picked in a drop-down stays unsaved.
         DGV.EndEdit()
+        DGV.BindingContext(DGV.DataSource).EndCurrentEdit()
         DGV.CurrentCell = Nothing
         Dim DT As DataTable = DGV.DataSource
         ' A new row left blank is no row to save.

@@ -33,6 +33,11 @@ Public Class gunsonu
     ''' bank account.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        If TbTarih1.TarihUk = "" Then
+            MKUTU("Lütfen geçerli bir tarih belirtiniz.", "T", "Uyarı")
+            TbTarih1.Focus()
+            Exit Sub
+        End If
         Using R As New Rapor_Tah_Sat
             R.TbTarih1.TextBox1.Text = TbTarih1.TextBox1.Text : R.TbTarih2.TextBox1.Text = TbTarih1.TextBox1.Text
             R.Is_Tablolarini_Doldur()

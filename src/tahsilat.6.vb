@@ -199,6 +199,7 @@ Partial Public Class tahsilat
         ' and then nothing below runs.
         If SQL_KOS(sqlkod) = True Then
             Call belge_yansit(kesin, MA_ID, TIP, vardiyaid)
+            If PUAN Then PUAN_KAYIT(kesin, MA_ID)
             Call stok_yansit(kesin, MA_ID)
             sqlkod = ""
             sqlkod = "Update " & KUL.tfrm & "men_adskapat"

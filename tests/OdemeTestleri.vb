@@ -9,8 +9,11 @@ Public Class OdemeTestleri
         Ortam.Baslat()
         If Hazir Then Return
         Hazir = True
-        SQL_KOS("INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_birim, a_sfiyat, a_sakdvor, a_puan) VALUES (951, 'O01', 'Köfte', 'AD', 10, 0, 10), (952, 'O02', 'Ayran', 'AD', 5, 0, 10), (953, 'O03', 'Pide', 'AD', 60, 20, 0)")
-        SQL_KOS("INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) VALUES (951, 'C951', 'Ali')")
+        SQL_KOS("INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_birim, a_sfiyat, a_sakdvor, a_puan) VALUES (951, 'O01', 'Köfte', 'AD', 10, 0, 10), (952, 'O02', 'Ayran', 'AD', 5, 0, 10), (953, 'O03', 'Pide', 'AD', 60, 20, 0), (956, 'O06', 'Kıymalı Pide', 'AD', 90, 10, 0), (957, 'O07', 'Sütlaç', 'AD', 35, 10, 0)")
+        SQL_KOS("INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) VALUES (951, 'C951', 'Ali'), (954, 'C954', 'Deniz')")
+        SQL_KOS("INSERT INTO tbl_001_puancari (a_cid, a_tip, a_sira, a_kpuan) VALUES (954, 1, 1, 6)") ' Deniz's points from an earlier bill
+        SQL_KOS("INSERT INTO tbl_001_puan (a_fattip, a_odetur, a_stokid, a_puan) VALUES ('Kapalı', 4, 952, 20)") ' Ayran paid with points earns 20 %
+        SQL_KOS("INSERT INTO tbl_001_banka (a_id, a_kod, a_adi, a_tekor, a_serkdv, a_hesgun) VALUES (9, '9', 'Kart Banka', 3, 1, 0)")
         SQL_KOS("INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) SELECT 1, '1', 'Perakende' WHERE NOT EXISTS (SELECT 1 FROM tbl_001_cari WHERE a_id = 1)")
         SQL_KOS("INSERT INTO tbl_001_sube (a_id, a_kod, a_adi) VALUES (9, '9', 'Teras')")
         SQL_KOS("INSERT INTO tbl_001_ambar (a_id, a_kod, a_adi, a_subeid) VALUES (9, 9, 'Zeytin Depo', 9)")
@@ -28,9 +31,9 @@ Public Class OdemeTestleri
 
     ''' <summary>
     ''' Table Masa with an open bill: Köfte 2 × 10 and Ayran 1 × 5 (25), or Pide 2 × 60 (120, VAT
-    ''' 20 % inside). Returns the bill id.
+    ''' 20 % inside), or Kıymalı Pide 90 and Sütlaç 2 × 35 (160, VAT 10 % inside). Returns the bill id.
     ''' </summary>
-    Private Shared Function Masa_Ac(masa As Long, Optional cari As Long = 0, Optional pide As Boolean = False) As Long
+    Private Shared Function Masa_Ac(masa As Long, Optional cari As Long = 0, Optional pide As Boolean = False, Optional kdv10 As Boolean = False) As Long
         Dim A As New ADISYON.Genel.Adisyon_Fisleri With {.Kayit_Masa_Id = masa, .Kayit_Sube_Id = 9, .Kayit_Kullanici_Bilgisi = 1, .Kayit_Cari_Id = cari, .Kayit_Tarihi = TTAR.TARIH, .Kayit_Saati = TTAR.SAAT}
         Dim ads As Long = A.Ekle()
         SQL_KOS("DELETE FROM tbl_001_men_masa WHERE a_id = " & masa)
@@ -39,15 +42,20 @@ Public Class OdemeTestleri
             ADISYON.Genel.AdsUrunEkle("", masa, 953, 2, 1, 60, "", "Masa", "", cari, 9, 0, 0, 0, 0, 0, ads)
             Return ads
         End If
+        If kdv10 Then
+            ADISYON.Genel.AdsUrunEkle("", masa, 956, 1, 1, 90, "", "Masa", "", cari, 9, 0, 0, 0, 0, 0, ads)
+            ADISYON.Genel.AdsUrunEkle("", masa, 957, 2, 1, 35, "", "Masa", "", cari, 9, 0, 0, 0, 0, 0, ads)
+            Return ads
+        End If
         ADISYON.Genel.AdsUrunEkle("", masa, 951, 2, 1, 10, "", "Masa", "", cari, 9, 0, 0, 0, 0, 0, ads)
         ADISYON.Genel.AdsUrunEkle("", masa, 952, 1, 1, 5, "", "Masa", "", cari, 9, 0, 0, 0, 0, 0, ads)
         Return ads
     End Function
 
-    ''' <summary>Customer Ali is picked in the musteri dialog that the click ad of form F (of type T) opens.</summary>
-    Private Shared Sub Ali_Sec(Of T As Form)(F As T, ad As String)
+    ''' <summary>Customer adi (Ali) is picked in the musteri dialog that the click ad of form F (of type T) opens.</summary>
+    Private Shared Sub Musteri_Sec(Of T As Form)(F As T, ad As String, Optional adi As String = "Ali")
         Dialogda(Of ADISYON.musteri)(Sub(M)
-                                         M.TextBox1.Text = "Ali"
+                                         M.TextBox1.Text = adi
                                          M.Button1.PerformClick()
                                          M.Button2.PerformClick()
                                      End Sub)
@@ -157,7 +165,7 @@ Public Class OdemeTestleri
     Public Sub Musteri_tutar_ve_urun_kapatmada_secilir()
         Dim ads = Masa_Ac(607)
         Dim T = Tutar(607, ads)
-        Ali_Sec(T, "LCari_Hesap_Click")
+        Musteri_Sec(T, "LCari_Hesap_Click")
         Assert.Equal(951.0, Val(T.LCari_Hesap.Tag))
         Assert.True(T.PUAN) ' the picked customer collects points
         Assert.Equal(951.0, D("SELECT a_cari_id AS d FROM tbl_001_men_adisyonmas WHERE a_id = " & ads))
@@ -166,7 +174,7 @@ Public Class OdemeTestleri
         U.L_ANOSU.Text = ads
         U.SMASA.Tag = 607
         U.Show()
-        Ali_Sec(U, "LCari_Hesap_Click")
+        Musteri_Sec(U, "LCari_Hesap_Click")
         Assert.Equal(951.0, Val(U.LCari_Hesap.Tag))
         U.Close()
     End Sub
@@ -181,6 +189,11 @@ Public Class OdemeTestleri
         Dim fat As Long = Fatura(608)
         Assert.Equal(120.0, D("SELECT a_tuttop AS d FROM tbl_001_01_stkcmas WHERE a_tur = 10 AND a_kdvtop = 20 AND a_id = " & fat))
         Assert.Equal(120.0, D("SELECT SUM(a_tutar) AS d FROM tbl_001_01_faturakapat WHERE a_ftur = 10 AND a_fid = " & fat))
+        ' Tutarı Kapat, receipt at 10 % VAT: each line's amount rounded before its VAT, so 160 gives 160.
+        F = Tutar(612, Masa_Ac(612, kdv10:=True))
+        F.TL_K1.PerformClick()
+        F.Button1.PerformClick()
+        Assert.Equal(160.0, D("SELECT a_tuttop AS d FROM tbl_001_01_stkhmas WHERE a_tur = 70 AND a_id = " & Fatura(612)))
         ' Ürünleri Kapat, receipt: 100 without VAT and 20 on top.
         Dim ads = Masa_Ac(609, pide:=True)
         Dim U As New ADISYON.Tahsilat2
@@ -194,15 +207,17 @@ Public Class OdemeTestleri
     End Sub
 
     ''' <summary>
-    ''' Split payment from the table bill (Ayran, Ayran, Köfte) for a picked customer: an Ayran by
-    ''' card, the other by points, Köfte in cash on the user's register; the last group frees the
-    ''' table and the table merged into it. The demo check counts stkhmas rows, so the rows of the other tests are set aside for
-    ''' this test and put back after it.
+    ''' Split payment from the table bill (Ayran, Ayran, Köfte) for a picked customer with 6 points
+    ''' (2 points = 1 TL here): an Ayran by card with the bank's commission, the other by 3 TL of
+    ''' points and 2 in cash, Köfte in cash on the user's register; the last group frees the table
+    ''' and the table merged into it. The demo check counts stkhmas rows, so the rows of the other
+    ''' tests are set aside for this test and put back after it.
     ''' </summary>
     <Fact>
     Public Sub Parcali_odeme_kart_puan_nakit_ve_demo_siniri()
         SQL_KOS("CREATE TABLE odeme_yedek AS SELECT * FROM tbl_001_01_stkhmas")
         SQL_KOS("DELETE FROM tbl_001_01_stkhmas")
+        SQL_KOS("UPDATE tbl_001_psis SET a_puan = 2")
         Try
             Dim ads = Masa_Ac(606)
             ADISYON.Genel.AdsUrunEkle("", 606, 952, 1, 1, 5, "", "Masa", "", 0, 9, 0, 0, 0, 0, 0, ads)
@@ -213,8 +228,11 @@ Public Class OdemeTestleri
             S.Masa_Ac(606)
             S.B_Parcali.PerformClick()
             Dim F = S.OwnedForms.OfType(Of ADISYON.tahsilat).Single
-            Ali_Sec(F, "PictureBox3_Click")
-            Dim Son = Function() D("SELECT MAX(a_id) AS d FROM tbl_001_01_stkcmas WHERE a_tur = 10 AND a_cari_id = 951 AND a_ack LIKE '606 Nolu%'")
+            Dim hata As String = X_SQL_HATASI.Hata_Id
+            Musteri_Sec(F, "PictureBox3_Click", "Deniz")
+            Assert.Equal(hata, X_SQL_HATASI.Hata_Id) ' the pick reads only columns the host has
+            Assert.Equal(6.0, Val(F.Label60.Text))    ' the customer's balance
+            Dim Son = Function() D("SELECT MAX(a_id) AS d FROM tbl_001_01_stkcmas WHERE a_tur = 10 AND a_cari_id = 954 AND a_ack LIKE '606 Nolu%'")
             F.DGV2.Item("a_sec", 1).Value = -1 ' Load put every line into the group: all but an Ayran back
             F.DGV2.Item("a_sec", 2).Value = -1
             F.Button2.PerformClick()
@@ -223,16 +241,28 @@ Public Class OdemeTestleri
             Assert.Equal(0.0, Son())
             SQL_KOS("DELETE FROM tbl_001_01_stkhmas")
             F.ComboBox9.SelectedItem = "KREDİ KARTI TEK"
+            F.ComboBox1.SelectedItem = "Kart Banka"
             F.Button4.PerformClick()
             Assert.Equal(1.0, D("SELECT COUNT(*) AS d FROM tbl_001_01_stkcdet WHERE a_tur = 10 AND a_id = " & Son()))
-            Assert.Equal(5.0, D("SELECT a_mebla AS d FROM tbl_001_01_nakitgc WHERE a_tur = 65 AND a_yertur = 10 AND a_banka_id = 1 AND a_yerid = " & Son()))
+            Assert.Equal(5.0, D("SELECT a_mebla AS d FROM tbl_001_01_nakitgc WHERE a_tur = 65 AND a_yertur = 10 AND a_banka_id = 9 AND a_yerid = " & Son()))
+            Assert.Equal(0.2, D("SELECT a_mebla AS d FROM tbl_001_01_nakitgc WHERE a_tur = 66 AND a_banka_id = 9 AND a_yerid = " & Son())) ' (3 + 1) % of 5
             F.DGV1.Item("a_sec", 0).Value = -1 ' Ayran, not Köfte
             F.Button1.PerformClick()
             F.ComboBox9.SelectedItem = "PUAN İLE ÖDEME"
-            F.TextBox23.Text = "5"
+            F.ComboBox15.SelectedItem = "NAKİT"
+            F.TextBox23.Text = "4"
+            F.Button11.PerformClick()
+            Assert.True(F.GroupBox4.Visible)          ' 4 TL is more than the 6 points are worth
+            F.TextBox23.Text = "3"
+            F.Button11.PerformClick()
+            Assert.False(F.GroupBox4.Visible)
             F.Button4.PerformClick()
-            Assert.Equal(5.0, D("SELECT a_tuttop AS d FROM tbl_001_01_stkcmas WHERE a_tur = 10 AND a_id = " & Son()))
-            Assert.Equal(5.0, D("SELECT a_mebla AS d FROM tbl_001_01_carihar WHERE a_tur = 23 AND a_islemno LIKE 'PÖ-%' AND a_yerid = " & Son()))
+            Dim fat As Long = Son()
+            Assert.Equal(5.0, D("SELECT a_tuttop AS d FROM tbl_001_01_stkcmas WHERE a_tur = 10 AND a_id = " & fat))
+            Assert.Equal(3.0, D("SELECT a_mebla AS d FROM tbl_001_01_carihar WHERE a_tur = 23 AND a_islemno LIKE 'PÖ-%' AND a_yerid = " & fat))
+            Assert.Equal(2.0, D("SELECT a_mebla AS d FROM tbl_001_01_nakitgc WHERE a_tur = 29 AND a_kasa_id = 1 AND a_yertur = 10 AND a_yerid = " & fat))
+            Assert.Equal(6.0, D("SELECT a_hpuan AS d FROM tbl_001_puancari WHERE a_tip = 2 AND a_cid = 954 AND a_fatid = " & fat))
+            Assert.Equal(1.0, D("SELECT a_kpuan AS d FROM tbl_001_puancari WHERE a_tip = 1 AND a_cid = 954 AND a_fatid = " & fat))
             Assert.Equal(XL_DOLU, NULA(Ortam.Tablo("SELECT a_durum FROM tbl_001_men_masa WHERE a_id = 606"), 0, "a_durum"))
             F.SEC()
             F.Button1.PerformClick()
@@ -243,7 +273,12 @@ Public Class OdemeTestleri
             Assert.Equal(1.0, D("SELECT a_durum AS d FROM tbl_001_men_adisyonmas WHERE a_id = " & ads))
             Assert.Equal("0", S.L_ANOSU.Text)
             S.Close()
+            Dim T = ADISYON.Genel.Parcali_Tahsilat(611, Masa_Ac(611, 954), 954) ' the next bill of the customer
+            T.Show()
+            Assert.Equal(1.0, Val(T.Label60.Text)) ' 6 + 1 earned - 6 spent
+            T.Dispose()
         Finally
+            SQL_KOS("UPDATE tbl_001_psis SET a_puan = 1")
             SQL_KOS("DELETE FROM tbl_001_01_stkhmas")
             SQL_KOS("INSERT INTO tbl_001_01_stkhmas SELECT * FROM odeme_yedek")
             SQL_KOS("DROP TABLE odeme_yedek")
@@ -254,13 +289,13 @@ Public Class OdemeTestleri
     Public Sub Tahsilat_gider_ve_fire_kaydedilir()
         Dim C As New ADISYON.Cari_Tahsilat
         C.Show()
-        Ali_Sec(C, "LCari_Click")
+        Musteri_Sec(C, "LCari_Click")
         C.TTutar.TextBox1.Text = "40"
         C.Button1.PerformClick()
         Assert.Equal(40.0, D("SELECT N.a_mebla AS d FROM tbl_001_men_caritahsil T JOIN tbl_001_01_nakitgc N ON N.a_tur = T.a_tur AND N.a_id = T.a_id WHERE T.a_cid = 951"))
         Dim G As New ADISYON.Gider
         G.Show()
-        Ali_Sec(Of ADISYON.Cari_Tahsilat)(G, "LCari_Click")
+        Musteri_Sec(Of ADISYON.Cari_Tahsilat)(G, "LCari_Click")
         G.TTutar.TextBox1.Text = "15"
         G.Button1.PerformClick()
         Assert.Equal(15.0, D("SELECT N.a_mebla AS d FROM tbl_001_men_gider G JOIN tbl_001_01_nakitgc N ON N.a_tur = G.a_ngc_tur AND N.a_id = G.a_ngc_id WHERE N.a_tur = 30 AND G.a_cid = 951"))

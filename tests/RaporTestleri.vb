@@ -211,7 +211,12 @@ Public Class RaporTestleri
         ' the day's bills at tables, and the branch's payments in cash and by card
         Dim Ozet = Function(r As FR_Goster) New Double() {Top(r.R_VERI, "Adet", "a_yer = '" & XL_MasaAdisyon & "'"),
             Top(r.R_VERI1, "Tut_Top", "a_subead = 'Kapanış Şube' AND a_refadi = 'Merkez Kasa'"), Top(r.R_VERI1, "Tut_Top", "a_subead = 'Kapanış Şube' AND a_refadi = 'Banka'")}
-        Dim once = Ozet(GunSonu())
+        Dim g = Ac(Of gunsonu)()
+        g.TbTarih1.TextBox1.Text = "32.13.2026"
+        Tikla(g.Button1)
+        Assert.Equal("Lütfen geçerli bir tarih belirtiniz.", SON_MESAJ) ' no date: refused, the screen stays
+        g.TbTarih1.TextBox1.Text = TTAR.TARIH()
+        Dim once = Ozet(Rapor(Sub() Tikla(g.Button1)))
         Kapat(30, False, False)   ' a receipt paid in cash
         Kapat(40, True, True)     ' an invoice paid by card
         Assert.Equal({once(0) + 2, once(1) + 30, once(2) + 40}, Ozet(GunSonu()))

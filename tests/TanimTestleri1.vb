@@ -41,7 +41,8 @@ Public Class TanimTestleri1
     End Sub
 
     <Fact>
-    Public Sub Masayer_adi_bos_satir_hicbir_seyi_kaydetmez()
+    Public Sub Masayer_adi_bos_satir_hicbir_seyi_kaydetmez_secilen_mutfak_hemen_kaydedilir()
+        SQL_KOS("INSERT INTO tbl_001_men_mutfak (a_id, a_kod, a_adi) VALUES (9120, 'OC', 'Ocakbaşı')")
         Dim F = Ac(Of ADISYON.Masayer)()
         Satir(F.DGV1, "a_kod", "B", "a_adi", "Bahçe")
         Satir(F.DGV1, "a_kod", "X", "a_adi", "")
@@ -50,7 +51,13 @@ Public Class TanimTestleri1
         CType(F.DGV1.DataSource, DataTable).Select("a_kod = 'X'")(0).Delete()
         F.Button2.PerformClick()
         Assert.Equal(1L, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_masayer WHERE a_adi = 'Bahçe'"))
+        Dim DT As DataTable = F.DGV1.DataSource
+        F.DGV1.CurrentCell = F.DGV1.Rows(DT.Rows.IndexOf(DT.Select("a_adi = 'Bahçe'")(0))).Cells("a_gec_mut")
+        F.DGV1.BeginEdit(False)
+        CType(F.DGV1.EditingControl, ComboBox).SelectedItem = "Ocakbaşı" ' picked, and Kaydet at once
+        F.Button2.PerformClick()
         F.Close()
+        Assert.Equal(9120L, Deger("SELECT a_gec_mut AS n FROM tbl_001_men_masayer WHERE a_adi = 'Bahçe'"))
     End Sub
 
     <Fact>

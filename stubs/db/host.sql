@@ -453,8 +453,12 @@ CREATE TABLE tbl_001_banka (
     a_bakiye           double precision,
     a_bakiyetur        varchar(250),
     a_bbakiye          double precision,
+    a_hesgun           integer,
     a_id               integer,
-    a_kod              varchar(250)
+    a_kod              varchar(250),
+    a_serkdv           double precision,
+    a_takor            double precision,
+    a_tekor            double precision
 );
 
 CREATE TABLE tbl_001_bankatakor (
@@ -586,6 +590,7 @@ CREATE TABLE tbl_001_cari (
 );
 
 CREATE TABLE tbl_001_caribarkod (
+    a_ack              varchar(250),
     a_barkod           varchar(250),
     a_id               integer
 );

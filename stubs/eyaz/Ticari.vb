@@ -380,10 +380,11 @@ Namespace eyaz
             ''' <summary>
             ''' Saves header and lines unapproved (a_kesin 0) and returns the new id; 0 when the save
             ''' failed, the reason in Hata_text. Line amounts: quantity × price less the line
-            ''' discounts (in turn) and the general line discount; VAT and ÖTV on that net. An invoice
-            ''' (10) is made from a bill whose prices include VAT (the callers pass the bill's price and
-            ''' the invoice print takes VAT out of a_brmfiy and a_tutar): its VAT is inside the line
-            ''' amount. A receipt (70) gets prices without VAT, and its VAT comes on top.
+            ''' discounts (in turn) and the general line discount, rounded to kuruş; VAT and ÖTV on
+            ''' that net, and the header totals rounded, so the lines give back the bill's total. An
+            ''' invoice (10) is made from a bill whose prices include VAT (the callers pass the bill's
+            ''' price and the invoice print takes VAT out of a_brmfiy and a_tutar): its VAT is inside
+            ''' the line amount. A receipt (70) gets prices without VAT, and its VAT comes on top.
             ''' </summary>
             Public Function Fatura_Ekle() As Long
                 Hata_text = ""
@@ -402,7 +403,7 @@ Namespace eyaz
                     For Each oran As Double In {vd.Satir_Iskonto_1_Oran, vd.Satir_Iskonto_2_Oran, vd.Satir_Iskonto_3_Oran, vd.Satir_Iskonto_4_Oran, vd.Satir_Iskonto_5_Oran, vd.Satir_Iskonto_6_Oran, vd.Satir_Genel_İskonto_Orani}
                         net -= kurus(net * oran / 100, 2)
                     Next
-                    net -= vd.Satir_Genel_İskonto_Tutari
+                    net = kurus(net - vd.Satir_Genel_İskonto_Tutari, 2)
                     Dim isk As Double = kurus(brut - net, 2)
                     Dim otv As Double = kurus(net * vd.Satir_Ozel_Tuketim_Vergisi_Orani / 100, 2)
                     Dim kdv As Double = If(kdvIcinde, kurus(net - net / (1 + vd.Satir_Kdv_Orani / 100), 2), kurus((net + otv) * vd.Satir_Kdv_Orani / 100, 2))
@@ -433,7 +434,7 @@ Namespace eyaz
                 tc_K(h, "a_kod", tc_Metin(If(B.Islem_Nosu <> "", B.Islem_Nosu, CStr(id)))) : tc_K(h, "a_bno", tc_Metin(B.Belge_Nosu))
                 tc_K(h, "a_ack", tc_Metin(B.Aciklaması)) : tc_K(h, "a_tarih", tarih) : tc_K(h, "a_cari_id", CStr(B.Cari_Id))
                 tc_K(h, "a_ambar_id", CStr(B.Depo_Id)) : tc_K(h, "a_giskonto", tc_Sayi(B.Genel_Iskontosu))
-                tc_K(h, "a_isktop", tc_Sayi(iskTop)) : tc_K(h, "a_kdvtop", tc_Sayi(kdvTop)) : tc_K(h, "a_tuttop", tc_Sayi(kurus(tutTop, 2)))
+                tc_K(h, "a_isktop", tc_Sayi(kurus(iskTop, 2))) : tc_K(h, "a_kdvtop", tc_Sayi(kurus(kdvTop, 2))) : tc_K(h, "a_tuttop", tc_Sayi(kurus(tutTop, 2)))
                 h.AddRange(tc_Kayit_Kolonlari())
                 tc_K(h, "a_bloke", "0") : tc_K(h, "a_kesin", "0")
                 tc_K(h, "a_fcari", tc_Metin(B.Fatura_Cari_Adi)) : tc_K(h, "a_fadres1", tc_Metin(B.Fatura_Cari_AdresSat1)) : tc_K(h, "a_fadres2", tc_Metin(B.Fatura_Cari_AdresSat2))
@@ -443,7 +444,7 @@ Namespace eyaz
                 tc_K(h, "a_taksay", CStr(B.Kapama_Taksit_Sayisi)) : tc_K(h, "a_dkatur", CStr(B.Puan_Kapama_Turu)) : tc_K(h, "a_dkayer", CStr(B.Puan_Kapama_Yeri))
                 tc_K(h, "a_dtaksay", CStr(B.Puan_Kapama_Taksit_Sayisi)) : tc_K(h, "a_harpuan", "0")
                 tc_K(h, "a_kdvtevora", tc_Sayi(B.Kdv_Tevkifat_Orani)) : tc_K(h, "a_kdvtevtut", tc_Sayi(kurus(kdvTop * B.Kdv_Tevkifat_Orani / 100, 2)))
-                tc_K(h, "a_otvtop", tc_Sayi(otvTop)) : tc_K(h, "a_sube_id", CStr(B.Sube_Id)) : tc_K(h, "a_var_id", tc_Bos(B.Vardiya_Id))
+                tc_K(h, "a_otvtop", tc_Sayi(kurus(otvTop, 2))) : tc_K(h, "a_sube_id", CStr(B.Sube_Id)) : tc_K(h, "a_var_id", tc_Bos(B.Vardiya_Id))
                 If Not SQL_KOS(tc_Ekle_Cumlesi(KUL.tper & "stkcmas", h), False) Then
                     Hata_text = Sozlukde_Bul("Fatura kaydedilemedi", L_LISAN) & " : " & X_SQL_HATASI.Hata_Metni
                     Satirlari_Sil(tur, id)
