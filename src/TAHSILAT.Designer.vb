@@ -168,7 +168,7 @@ Partial Class tahsilat
         Me.GroupBox3.Controls.Add(Me.Label47)
         Me.GroupBox3.Controls.Add(Me.Label3)
         Me.GroupBox3.Controls.Add(Me.ComboBox9)
-        Me.GroupBox3.Location = New System.Drawing.Point(572, 6)
+        Me.GroupBox3.Location = New System.Drawing.Point(572, 138)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(560, 300)
         Me.GroupBox3.TabIndex = 5
@@ -512,7 +512,7 @@ Partial Class tahsilat
         Me.GroupBox4.Controls.Add(Me.ComboBox15_1)
         Me.GroupBox4.Controls.Add(Me.ComboBox15)
         Me.GroupBox4.Controls.Add(Me.Label12)
-        Me.GroupBox4.Location = New System.Drawing.Point(572, 312)
+        Me.GroupBox4.Location = New System.Drawing.Point(572, 444)
         Me.GroupBox4.Name = "GroupBox4"
         Me.GroupBox4.Size = New System.Drawing.Size(450, 149)
         Me.GroupBox4.TabIndex = 47

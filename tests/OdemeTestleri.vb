@@ -263,6 +263,7 @@ Public Class OdemeTestleri
             Assert.Equal(2.0, D("SELECT a_mebla AS d FROM tbl_001_01_nakitgc WHERE a_tur = 29 AND a_kasa_id = 1 AND a_yertur = 10 AND a_yerid = " & fat))
             Assert.Equal(6.0, D("SELECT a_hpuan AS d FROM tbl_001_puancari WHERE a_tip = 2 AND a_cid = 954 AND a_fatid = " & fat))
             Assert.Equal(1.0, D("SELECT a_kpuan AS d FROM tbl_001_puancari WHERE a_tip = 1 AND a_cid = 954 AND a_fatid = " & fat))
+            Assert.Equal(1.0, Val(F.Label60.Text)) ' the balance left: 6 + 1 earned - 6 spent
             Assert.Equal(XL_DOLU, NULA(Ortam.Tablo("SELECT a_durum FROM tbl_001_men_masa WHERE a_id = 606"), 0, "a_durum"))
             F.SEC()
             F.Button1.PerformClick()
@@ -275,7 +276,7 @@ Public Class OdemeTestleri
             S.Close()
             Dim T = ADISYON.Genel.Parcali_Tahsilat(611, Masa_Ac(611, 954), 954) ' the next bill of the customer
             T.Show()
-            Assert.Equal(1.0, Val(T.Label60.Text)) ' 6 + 1 earned - 6 spent
+            Assert.Equal(1.0, Val(T.Label60.Text))
             T.Dispose()
         Finally
             SQL_KOS("UPDATE tbl_001_psis SET a_puan = 1")
