@@ -346,7 +346,7 @@ Partial Public Class tahsilat
             If Val(MYZ.Label1.Tag) <> 0 Then
                 Label5.Text = MYZ.Label1.Text
                 CID = MYZ.Label1.Tag
-                If PUAN Then PUAN_BUL(CID) : PUAN_DUZELT("Kapalı")
+                PUAN_GOSTER()
                 ' The chosen customer's a_iskoran value is loaded into TNsayi1 before Button3 is
                 ' clicked.
                 TNsayi1.TextBox1.Text = Val(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_iskoran", CID))
@@ -367,7 +367,7 @@ Partial Public Class tahsilat
         Label5.Text = VT_BILGI(KUL.tfrm & "cari", "a_id", "a_adi", 1)
         Label5.Tag = 1
         CID = 1
-        If PUAN Then PUAN_BUL(CID) : PUAN_DUZELT("Kapalı")
+        PUAN_GOSTER()
         sqlC = ""
         ' Both the table and every bill row of this table (MAID) are switched, so they keep the
         ' same customer.
@@ -383,6 +383,13 @@ Partial Public Class tahsilat
         sqlC += " a_cid  = " & Val(Label5.Tag) & " "
         sqlC += " WHERE(a_mid = " & MAID & ")"
         SQL_KOS(sqlC)
+    End Sub
+    ''' <summary>
+    ''' With points on, the panel for customer CID: the balance, then what the payment group earns
+    ''' and their total.
+    ''' </summary>
+    Sub PUAN_GOSTER()
+        If PUAN Then PUAN_BUL(CID) : PUAN_DUZELT("Kapalı")
     End Sub
     ''' <summary>
     ''' Shows the customer's point balance: points earned (a_tip 1) minus points spent (a_hpuan of

@@ -83,7 +83,7 @@ Partial Public Class tahsilat
         End If
         EVRAK_EKLE(1, "Kapalı")
         ADISYON_BITIR()
-        If PUAN Then PUAN_BUL(CID) : PUAN_DUZELT("Kapalı")
+        PUAN_GOSTER()
         If DGV1.Rows.Count > 0 Then
             SONUC = False
         Else
@@ -242,7 +242,7 @@ Partial Public Class tahsilat
         End If
         EVRAK_EKLE(1, "Açık")
         ADISYON_BITIR()
-        If PUAN Then PUAN_BUL(CID) : PUAN_DUZELT("Kapalı")
+        PUAN_GOSTER()
         If DGV1.Rows.Count > 0 Then
             SONUC = False
         Else

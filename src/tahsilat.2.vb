@@ -195,7 +195,7 @@ Partial Public Class tahsilat
         ' This runs after PUAN, PPUAN and PYTL are settled, so Button1's handler sees the final
         ' points state.
         Button1.PerformClick()
-        If PUAN Then PUAN_BUL(CID) : PUAN_DUZELT("Kapalı")
+        PUAN_GOSTER()
 
         ' Val turns a missing or non-numeric rate into 0.
         TNsayi1.TextBox1.Text = Val(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_iskoran", CID))
