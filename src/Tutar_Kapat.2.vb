@@ -294,7 +294,7 @@ Partial Public Class Tutar_Kapat
         End If
       End If
       If TPuan.D_Deger <> 0 Then
-        Genel.Puan_Ile_Odeme(G_CARIID, TPuan.D_Deger, L_FTUR, Val(LBL_FATID.Text), Val(V_SIL(Label1.Text)), PPUAN, TTAR.TARIH)
+        Genel.Puan_Ile_Odeme(G_CARIID, TPuan.D_Deger, L_FTUR, Val(LBL_FATID.Text), Val(V_SIL(Label1.Text)), PPUAN / PYTL, TTAR.TARIH)
       End If
       If Genel.SERI_KASA = True And CHB_Yazarkasa.Checked = True Then
         Dim SeriKasaMI As String = SERI_KASA_TUR

@@ -31,7 +31,8 @@ Partial Public Class Tutar_Kapat
             PPUAN = NULD(T, 0, "a_puan")
             PYTL = NULD(T, 0, "a_ytl")
             PUANYER = NULN(T, 0, "a_puanyer")
-            Label30.Text = Format(Genel.PUAN_BUL(Val(LCari_Hesap.Tag)), "##,###.#0")
+            ' Label30 is the balance's money value (PPUAN points = PYTL TL), as the split payment shows it.
+            Label30.Text = Format(Genel.PUAN_BUL(Val(LCari_Hesap.Tag)) * PYTL / PPUAN, "##,###.#0")
         End If
     End Sub
 

@@ -9,9 +9,9 @@ Public Class OdemeTestleri
         Ortam.Baslat()
         If Hazir Then Return
         Hazir = True
-        SQL_KOS("INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_birim, a_sfiyat, a_sakdvor, a_puan) VALUES (951, 'O01', 'Köfte', 'AD', 10, 0, 10), (952, 'O02', 'Ayran', 'AD', 5, 0, 10), (953, 'O03', 'Pide', 'AD', 60, 20, 0), (956, 'O06', 'Kıymalı Pide', 'AD', 90, 10, 0), (957, 'O07', 'Sütlaç', 'AD', 35, 10, 0)")
-        SQL_KOS("INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) VALUES (951, 'C951', 'Ali'), (954, 'C954', 'Deniz')")
-        SQL_KOS("INSERT INTO tbl_001_puancari (a_cid, a_tip, a_sira, a_kpuan) VALUES (954, 1, 1, 6)") ' Deniz's points from an earlier bill
+        SQL_KOS("INSERT INTO tbl_001_stok (a_id, a_kod, a_adi, a_birim, a_sfiyat, a_sakdvor, a_puan) VALUES (951, 'O01', 'Köfte', 'AD', 10, 0, 10), (952, 'O02', 'Ayran', 'AD', 5, 0, 10), (953, 'O03', 'Pide', 'AD', 60, 20, 0), (956, 'O06', 'Kıymalı Pide', 'AD', 90, 10, 0), (957, 'O07', 'Sütlaç', 'AD', 35, 10, 0), (958, 'O08', 'Lahmacun', 'AD', 60, 10, 0), (959, 'O09', 'Çay', 'AD', 16, 8, 0)")
+        SQL_KOS("INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) VALUES (951, 'C951', 'Ali'), (954, 'C954', 'Deniz'), (955, 'C955', 'Ece')")
+        SQL_KOS("INSERT INTO tbl_001_puancari (a_cid, a_tip, a_sira, a_kpuan) VALUES (954, 1, 1, 6), (955, 1, 1, 16)") ' Deniz's and Ece's points from an earlier bill
         SQL_KOS("INSERT INTO tbl_001_puan (a_fattip, a_odetur, a_stokid, a_puan) VALUES ('Kapalı', 4, 952, 20)") ' Ayran paid with points earns 20 %
         SQL_KOS("INSERT INTO tbl_001_banka (a_id, a_kod, a_adi, a_tekor, a_serkdv, a_hesgun) VALUES (9, '9', 'Kart Banka', 3, 1, 0)")
         SQL_KOS("INSERT INTO tbl_001_cari (a_id, a_kod, a_adi) SELECT 1, '1', 'Perakende' WHERE NOT EXISTS (SELECT 1 FROM tbl_001_cari WHERE a_id = 1)")
@@ -31,15 +31,20 @@ Public Class OdemeTestleri
 
     ''' <summary>
     ''' Table Masa with an open bill: Köfte 2 × 10 and Ayran 1 × 5 (25), or Pide 2 × 60 (120, VAT
-    ''' 20 % inside), or Kıymalı Pide 90 and Sütlaç 2 × 35 (160, VAT 10 % inside). Returns the bill id.
+    ''' 20 % inside), or Kıymalı Pide 90 and Sütlaç 2 × 35 (160, VAT 10 % inside), or one of stock
+    ''' tek at its price. Returns the bill id.
     ''' </summary>
-    Private Shared Function Masa_Ac(masa As Long, Optional cari As Long = 0, Optional pide As Boolean = False, Optional kdv10 As Boolean = False) As Long
+    Private Shared Function Masa_Ac(masa As Long, Optional cari As Long = 0, Optional pide As Boolean = False, Optional kdv10 As Boolean = False, Optional tek As Long = 0) As Long
         Dim A As New ADISYON.Genel.Adisyon_Fisleri With {.Kayit_Masa_Id = masa, .Kayit_Sube_Id = 9, .Kayit_Kullanici_Bilgisi = 1, .Kayit_Cari_Id = cari, .Kayit_Tarihi = TTAR.TARIH, .Kayit_Saati = TTAR.SAAT}
         Dim ads As Long = A.Ekle()
         SQL_KOS("DELETE FROM tbl_001_men_masa WHERE a_id = " & masa)
         SQL_KOS("INSERT INTO tbl_001_men_masa (a_id, a_kod, a_adi, a_durum, a_sube, a_adsnosu, a_cariid) VALUES (" & masa & ", 'M" & masa & "', 'Masa', '" & XL_DOLU & "', 9, " & ads & ", " & cari & ")")
         If pide Then
             ADISYON.Genel.AdsUrunEkle("", masa, 953, 2, 1, 60, "", "Masa", "", cari, 9, 0, 0, 0, 0, 0, ads)
+            Return ads
+        End If
+        If tek <> 0 Then
+            ADISYON.Genel.AdsUrunEkle("", masa, tek, 1, 1, D("SELECT a_sfiyat AS d FROM tbl_001_stok WHERE a_id = " & tek), "", "Masa", "", cari, 9, 0, 0, 0, 0, 0, ads)
             Return ads
         End If
         If kdv10 Then
@@ -144,6 +149,35 @@ Public Class OdemeTestleri
         Assert.Equal(22.5, D("SELECT SUM(a_mebla) AS d FROM tbl_001_01_nakitgc WHERE a_tur = 29 AND a_cari_id = 951 AND a_mebla = 22.5"))
     End Sub
 
+    ''' <summary>
+    ''' With 4 points = 2 TL, Ece's 16 points are worth 8 TL in Tutarı Kapat: the TL button offers 8
+    ''' of the 60 bill, paying it spends 16 points, and her next bill and the split payment show none.
+    ''' </summary>
+    <Fact>
+    Public Sub Puan_orani_ile_tutar_kapatmada_TL_karsiligi_harcanir()
+        SQL_KOS("UPDATE tbl_001_psis SET a_puan = 4, a_ytl = 2")
+        Try
+            Dim F = Tutar(615, Masa_Ac(615, 955, tek:=958), 955)
+            Assert.Equal(8.0, Val(V_SIL(F.Label30.Text)))
+            F.SimpleButton4.PerformClick()
+            F.SimpleButton3.PerformClick()
+            Assert.Equal(8.0, F.TPuan.D_Deger)
+            F.TL_K1.PerformClick()
+            F.Button1.PerformClick()
+            Assert.Equal(16.0, D("SELECT SUM(a_hpuan) AS d FROM tbl_001_puancari WHERE a_cid = 955 AND a_tip = 2"))
+            Dim ads = Masa_Ac(615, 955, tek:=958)
+            F = Tutar(615, ads, 955)
+            Assert.Equal(0.0, Val(V_SIL(F.Label30.Text)))
+            F.Close() ' an open Tutar_Kapat would take another test's dialog
+            Dim T = ADISYON.Genel.Parcali_Tahsilat(615, ads, 955)
+            T.Show()
+            Assert.Equal(0.0, Val(T.Label60.Text))
+            T.Dispose()
+        Finally
+            SQL_KOS("UPDATE tbl_001_psis SET a_puan = 1, a_ytl = 1")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Fatura_iptali_fislerini_geri_alir()
         Dim ads = Masa_Ac(605)
@@ -189,11 +223,14 @@ Public Class OdemeTestleri
         Dim fat As Long = Fatura(608)
         Assert.Equal(120.0, D("SELECT a_tuttop AS d FROM tbl_001_01_stkcmas WHERE a_tur = 10 AND a_kdvtop = 20 AND a_id = " & fat))
         Assert.Equal(120.0, D("SELECT SUM(a_tutar) AS d FROM tbl_001_01_faturakapat WHERE a_ftur = 10 AND a_fid = " & fat))
-        ' Tutarı Kapat, receipt at 10 % VAT: each line's amount rounded before its VAT, so 160 gives 160.
-        F = Tutar(612, Masa_Ac(612, kdv10:=True))
-        F.TL_K1.PerformClick()
-        F.Button1.PerformClick()
-        Assert.Equal(160.0, D("SELECT a_tuttop AS d FROM tbl_001_01_stkhmas WHERE a_tur = 70 AND a_id = " & Fatura(612)))
+        ' Tutarı Kapat, receipts with VAT on top: each line's total with VAT rounded from its unrounded
+        ' net gives back the bill: 160 at 10 %, Lahmacun 60 at 10 % (not 60.01), Çay 16 at 8 % (not 15.99).
+        For Each m In {(612, 0L, 160.0), (613, 958L, 60.0), (614, 959L, 16.0)}
+            F = Tutar(m.Item1, Masa_Ac(m.Item1, kdv10:=True, tek:=m.Item2))
+            F.TL_K1.PerformClick()
+            F.Button1.PerformClick()
+            Assert.Equal(m.Item3, D("SELECT a_tuttop AS d FROM tbl_001_01_stkhmas WHERE a_tur = 70 AND a_id = " & Fatura(m.Item1)))
+        Next
         ' Ürünleri Kapat, receipt: 100 without VAT and 20 on top.
         Dim ads = Masa_Ac(609, pide:=True)
         Dim U As New ADISYON.Tahsilat2

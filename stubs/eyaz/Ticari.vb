@@ -380,11 +380,13 @@ Namespace eyaz
             ''' <summary>
             ''' Saves header and lines unapproved (a_kesin 0) and returns the new id; 0 when the save
             ''' failed, the reason in Hata_text. Line amounts: quantity × price less the line
-            ''' discounts (in turn) and the general line discount, rounded to kuruş; VAT and ÖTV on
-            ''' that net, and the header totals rounded, so the lines give back the bill's total. An
+            ''' discounts (in turn) and the general line discount, rounded to kuruş; ÖTV on that net,
+            ''' and the header totals rounded, so the lines give back the bill's total. An
             ''' invoice (10) is made from a bill whose prices include VAT (the callers pass the bill's
             ''' price and the invoice print takes VAT out of a_brmfiy and a_tutar): its VAT is inside
-            ''' the line amount. A receipt (70) gets prices without VAT, and its VAT comes on top.
+            ''' the line amount. A receipt (70) gets prices without VAT, and its VAT comes on top: the
+            ''' line's total with VAT is taken from the unrounded net and rounded, and its VAT is that
+            ''' total less the rounded net and ÖTV.
             ''' </summary>
             Public Function Fatura_Ekle() As Long
                 Hata_text = ""
@@ -400,13 +402,16 @@ Namespace eyaz
                     sira += 1
                     Dim brut As Double = vd.Satir_Islem_Birim_Miktari * vd.Fatura_Fiyat
                     Dim net As Double = brut
+                    Dim ham As Double = brut
                     For Each oran As Double In {vd.Satir_Iskonto_1_Oran, vd.Satir_Iskonto_2_Oran, vd.Satir_Iskonto_3_Oran, vd.Satir_Iskonto_4_Oran, vd.Satir_Iskonto_5_Oran, vd.Satir_Iskonto_6_Oran, vd.Satir_Genel_İskonto_Orani}
                         net -= kurus(net * oran / 100, 2)
+                        ham -= ham * oran / 100
                     Next
                     net = kurus(net - vd.Satir_Genel_İskonto_Tutari, 2)
+                    ham -= vd.Satir_Genel_İskonto_Tutari
                     Dim isk As Double = kurus(brut - net, 2)
                     Dim otv As Double = kurus(net * vd.Satir_Ozel_Tuketim_Vergisi_Orani / 100, 2)
-                    Dim kdv As Double = If(kdvIcinde, kurus(net - net / (1 + vd.Satir_Kdv_Orani / 100), 2), kurus((net + otv) * vd.Satir_Kdv_Orani / 100, 2))
+                    Dim kdv As Double = If(kdvIcinde, kurus(net - net / (1 + vd.Satir_Kdv_Orani / 100), 2), kurus(kurus((ham + otv) * (1 + vd.Satir_Kdv_Orani / 100), 2) - net - otv, 2))
                     iskTop += isk : kdvTop += kdv : otvTop += otv : tutTop += net + otv + If(kdvIcinde, 0, kdv)
 
                     Dim s As New List(Of KeyValuePair(Of String, String))
