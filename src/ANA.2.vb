@@ -125,9 +125,11 @@ Partial Public Class ANA
         If yemekSepetiTanimlari.UserName <> "" And yemekSepetiTanimlari.Password <> "" Then
             yemekSepetiRestorani = New YemekSepetiRestoran(yemekSepetiTanimlari.UserName, yemekSepetiTanimlari.Password)
             ' The setting is in seconds, so 30 gives 30000 ms. Timer.Interval must be greater than
-            ' zero, so a setting of 0 throws here.
-            Timer2.Interval = yemekSepetiTanimlari.Timer * 1000
-            Timer2.Enabled = True
+            ' zero, so a setting of 0 or less leaves the polling timer off.
+            If yemekSepetiTanimlari.Timer > 0 Then
+                Timer2.Interval = yemekSepetiTanimlari.Timer * 1000
+                Timer2.Enabled = True
+            End If
         End If
 
 
