@@ -114,7 +114,7 @@ Partial Public Class ANA
             SQL = "UPDATE " & KUL.tper & "stkhdet"
             SQL += " SET "
 
-            SQL += " a_kdvtut = " & kdvdahil & ""
+            SQL += " a_kdvtut = " & Convert.ToString(kdvdahil, System.Globalization.CultureInfo.InvariantCulture) & ""
 
             SQL += " WHERE "
             ' A stkhdet line is matched on a_gc, a_tur, a_id and a_sira together.
@@ -193,7 +193,7 @@ Partial Public Class ANA
             SQL = "UPDATE " & KUL.tper & "stkcdet"
             SQL += " SET "
 
-            SQL += " a_kdvtut = " & kdvdahil & ""
+            SQL += " a_kdvtut = " & Convert.ToString(kdvdahil, System.Globalization.CultureInfo.InvariantCulture) & ""
 
             SQL += " WHERE "
             ' A stkcdet line is matched without a_gc, on a_tur, a_id and a_sira only.
@@ -222,7 +222,7 @@ Partial Public Class ANA
             SQL = "UPDATE " & KUL.tper & "stkcmas"
             SQL += " SET "
 
-            SQL += " a_kdvtop = " & NULD(T, I, "kdv") & " "
+            SQL += " a_kdvtop = " & Convert.ToString(NULD(T, I, "kdv"), System.Globalization.CultureInfo.InvariantCulture) & " "
 
             SQL += " WHERE "
             SQL += " a_tur  = " & NULN(T, I, "a_tur") & " AND "
@@ -244,7 +244,7 @@ Partial Public Class ANA
             SQL = "UPDATE " & KUL.tper & "stkhmas"
             SQL += " SET "
 
-            SQL += " a_kdvtop = " & NULD(T, I, "kdv") & " "
+            SQL += " a_kdvtop = " & Convert.ToString(NULD(T, I, "kdv"), System.Globalization.CultureInfo.InvariantCulture) & " "
 
             SQL += " WHERE "
             SQL += " a_tur  = " & NULN(T, I, "a_tur") & " AND "
@@ -354,10 +354,12 @@ Partial Public Class ANA
 
             For I = 0 To st.DropDownItems.Count - 1
                 kod = st.DropDownItems(I).Tag
+                '''LİSANA GÖRE DİLİ HİZALA
+                st.DropDownItems(I).Text = Sozlukde_Bul(st.DropDownItems(I).Text, L_LISAN)
                 If YETKILI_MI(YT, KUL.KOD, kod) Then
                     st.DropDownItems(I).Visible = True
                     ' Each shortcut button follows the visibility of its menu item. The text
-                    ' compared here is the text before this loop step replaces it with its
+                    ' compared here is the text after this loop step replaces it with its
                     ' translation.
                     If st.DropDownItems(I).Text = XL_PaketAdisyon Then B_Paket.Visible = True
                     If st.DropDownItems(I).Text = XL_HizliAdisyon Then B_Hizli.Visible = True
@@ -374,8 +376,6 @@ Partial Public Class ANA
                     ' B_Oda is only ever hidden here. This method never makes it visible.
                     If st.DropDownItems(I).Text = Sozlukde_Bul("Oda Adisyon", L_LISAN) Then B_Oda.Visible = False
                 End If
-                '''LİSANA GÖRE DİLİ HİZALA
-                st.DropDownItems(I).Text = Sozlukde_Bul(st.DropDownItems(I).Text, L_LISAN)
             Next
 
         Next
