@@ -72,7 +72,7 @@ Partial Public Class ANA
         SQL = SQL & " " & tfrm & "sube ON " & tfrm & "men_masa.a_sube = " & tfrm & "sube.a_id INNER JOIN"
         SQL = SQL & " " & tfrm & "men_masayer ON " & tfrm & "men_masa.a_yerid = " & tfrm & "men_masayer.a_id"
         SQL = SQL & " GROUP BY " & tfrm & "men_masa.a_kod, " & tfrm & "men_masa.a_adi, " & tfrm & "sube.a_adi, " & tfrm & "men_masayer.a_adi"
-        SQL = SQL & " ORDER BY SUM(" & tfrm & "men_adskapat.a_tut) DESC"
+        SQL = SQL & " ORDER BY SUM(" & tfrm & "men_adskapat.a_tut - " & tfrm & "men_adskapat.a_isktutar) DESC"
         Tablo = SQL_TABLO(SQL, "VERI", True, True, True)
 
         ' This is the same query limited to the first 20 rows. It feeds the second data set
@@ -87,7 +87,7 @@ Partial Public Class ANA
         SQL = SQL & " " & tfrm & "sube ON " & tfrm & "men_masa.a_sube = " & tfrm & "sube.a_id INNER JOIN"
         SQL = SQL & " " & tfrm & "men_masayer ON " & tfrm & "men_masa.a_yerid = " & tfrm & "men_masayer.a_id"
         SQL = SQL & " GROUP BY " & tfrm & "men_masa.a_kod, " & tfrm & "men_masa.a_adi, " & tfrm & "sube.a_adi, " & tfrm & "men_masayer.a_adi"
-        SQL = SQL & " ORDER BY SUM(" & tfrm & "men_adskapat.a_tut) DESC"
+        SQL = SQL & " ORDER BY SUM(" & tfrm & "men_adskapat.a_tut - " & tfrm & "men_adskapat.a_isktutar) DESC"
         Tablo1 = SQL_TABLO(SQL, "VERI", True, True, True)
 
         Dim RFR As New FR_Goster
