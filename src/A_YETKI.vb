@@ -126,12 +126,13 @@ Public Class A_YETKI
         Dim batch As String
         Dim MENU_YETKI As New menu_yetki(Val(Trim(Genel.paket_mod)))
         Dim uyebul As Long
-        ' The save targets the user currently shown in K_Combo, not the one the tree was loaded
-        ' for, so reload the tree after changing K_Combo before saving.
-        Dim uyebul2 As Long = Val(Mid(K_Combo.Text, 111, Len(K_Combo.Text)))
+        ' The save targets the user the tree was last loaded for, as recorded in Button1.Tag by
+        ' yetki_yukle, not the one currently shown in K_Combo.
+        Dim uyebul2 As Long = Val(Convert.ToString(Me.Button1.Tag))
         uyebul = Val(Mid(K_Combo2.Text, 111, Len(K_Combo2.Text)))
 
-        ' An id of 0 means the combo text had no number from character 111 on.
+        ' An id of 0 means no tree has been loaded, or the combo text had no number from
+        ' character 111 on when it was.
         If uyebul2 <= 0 Then
             SORU("Dikkat", "Kullanıcı kaydı bulunamıyor.", "T")
             K_Combo.Focus()
@@ -330,7 +331,7 @@ Public Class A_YETKI
         Dim batch As String
         Dim uyebul As Long = Val(Mid(K_Combo.Text, 111, Len(K_Combo.Text)))
         Dim uyebul2 As Long = Val(Mid(K_Combo2.Text, 111, Len(K_Combo2.Text)))
-        If uyebul = 0 Or uyebul2 <= 0 Then
+        If uyebul <= 0 Then
             SORU("Hata", "Yetkileri kopyalanacak kullanıcı seçilmemiş.", "T")
             K_Combo.Focus()
             Exit Sub
