@@ -92,6 +92,7 @@ Public Class BELGE_KILIT
                 ' was deleted.
                 Button0_Click(sender, e)
             Catch ex As Exception
+                SORU("Uyarı", ex.Message, "T")
             End Try
         End If
     End Sub
