@@ -326,9 +326,9 @@ Partial Public Class DEPISTEK
         sorgu = sorgu & " " & Val(K_ID.Text) & " as a_id,"
         sorgu = sorgu & " " & satir_sira & " as a_sira,"
         sorgu = sorgu & " " & XGrid2.X_NULN(Satirx, "a_stok_id") & " as a_stok_id," 'stok_id
-        sorgu = sorgu & " " & Miktar & " as a_miktar,"           'miktar 
-        sorgu = sorgu & " " & sonfiyat & " as a_fiyat,"           'fiyat
-        sorgu = sorgu & " " & sonfiyat * Miktar & " as a_tutar,"           'toplam tutar
+        sorgu = sorgu & " " & XGrid2.X_NULD(Satirx, "a_miktar") & " as a_miktar,"           'miktar 
+        sorgu = sorgu & " " & XGrid2.X_NULD(Satirx, "a_fiyat") & " as a_fiyat,"           'fiyat
+        sorgu = sorgu & " " & XGrid2.X_NULD(Satirx, "a_tutar") & " as a_tutar,"           'toplam tutar
         sorgu = sorgu & " " & 0 & " as a_kapamik,"
         sorgu = sorgu & " " & 0 & " as a_hesmik,"
         sorgu = sorgu & " N'" & Replace(XGrid2.X_NULA(Satirx, "sabirim"), "'", "''") & "' as a_sbrm,"
