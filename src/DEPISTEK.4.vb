@@ -71,6 +71,7 @@ Partial Public Class DEPISTEK
                     SK_AY = SK_AY & " " & FIYAT & " as a_sbrmfiy"
 
                     If SQL_KOS(SK_AY) = False Then
+                        SORU("Uyarı", "Satır eklenemedi: " & NULA(DGV, I, "a_kod"), "T")
 
                     End If
                     SIRA = SIRA + 1
@@ -212,6 +213,7 @@ Partial Public Class DEPISTEK
         yy = yy & " a_mtime    = N'" & Date.Now.ToShortTimeString & "'"
         yy = yy & " WHERE  a_id = " & Val(K_ID.Text) & ""
         If SQL_KOS(yy) = False Then
+            SORU("Uyarı", "Belge toplamı kaydedilemedi tekrar deneyiniz", "T")
         End If
     End Sub
     Public Sub belge_kaydet(kesin As Long)
@@ -300,6 +302,8 @@ Partial Public Class DEPISTEK
         Dim F_YONAY As Long
         Dim BFYONET As Long
         Dim DDT_MAS As New DataTable
+        Dim ESKI_ID As String = K_ID.Text
+        Dim ESKI_TAG As Object = K_ID.Tag
         ' 89 is this form's document type. FTUR.Tag keeps it for stok_fisi and for the notes
         ' lookup.
         BIR = 89
@@ -329,11 +333,15 @@ Partial Public Class DEPISTEK
         ' the request since the list loaded.
         If DDT_MAS.Rows.Count = 0 Then
             SORU("Uyarı", "Düzeltilmek istenilen kayıt bulunamıyor. Başka bir kullanıcı silmiş olabilir.", "T")
+            K_ID.Text = ESKI_ID
+            K_ID.Tag = ESKI_TAG
             TbTarih1.Focus()
             Exit Sub
         End If
         ' Nothing is loaded into the form unless the document lock is obtained.
         If Belge_Kilitle("DEPISTEK", BIR, F_ID, 0) = False Then
+            K_ID.Text = ESKI_ID
+            K_ID.Tag = ESKI_TAG
             Exit Sub
         End If
         If F_YONAY <> 0 Then
