@@ -128,7 +128,7 @@ Partial Public Class DEPISTEK
         ' focus moves to the stock code so the first line can be typed.
         If TBLL.Rows.Count = 0 Then
             XGrid2.GridView1.AddNewRow()
-            XGrid2.GridView1.FocusedRowHandle = XGrid2.GridView1.RowCount
+            XGrid2.GridView1.FocusedRowHandle = DevExpress.XtraGrid.GridControl.NewItemRowHandle
             XGrid2.GridView1.FocusedColumn = XGrid2.GridView1.Columns("a_kod")
         End If
 

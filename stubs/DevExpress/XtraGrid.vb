@@ -19,6 +19,9 @@ Namespace DevExpress.XtraGrid
     Public Class GridControl
         Inherits Control
 
+        ' The handle of the row that AddNewRow adds; here that row is the last one of the list.
+        Public Const NewItemRowHandle As Integer = Integer.MinValue + 1
+
         Friend ReadOnly Tablo As New DataGridView
         Friend ReadOnly Detay As New DataGridView
         Private _mainView As GridView
@@ -320,6 +323,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return _focusedRow
             End Get
             Set(value As Integer)
+                If value = GridControl.NewItemRowHandle Then value = RowCount - 1
                 _focusedRow = If(RowCount = 0, GecersizSatir, Math.Max(0, Math.Min(value, RowCount - 1)))
                 HucreyeGit()
             End Set
