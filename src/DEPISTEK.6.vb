@@ -452,7 +452,7 @@ Partial Public Class DEPISTEK
             SORGUL &= " " & KUL.tper & "depistdet AS Det ON Mas.a_id = Det.a_id INNER JOIN"
             SORGUL &= " " & KUL.tfrm & "stok AS Stok ON Det.a_stok_id = Stok.a_id INNER JOIN"
             SORGUL &= " " & KUL.tfrm & "ambar AS Gir_Depo ON Mas.a_gdepo_id = Gir_Depo.a_id INNER JOIN"
-            SORGUL &= " " & KUL.tfrm & "ambar AS Cik_Depo ON Mas.a_cdepo_id = Cik_Depo.a_kod INNER JOIN"
+            SORGUL &= " " & KUL.tfrm & "ambar AS Cik_Depo ON Mas.a_cdepo_id = Cik_Depo.a_id INNER JOIN"
             SORGUL &= " " & KUL.tfrm & "sube AS Sube ON Mas.a_sube_id = Sube.a_id"
             SORGUL &= " WHERE(Mas.a_id = " & Val(K_ID.Text) & ")"
 
