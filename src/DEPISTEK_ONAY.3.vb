@@ -40,7 +40,7 @@ Partial Public Class DEPISTEK_ONAY
         SQL = ""
         ' The grid may be stale, so the record is checked again before locking. This catches a row
         ' that another user has deleted.
-        SQL = "SELECT a_id"
+        SQL = "SELECT a_id, a_yononay"
         SQL &= " FROM " & KUL.tper & "depistmas"
         SQL &= " WHERE(a_id = " & K_ID & ")"
         TABLO1 = SQL_TABLO(SQL, "T")
@@ -52,6 +52,7 @@ Partial Public Class DEPISTEK_ONAY
 
         ' The lock is taken before any control is filled. If it fails, the form is left as it was.
         If Belge_Kilitle("DEPISTEK_ONAY", TUR, K_ID) = False Then Exit Sub
+        fbedeli = NULN(TABLO1, 0, "a_yononay")
 
         ' A stored a_yononay of 0 means not yet approved, so the button offers approval. Any other
         ' value offers cancelling the approval.
