@@ -331,6 +331,7 @@ Partial Public Class DEPISTEK_ONAY
         SO.FTUR.Tag = FTUR.Tag
         SO.not_oku()
         SO.ShowDialog()
+        SO.Dispose()
         TextBox9.Focus()
     End Sub
 
