@@ -140,6 +140,7 @@ Partial Public Class DEPISTEK_ONAY
         Dim T_GID As Long = 0 : Dim C_DepID As Long = 0
         Dim T_TUR As Long = 0 : Dim T_ID As Long = 0
         Dim T_TRH As String = ""
+        Dim B_SIL As Boolean = False
 
         Try
             T_TUR = NULN(DGV2, DGV2.CurrentCell.RowIndex, "a_tur")
@@ -230,6 +231,7 @@ Partial Public Class DEPISTEK_ONAY
                 C_SQL = "DELETE FROM " + KUL.tper + "stkhmas"
                 C_SQL = C_SQL + " WHERE a_gc = N'C' and  a_tur = " & T_TUR & " AND a_id = " & T_ID & ""
                 If SQL_KOS(C_SQL, False) Then
+                    B_SIL = True
                     SORU("Bilgi", "Stok Fişi Silindi", "T")
                 End If
             Else
@@ -244,7 +246,7 @@ Partial Public Class DEPISTEK_ONAY
         C_SQL = "DELETE "
         C_SQL += " FROM " & KUL.tper & "depistbag"
         C_SQL += " WHERE (a_dtf_tur = " & T_TUR & ") AND (a_dtf_id = " & T_ID & ")"
-        If SQL_KOS(C_SQL, False) Then
+        If B_SIL AndAlso SQL_KOS(C_SQL, False) Then
 
         End If
         ' Reloads the slips still linked to this request, with both depot names taken through two
