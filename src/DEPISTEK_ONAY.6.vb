@@ -39,7 +39,7 @@ Partial Public Class DEPISTEK_ONAY
         SQL2 = SQL2 & " " & KUL.tper & "depistdet AS Det ON Mas.a_id = Det.a_id INNER JOIN"
         SQL2 = SQL2 & " " & KUL.tfrm & "stok AS Stok ON Det.a_stok_id = Stok.a_id INNER JOIN"
         SQL2 = SQL2 & " " & KUL.tfrm & "ambar AS Gir_Depo ON Mas.a_gdepo_id = Gir_Depo.a_id INNER JOIN"
-        SQL2 = SQL2 & " " & KUL.tfrm & "ambar AS Cik_Depo ON Mas.a_cdepo_id = Cik_Depo.a_kod INNER JOIN"
+        SQL2 = SQL2 & " " & KUL.tfrm & "ambar AS Cik_Depo ON Mas.a_cdepo_id = Cik_Depo.a_id INNER JOIN"
         SQL2 = SQL2 & " " & KUL.tfrm & "sube AS Sube ON Mas.a_sube_id = Sube.a_id"
         ' Val turns an empty or non-numeric K_ID into 0, so the query then looks for request id 0.
         SQL2 = SQL2 & " WHERE(Mas.a_id = " & Val(Me.K_ID.Text) & ")"
