@@ -2,6 +2,8 @@ Imports eyaz.eyazdll4
 
 Public Class EK_NOTLAR
 
+    Private kaydedildi As Boolean = False
+
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -14,13 +16,15 @@ Public Class EK_NOTLAR
 
         Dim SQL As String = ""
         Dim UYAR As Long = 0
+        kaydedildi = False
 
         SQL = ""
         SQL = "DELETE FROM " & KUL.tper & "nots"
         SQL = SQL & " WHERE (a_tur = " & FTUR.Tag & ") AND (a_id = " & TextBox7.Tag & ")"
 
-        ' A failed delete is ignored and the insert still runs.
+        ' A failed delete stops the save before the insert runs.
         If SQL_KOS(SQL) = False Then
+            SORU("Uyarı", "Kayıt işlemi tamamlanamadı. Lütfen tekrar deneyiniz.", "T") : Exit Sub
         End If
 
         ' a_uyar 1 keeps the reminder and 0 silences it. RadioButton1 starts checked, so a new
@@ -40,7 +44,9 @@ Public Class EK_NOTLAR
         SQL = SQL & " VALUES (" & Val(FTUR.Tag) & ", " & Val(TextBox7.Tag) & ", N'" & TextBox1.Text.Replace("'", "''") & "', " & UYAR & ")"
 
         If SQL_KOS(SQL) = False Then
+            SORU("Uyarı", "Kayıt işlemi tamamlanamadı. Lütfen tekrar deneyiniz.", "T") : Exit Sub
         End If
+        kaydedildi = True
 
     End Sub
 
@@ -78,7 +84,8 @@ Public Class EK_NOTLAR
 
         not_kaydet()
 
-        ' The form closes after saving whether or not either statement succeeded.
+        ' The form closes only after both statements succeeded.
+        If kaydedildi = False Then Exit Sub
         Me.Dispose()
 
     End Sub
