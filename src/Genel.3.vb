@@ -109,8 +109,8 @@ Partial Module Genel
             SORGU$ = SORGU$ & " FROM " & KUL.tfrm & "men_adisyon"
             SORGU$ = SORGU$ & " WHERE(a_mid = " & CStr(Masa_Id) & ") AND (a_sid = " & CStr(SID) & ")"
             SORGU$ = SORGU$ & " AND (a_master_id = " & CStr(ADS_Id) & ")"
-            VERI = SQL_TABLO(SORGU$, "VERI", False, False, False)
-            SUBE_ID = NULN(VERI, 0, "a_subeid")
+            TMAS = SQL_TABLO(SORGU$, "VERI", False, False, False)
+            SUBE_ID = NULN(TMAS, 0, "a_subeid")
         End If
 
         ' The kitchen is chosen by stock item, branch and table, so the same item can print in
@@ -189,7 +189,7 @@ Partial Module Genel
     Public Function Iskonto_Olustur(ByVal MasaID As Long, ByVal IskOran As Double, ByVal Yer As String, ByVal Adisyon_No As Long) As Boolean
         Dim SORGU$
         Dim TB As New DataTable
-        ' The function's return value is never assigned, so callers always receive False.
+        ' The function returns False when any line's update fails.
         Dim MIK#
         Dim CNT% = 0
         Dim MIK1# = 0
@@ -205,6 +205,7 @@ Partial Module Genel
         SORGU = SORGU & " WHERE a_mid=" & CStr(MasaID) & " AND a_master_id = " & CStr(Adisyon_No) & ""
         TB = SQL_TABLO(SORGU$, "T", False, False, False)
 
+        Iskonto_Olustur = True
         For CNT = 0 To TB.Rows.Count - 1
             MIK1 = 0
             SFT1 = 0
@@ -220,10 +221,10 @@ Partial Module Genel
                 SORGU = SORGU & "UPDATE " & KUL.tfrm & "men_adisyong"
             End If
             SORGU = SORGU & " SET "
-            SORGU = SORGU & " a_iskoran =" & CStr(IskOran) & ","
-            SORGU = SORGU & " a_isktutar =" & CStr(MIK) & ""
+            SORGU = SORGU & " a_iskoran =" & IskOran.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+            SORGU = SORGU & " a_isktutar =" & MIK.ToString(System.Globalization.CultureInfo.InvariantCulture) & ""
             SORGU = SORGU & " WHERE a_mid=" & CStr(NULN(TB, CNT, "a_mid")) & " AND a_sira =" & CStr(NULN(TB, CNT, "a_sira"))
-            SQL_KOS(SORGU, False)
+            If SQL_KOS(SORGU, False) = False Then Iskonto_Olustur = False
         Next
 
     End Function
@@ -266,7 +267,7 @@ Partial Module Genel
             SORGU = ""
             SORGU = SORGU & "UPDATE " & KUL.tfrm & "men_adisyon"
             SORGU = SORGU & " SET "
-            SORGU = SORGU & " a_isktutar =" & CStr(IskTutar) & ""
+            SORGU = SORGU & " a_isktutar =" & IskTutar.ToString(System.Globalization.CultureInfo.InvariantCulture) & ""
             SORGU = SORGU & " WHERE a_mid=" & CStr(MasaID) & " AND a_sira =" & CStr(Sira) & " AND a_master_id=" & CStr(Adisyon_No)
             SQL_KOS(SORGU, False)
         End If
