@@ -5,7 +5,7 @@ Partial Module Genel
 
     ''' <summary>
     ''' Queues one kitchen ticket per kitchen for the starred lines of this table and order into
-    ''' men_pserver, then clears the star on the table's lines.
+    ''' men_pserver, then clears the star on this order's lines of the table.
     ''' </summary>
     Sub OTL_Mutfak_Yazdir(ByVal Ads_ID As Int64, ByVal Masa_Id As Int64, ByVal Masa_No As String, ByVal C_ID As Int64)
         Dim SQL As String = ""
@@ -16,7 +16,7 @@ Partial Module Genel
         Dim KisiSayisi As Int64 = 0
         SQL = "SELECT a_id, a_kod, a_adi, a_kisisay"
         SQL += " FROM " & tfrm & "men_masa"
-        SQL += " WHERE(a_id = " & Ads_ID & ")"
+        SQL += " WHERE(a_id = " & Masa_Id & ")"
         DK = SQL_TABLO(SQL, "T", False, False, False)
         KisiSayisi = NULN(DK, 0, "a_kisisay")
         SQL = ""
@@ -138,7 +138,7 @@ Partial Module Genel
         SQL = "UPDATE " & tfrm & "men_adisyon"
         SQL += " SET "
         SQL += " a_yildiz = ''"
-        SQL += " WHERE (a_mid = " & Masa_Id & ")"
+        SQL += " WHERE (a_mid = " & Masa_Id & ") AND (a_master_id = " & Ads_ID & ")"
         SQL_KOS(SQL, False)
     End Sub
 
