@@ -19,7 +19,7 @@ Partial Module Genel
         Dim CARID As DataTable = New DataTable
 
         SQL = ""
-        SQL = "SELECT     a_hpuan"
+        SQL = "SELECT     SUM(a_hpuan) AS a_hpuan"
         SQL += " FROM " & KUL.tfrm & "puancari"
         SQL += " WHERE     (a_fattur = " & FTUR & ") AND (a_fatid = " & FID & ") "
         SQL += " AND (a_tip = 2) AND (a_cid=" & CariIDD & ")"
@@ -276,6 +276,7 @@ Partial Module Genel
         ' WriteLine ends each value with the port's NewLine, which is a line feed by default.
         port.WriteTimeout = System.IO.Ports.SerialPort.InfiniteTimeout
         port.Open()
+        Try
 
 
         For I = 0 To BCKT.Rows.Count - 1
@@ -312,7 +313,7 @@ Partial Module Genel
 
                     ' The amount is sent in hundredths. Example: a line of 3 units totalling 45.00
                     ' gives 15, then 1500.
-                    FIY = NULD(BCKT, I, "a_tutar") / (Int(NULD(BCKT, I, "a_mik")))
+                    FIY = NULD(BCKT, I, "a_tutar") / (CInt(NULD(BCKT, I, "a_mik")))
                     FIY = FIY * 100
                     SK = CInt(FIY)
                     ' Str puts a leading space before a non-negative number, so the device and the
@@ -345,7 +346,9 @@ Partial Module Genel
 
         Next
 
-        port.Close()
+        Finally
+            port.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Sends one department code and its total in hundredths per department for the sale.
@@ -378,6 +381,7 @@ Partial Module Genel
         port.WriteTimeout = SerialPort.InfiniteTimeout
         ' The port stays open while the query runs and the rows are sent.
         port.Open()
+        Try
 
         SQL = ""
         SQL = "SELECT Stok.a_ykasa, SUM(DET.a_tutar) AS a_tutar"
@@ -413,7 +417,9 @@ Partial Module Genel
 
         Next
 
-        port.Close()
+        Finally
+            port.Close()
+        End Try
 
     End Sub
     ''' <summary>
