@@ -154,7 +154,8 @@ Partial Module Genel
 
     ''' <summary>
     ''' Returns False without writing anything if ETur is neither 29 (cash) nor 65 (card), or if the
-    ''' voucher was not created. Otherwise it returns True whatever SQL_KOS reports.
+    ''' voucher was not created. If the link row cannot be written, the voucher is deleted and
+    ''' False is returned; otherwise it returns True.
     ''' </summary>
     Public Function TahsilatIsle(ByVal FatTUR As Int32, ByVal FatID As Int32, ByVal AdisyonId As Int32, ByVal CariId As Int32, ByVal RefId As Int32, ByVal Tutar As Double, ByVal ETur As Int32, ByVal SUBE_ID As Int32, ByVal VARDIYAID As Int32) As Boolean
         Dim ACK As String = ""
@@ -261,9 +262,19 @@ Partial Module Genel
         SQL = SQL & "  " & 0 & ", "
         SQL = SQL & " '" & TR2UK(TARIH()) & "' , "
         SQL = SQL & " '" & YER & " Tahsilat Fatura İçin' , "
-        SQL = SQL & "  " & Tutar & " "
+        SQL = SQL & "  " & Tutar.ToString(System.Globalization.CultureInfo.InvariantCulture) & " "
         SQL = SQL & " )"
-        eyazdll4.SQL_KOS(SQL, False)
+        If Not eyazdll4.SQL_KOS(SQL, False) Then
+            Select Case ETur
+                Case 29
+                    Dim TQ As New XKasa_Dekontlari
+                    TQ.Dekont_Sil(29, EID)
+                Case 65
+                    Dim TQ As New XBanka_Dekontlari
+                    TQ.Dekont_Sil(65, EID)
+            End Select
+            Return False
+        End If
         Return True
     End Function
 
@@ -397,7 +408,7 @@ Partial Module Genel
 
             a_kasa_id = 0
             a_banka_id = 0
-            a_cari_id = eyazdll4.NULN(dt, 0, "a_id")
+            a_cari_id = eyazdll4.NULN(dt, Kk, "a_id")
             STOK_ISLE(a_kasa_id, a_banka_id, URETIM_DEPO, eyazdll4.NULA(dt, Kk, "a_kod"), eyazdll4.NULD(dt, Kk, "a_mik"))
             ' A new voucher number is taken for each line after its stock movement has been
             ' posted. For example, number 15 produces "ÜRT-15" as both the transaction and
@@ -418,7 +429,7 @@ Partial Module Genel
             Sorgu = Sorgu & "  " & a_cari_id & "  AS a_ref_id, "
             Sorgu = Sorgu & " '" & TR2UK(TARIH()) & "' AS a_tarih, "
             Sorgu = Sorgu & " '" & "" & "' AS a_ack, "
-            Sorgu = Sorgu & " " & eyazdll4.NULD(dt, Kk, "a_mik") & " AS a_mebla, "
+            Sorgu = Sorgu & " " & eyazdll4.NULD(dt, Kk, "a_mik").ToString(System.Globalization.CultureInfo.InvariantCulture) & " AS a_mebla, "
             Sorgu = Sorgu & " 'URETIM' AS a_yer, "
             Sorgu = Sorgu & " " & a_yerid & " AS a_yerid, "
             Sorgu = Sorgu & " '" & KUL.KOD & "' AS a_cuser, "
