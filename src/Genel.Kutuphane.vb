@@ -136,6 +136,12 @@ Partial Module Genel
                     MUTFAK_BUL = CInt(NULA(DT, 0, "a_mid"))
                 Else
                     MUTFAK_BUL = CInt(NULA(DF, 0, "a_mutfakid"))
+                    For I = 0 To DT.Rows.Count - 1
+                        If Arama_Yap(DF, "a_mutfakid", NULA(DT, I, "a_mid")) = -1 Then
+                            MUTFAK_BUL = CInt(NULA(DT, I, "a_mid"))
+                            Exit For
+                        End If
+                    Next
                 End If
             End If
 
@@ -1230,10 +1236,11 @@ Partial Module Genel
         Rename(yol & "eyazdll4.dll", yol & "eyazdll4.tmp")
 
         Try
-            Process.Start("winrar.exe", " x " + yol + "eyazdll4.rar " + yol)
+            Process.Start("winrar.exe", " x """ + yol + "eyazdll4.rar"" """ + yol + "\""")
 
 
         Catch ex As Exception
+            Rename(yol & "eyazdll4.tmp", yol & "eyazdll4.dll")
             MsgBox("HATA : " + ex.Message)
             Exit Sub
         End Try
