@@ -171,7 +171,7 @@ Partial Module Genel
         Dim TB1 As New DataTable
         Dim TB2 As New DataTable
         Dim AMBAR_ID As Long = 0
-        Dim KALAN As Long = 0
+        Dim KALAN As Double = 0
         Dim TUKETIM As Long = 0
 
         TUKETIM = MUTFAK_BUL(StokID, SubeID, MasaID)
@@ -326,11 +326,11 @@ NEW_SQL_CON_FAIL:
             ssql += " '" & eyaz.eyazdll4.TTAR.TR2UK(eyaz.eyazdll4.TTAR.TARIH) & "' As a_ktarih, '" & eyaz.eyazdll4.TTAR.TR2UK(eyaz.eyazdll4.TTAR.TARIH) & " " & eyaz.eyazdll4.TTAR.SAAT & "' As a_ksaat, " & Val(eyaz.eyazdll4.KUL.KOD) & " As a_kuserid,"
             ssql += " '" & eyaz.eyazdll4.XL_Kapanan & "' As a_durum, a_yer, a_svkperid," & RezID & " as a_rezervasyonid, a_master_id"
             ssql += " FROM " & eyaz.eyazdll4.KUL.tfrm & "men_adisyon"
-            ssql += " WHERE(a_mid = " & M_ID & ") AND (a_sira = " & eyaz.eyazdll4.NULN(TBscm, L, "a_sira") & ")"
+            ssql += " WHERE(a_mid = " & M_ID & ") AND (a_sira = " & eyaz.eyazdll4.NULN(TBscm, L, "a_sira") & ") AND a_master_id=" & ADS_ID
             If eyaz.eyazdll4.SQL_KOS(ssql) Then
                 ssql = ""
                 ssql = "DELETE FROM " & eyaz.eyazdll4.KUL.tfrm & "men_adisyon"
-                ssql += " WHERE(a_mid = " & M_ID & ") AND (a_sira = " & eyaz.eyazdll4.NULN(TBscm, L, "a_sira") & ")"
+                ssql += " WHERE(a_mid = " & M_ID & ") AND (a_sira = " & eyaz.eyazdll4.NULN(TBscm, L, "a_sira") & ") AND a_master_id=" & ADS_ID
                 eyaz.eyazdll4.SQL_KOS(ssql)
             End If
             ' Incremented even when the insert fails, so archive sequence numbers can have gaps.
@@ -393,7 +393,7 @@ NEW_SQL_CON_FAIL:
         Dim CKSID As Long = 0
         Dim BR As String = ""
         Dim SKID As Long = 0
-        Dim MK As Long = 0
+        Dim MK As Double = 0
         Dim FT As Double = 0
         Dim TBB As New DataTable
         Dim FTL As Double = 0
@@ -464,9 +464,9 @@ NEW_SQL_CON_FAIL:
                 ssql += " 0 as a_cari_id,"
                 ssql += " " & SKID & " as a_stok_id,"
                 ssql += " " & Depo_Id & " as a_ambar_id,"
-                ssql += " " & MK & " as a_mik,"
+                ssql += " " & MK.ToString(System.Globalization.CultureInfo.InvariantCulture) & " as a_mik,"
                 ssql += " " & eyaz.eyazdll4.kurus(FT, 2) & " as a_brmfiy,"
-                ssql += " " & MK & " as a_sbrmmik,"
+                ssql += " " & MK.ToString(System.Globalization.CultureInfo.InvariantCulture) & " as a_sbrmmik,"
                 ssql += " '" & BR & "' as a_sbrm,"
                 ' The unit factor is fixed at 1, so the sub-unit quantity and price equal the main
                 ' ones.
