@@ -71,7 +71,7 @@ Public Class musteri
             ComboBox2.SelectedIndex = 0
         End Try
         Try
-            ComboBox3.Text = NULA(sTbl, 0, "a_chgrp")
+            If G_Grup = "" Then ComboBox3.Text = NULA(sTbl, 0, "a_chgrp")
         Catch ex As Exception
             ComboBox3.SelectedIndex = 0
         End Try
