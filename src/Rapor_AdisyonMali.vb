@@ -9,7 +9,7 @@ Public Class Rapor_AdisyonMali
         TbTarih1.TextBox1.Text = TTAR.TARIH
         Tbtextbox2.TextBox1.Text = TTAR.TARIH
         TbSaat1.TextBox1.Text = "00:00:00"
-        TbSaat2.TextBox1.Text = "23:59:00"
+        TbSaat2.TextBox1.Text = "23:59:59"
 
         SQL = "SELECT a_id, a_adi from " & KUL.tfrm & "sube"
 
