@@ -37,7 +37,7 @@ Public Class Rapor_Telefon
         XGrid1.X_Kolon_Ekle("T", 3, "Saat", "a_saat", 100, 50, "", "hh:mm:ss", 0, True, True, Color.White, Color.Black, DataGridViewColumnSortMode.Automatic, somfont)
 
 
-        XGrid1.X_Kolon_Ekle("T", 3, "Durum", "a_durum", 100, 50, "", "", 0, True, True, Color.White, Color.Black, DataGridViewColumnSortMode.Automatic, somfont)
+        XGrid1.X_Kolon_Ekle("T", 4, "Durum", "a_durum", 100, 50, "", "", 0, True, True, Color.White, Color.Black, DataGridViewColumnSortMode.Automatic, somfont)
 
         XGrid1.X_Tasarim_Yukle()
 
