@@ -215,7 +215,7 @@ Public Class Rapor_restorant
         dt5 = SQL_TABLO(sql1, "ACIK", True, True, True)
 
         sql1 = "SELECT ADSKPT.a_subeid AS a_sube,ADSKPT.a_fattur AS a_ftur, ADSKPT.a_fatid AS a_fid, SHM.a_kod, SHM.a_bno, SHM.a_tarih, SHM.a_ack, SHM.a_isktop, SHM.a_tuttop, " & vbNewLine
-        sql1 &= " CARI.a_kod AS cari_kod, CARI.a_adi AS cari_adi, SUM(FATKAP.a_tutar) AS tahsilat, Sube.a_adi AS Sube_Adi,MasaYer.a_id AS MekanId,MasaYer.a_adi AS MekanAdi" & vbNewLine
+        sql1 &= " CARI.a_kod AS cari_kod, CARI.a_adi AS cari_adi, MAX(FATKAP.a_tutar) AS tahsilat, Sube.a_adi AS Sube_Adi,MasaYer.a_id AS MekanId,MasaYer.a_adi AS MekanAdi" & vbNewLine
         sql1 &= " FROM " & vbNewLine
         sql1 &= " " & KUL.tfrm & "men_adskapat AS ADSKPT " & vbNewLine
         ' The inner joins drop bills without a matching customer, branch or table place. The
@@ -223,7 +223,7 @@ Public Class Rapor_restorant
         sql1 &= " INNER JOIN " & KUL.tper & "stkhmas AS SHM ON ADSKPT.a_fattur = SHM.a_tur AND ADSKPT.a_fatid = SHM.a_id " & vbNewLine
         sql1 &= " INNER JOIN " & KUL.tfrm & "cari AS CARI ON SHM.a_cari_id = CARI.a_id " & vbNewLine
         sql1 &= " INNER JOIN " & KUL.tfrm & "sube AS Sube ON SHM.a_sube_id = Sube.a_id " & vbNewLine
-        sql1 &= " LEFT OUTER JOIN " & KUL.tper & "faturakapat AS FATKAP ON ADSKPT.a_fattur = FATKAP.a_ftur AND ADSKPT.a_fatid = FATKAP.a_fid" & vbNewLine
+        sql1 &= " LEFT OUTER JOIN (SELECT a_ftur, a_fid, SUM(a_tutar) AS a_tutar FROM " & KUL.tper & "faturakapat GROUP BY a_ftur, a_fid) AS FATKAP ON ADSKPT.a_fattur = FATKAP.a_ftur AND ADSKPT.a_fatid = FATKAP.a_fid" & vbNewLine
         sql1 &= " LEFT OUTER JOIN " & KUL.tfrm & "men_masa AS Masa ON ADSKPT.a_mid = Masa.a_id" & vbNewLine
         sql1 &= " INNER JOIN " & KUL.tfrm & "men_masayer AS MasaYer ON Masa.a_yerid = MasaYer.a_id" & vbNewLine
         sql1 &= " WHERE "
