@@ -166,6 +166,7 @@ Public Class Rapor_restorant2
 
         For i = 0 To TBLR.Rows.Count - 1
 
+            BNKTBL = New DataTable
             ' A row with a_etur 29 takes its code and name from the kasa table. A row with 65
             ' takes them from banka.
             If NULN(TBLR, i, "a_etur") = 29 Then
@@ -219,6 +220,9 @@ Public Class Rapor_restorant2
         SORGU = "SELECT a_user, a_sira, a_sube, a_subead, a_ftur, a_fid, a_evrak, a_refid, a_etur, a_eid, a_tutar, a_refkod, a_refadi"
         SORGU = SORGU & " FROM " & KUL.tfrm & "men_gtblson"
         SORGU = SORGU & " WHERE a_user = " & Val(KUL.KOD) & ""
+        If KGDIDD <> 0 Then
+            SORGU = SORGU & " AND (a_sube = " & KGDIDD & ")"
+        End If
         ODMTBL = SQL_TABLO(SORGU, "ODEME", True, True, True)
 
 
@@ -289,12 +293,12 @@ Public Class Rapor_restorant2
         'personel alımları --- end
         'Cari giderler--start
         SORGU = "SELECT     Men_Gider.a_tarih, Cari.a_adi, Kasa.a_adi AS a_kasa, Men_Gider.a_tutar, Men_Gider.a_aciklama"
-        ' Only expenses dated exactly on the start date are read, whatever the end date is. The
+        ' Only expenses dated within the selected date range are read. The
         ' INNER joins leave out any expense with no matching account or cash desk.
         SORGU = SORGU & " FROM " & KUL.tfrm & "men_gider AS Men_Gider INNER JOIN"
         SORGU = SORGU & " " & KUL.tfrm & "cari AS Cari ON Men_Gider.a_cid = Cari.a_id INNER JOIN"
         SORGU = SORGU & " " & KUL.tfrm & "kasa AS Kasa ON Men_Gider.a_kasa_id = Kasa.a_id"
-        SORGU = SORGU & " WHERE (Men_Gider.a_tarih = '" & TARIH1 & "')"
+        SORGU = SORGU & " WHERE (Men_Gider.a_tarih BETWEEN '" & TARIH1 & "' AND '" & TARIH2 & "')"
         GDRTBL = SQL_TABLO(SORGU, "GIDER", True, True, True)
         'Cari giderler--end
         'yer gruba göre --- satış
