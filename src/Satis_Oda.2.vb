@@ -175,6 +175,9 @@ Partial Public Class Satis_Oda
         Dim say As Integer = 0
 
         'FLOWLAYOUTPANEL I TEMIZLEDIGIMIZ INTINI TUTTUGUMUZ YER 
+        Do While flw_odalar.Controls.Count > 0
+            flw_odalar.Controls(0).Dispose()
+        Loop
         flw_odalar.Controls.Clear()
 
 
