@@ -9,6 +9,7 @@ Public Class SecmeliMenu
     Public MasaId As Int64
     Public MenuId As Int64
     Public DTSec As New DataTable
+    Private SecilenFont As New Font("Arial", 9, FontStyle.Bold)
     Private Sub SecmeliMenu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim SORGUSTR As String
         Dim DTGrup As New DataTable
@@ -161,7 +162,7 @@ Public Class SecmeliMenu
 
                 ' A dish already in DTSec gets its count raised by one instead of a second row.
                 For i = 0 To DTSec.Rows.Count - 1
-                    If NULN(DTSec, i, "a_id") = suankoID Then
+                    If NULN(DTSec, i, "a_id") = suankoID And NULA(DTSec, i, "a_gadi") = gadi Then
                         DTSec.Rows(i)("a_miktar") = NULD(DTSec, i, "a_miktar") + 1
                         SecilenleriDuzenle()
                         Exit Sub
@@ -179,7 +180,7 @@ Public Class SecmeliMenu
         Dim isim As String = sender.Text
         Dim DR As New DataTable
         Dim i As Integer = 0
-        For i = 0 To DTSec.Rows.Count - 1
+        For i = DTSec.Rows.Count - 1 To 0 Step -1
             If NULN(DTSec, i, "a_id") = suankoID Then : DTSec.Rows(i).Delete()
             End If
         Next
@@ -195,8 +196,11 @@ Public Class SecmeliMenu
         Dim w As Integer = 0
         Dim h As Integer = 3
         Dim v As Integer = 3
-        Dim f As New Font("Arial", 9, FontStyle.Bold)
+        Dim f As Font = SecilenFont
         Dim btn As DevExpress.XtraEditors.SimpleButton
+        For i = Panel4.Controls.Count - 1 To 0 Step -1
+            Panel4.Controls(i).Dispose()
+        Next
         Panel4.Controls.Clear()
         For i = 0 To DTSec.Rows.Count - 1
             btn = New DevExpress.XtraEditors.SimpleButton()
