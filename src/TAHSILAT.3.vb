@@ -224,6 +224,8 @@ Partial Public Class tahsilat
                         SQL_KOS(sqlC)
                     End If
                 End If
+                kismi = False
+                KISKALAN = 0
             End If
         Next
         ' The quantity box goes back to its minimum of 1 after each move.
