@@ -284,6 +284,7 @@ Partial Public Class Tahsilat2
         ' Payments are booked only after the invoice is approved, so a failed cash or bank entry
         ' can cancel it by the id in LBL_FATID.
         If EV.Fatura_Onayla() = False Then
+            FaturaIptalEt(Trhedef, Val(LBL_FATID.Text))
             MKUTU("Hata : Fatura Onaylanamadı", "T", "Uyarı")
             Exit Sub
         End If
