@@ -134,9 +134,9 @@ Partial Public Class Tahsilat2
         ' Takes VAT out of a VAT-inclusive unit price, assuming decimal columns: a price of 118 at
         ' a rate of 18 gives 118 / 1.18 = 100.
         print = print & " tbl_fatklm.a_brmfiy / ((100 + tbl_fatklm.a_kdv)/100) AS Kdv_Haric_BrmFiy, "
-        print = print & " tbl_fatklm.a_tutar / tbl_fatklm.a_mik  AS Kdv_Haric_BrmFiy2, "
+        print = print & " tbl_fatklm.a_tutar / NULLIF(tbl_fatklm.a_mik, 0)  AS Kdv_Haric_BrmFiy2, "
         print = print & " tbl_fatklm.a_tutar - tbl_fatklm.a_kdvtut As Kdv_Haric_SatirTutari,"
-        print = print & " tbl_fatklm.a_tutar / tbl_fatklm.a_mik  AS Kdv_Haric_BrmFiy2,"
+        print = print & " tbl_fatklm.a_tutar / NULLIF(tbl_fatklm.a_mik, 0)  AS Kdv_Haric_BrmFiy2,"
         print = print & " tbl_fatklm.a_otvy  AS Otv_Yuzde,"
         print = print & " tbl_fatklm.a_otvt  AS Otv_Tutar,"
         print = print & " tbl_fatklm.a_oivy  AS Oiv_Yuzde,"
@@ -194,13 +194,13 @@ Partial Public Class Tahsilat2
         FR1.BringToFront()
         FR1.R_YAZDIR = True
         FR1.TopMost = False
-        ' Any failure while showing the report is caught and ignored, so FARE(Me, False) below
+        ' Any failure while showing the report is caught and shown to the user, so FARE(Me, False) below
         ' runs either way.
         Try
             FR1.Show()
             FR1.Dispose()
         Catch ex As Exception
-
+            MKUTU("Hata : " & ex.Message, "T", "Hata")
         End Try
 
         FARE(Me, False)
