@@ -148,13 +148,12 @@ Partial Public Class Tutar_Kapat
 
         ' Divides the price by 1 + rate/100; at a rate of 18 a price of 118 gives 100.
         sql &= " tbl_fatklm.a_brmfiy / ((100 + tbl_fatklm.a_kdv)/100) AS Kdv_Haric_BrmFiy, "
-        ' A line with a_mik of 0 makes this division fail, and the whole query returns an error
-        ' instead of rows.
-        sql &= " tbl_fatklm.a_tutar / tbl_fatklm.a_mik  AS Kdv_Haric_BrmFiy2, "
+        ' A line with a_mik of 0 gives NULL here instead of a value.
+        sql &= " tbl_fatklm.a_tutar / NULLIF(tbl_fatklm.a_mik, 0)  AS Kdv_Haric_BrmFiy2, "
 
         ' A line total of 118 with 18 VAT gives 100.
         sql &= " tbl_fatklm.a_tutar - tbl_fatklm.a_kdvtut As Kdv_Haric_SatirTutari,"
-        sql &= " tbl_fatklm.a_tutar / tbl_fatklm.a_mik  AS Kdv_Haric_BrmFiy2,"
+        sql &= " tbl_fatklm.a_tutar / NULLIF(tbl_fatklm.a_mik, 0)  AS Kdv_Haric_BrmFiy2,"
 
         sql &= " tbl_fatklm.a_otvy  AS Otv_Yuzde,"
         sql &= " tbl_fatklm.a_otvt  AS Otv_Tutar,"
@@ -229,7 +228,7 @@ Partial Public Class Tutar_Kapat
             FR.Dispose()
 
         Catch ex As Exception
-
+            MKUTU("Hata : " & ex.Message, "T", "Hata")
         End Try
         FARE(Me, 0)
 
