@@ -118,7 +118,7 @@ Public Class YemekSepetiOzet
             Else
                 ' Drops the comma after the fifth name before the suffix is appended.
                 ilk5OdemeTuru = ilk5OdemeTuru.Substring(0, ilk5OdemeTuru.Length - 1)
-                ilk5OdemeTuru &= " ... (" & odemeTurleri.Count - (I + 1) & " daha. )" & ","
+                ilk5OdemeTuru &= " ... (" & odemeTurleri.Count - I & " daha. )" & ","
 
                 Exit For
             End If
@@ -266,14 +266,14 @@ Public Class YemekSepetiOzet
 
         frm.ShowDialog()
 
-        ' The cells take the dialog's values however it was closed; only a Tag other than "CIK"
-        ' reports the row through UpdateChangesState.
-        Me.gridMenu.GridView1.SetRowCellValue(AKTROW, "stid", frm.ID)
-        Me.gridMenu.GridView1.SetRowCellValue(AKTROW, "stadi", frm.ADI)
-        Me.gridMenu.GridView1.SetRowCellValue(AKTROW, "stkod", frm.KOD)
-        Me.gridMenu.GridView1.SetRowCellValue(AKTROW, "sttur", IIf(frm.IsMenuAra, 1, 0))
-
+        ' Only a Tag other than "CIK" makes the cells take the dialog's values and reports the
+        ' row through UpdateChangesState.
         If frm.Tag <> "CIK" Then
+            Me.gridMenu.GridView1.SetRowCellValue(AKTROW, "stid", frm.ID)
+            Me.gridMenu.GridView1.SetRowCellValue(AKTROW, "stadi", frm.ADI)
+            Me.gridMenu.GridView1.SetRowCellValue(AKTROW, "stkod", frm.KOD)
+            Me.gridMenu.GridView1.SetRowCellValue(AKTROW, "sttur", IIf(frm.IsMenuAra, 1, 0))
+
             Dim row As Object = Me.gridMenu.GridView1.GetRow(AKTROW)
             Genel.yemekSepetiRestorani.UpdateChangesState(row, Nothing)
         End If
@@ -321,7 +321,11 @@ Public Class YemekSepetiOzet
             Next
 
             '' kesiyorum sonuncu union all ; yi
-            stamam = stamam.Substring(0, stamam.Length - 12)
+            If stamam.EndsWith(" UNION ALL " & vbNewLine) Then
+                stamam = stamam.Substring(0, stamam.Length - 12)
+            Else
+                stamam = " DELETE FROM " & eyazdll4.KUL.tfrm & "men_ysstok " & vbNewLine
+            End If
 
             ' SQL_KOS returns False when the batch fails.
             If Not eyazdll4.SQL_KOS(stamam) Then eyazdll4.MKUTU("Yemek Sepeti stok eşlemesi kaydedilirken bir hata oluştu.", "T", "Hata")
