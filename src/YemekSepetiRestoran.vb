@@ -332,6 +332,7 @@ Public Class YemekSepetiRestoran
 
         ' A null service time becomes 0.
         ServiceTime = IIf(restaurantInfo("ServiceTime").Equals(DBNull.Value), 0, restaurantInfo("ServiceTime"))
+        _newServiceTime = CUInt(Math.Max(_serviceTime, 0))
 
         ' State is not read from the service. Every refresh resets it to Open.
         RestaurantState = YemekSepeti.RestaurantStates.Open
@@ -410,7 +411,7 @@ Public Class YemekSepetiRestoran
     End Sub
 
     ''' <summary>
-    ''' When the first node is a "messages" element, each of its children is one order. Otherwise
+    ''' When the root element is "messages", each of its children is one order. Otherwise
     ''' the document's top-level nodes are used as orders.
     ''' </summary>
     Private Function XmlParse(xmlData As String) As List(Of YemekSepetiSiparis)
@@ -421,8 +422,8 @@ Public Class YemekSepetiRestoran
 
         Dim subNodes As XmlNodeList = xmlDoc.ChildNodes
 
-        If xmlDoc.ChildNodes(0).Name = "messages" Then
-            subNodes = xmlDoc.FirstChild.ChildNodes
+        If xmlDoc.DocumentElement IsNot Nothing AndAlso xmlDoc.DocumentElement.Name = "messages" Then
+            subNodes = xmlDoc.DocumentElement.ChildNodes
         End If
 
         For Each xmlNode As XmlNode In subNodes
