@@ -120,7 +120,7 @@ Module dbmodul
             S = ""
             S = "UPDATE " & KUL.tfrm & "men_yetki_user"
             S = S & " SET"
-            S = S & " a_paket=N'Hayır'"
+            S = S & " a_dinleyici=N'Hayır'"
             SQL_KOS(S, False)
         End If
 
@@ -187,6 +187,11 @@ Module dbmodul
         SQL_KOS(S, False)
 
         S = ""
+        S = "ALTER TABLE [S_" & KUL.tfrm & "men_gider] ALTER COLUMN"
+        S = S & " [a_aciklama]      [nvarchar] (2048)  NULL "
+        SQL_KOS(S, False)
+
+        S = ""
         S = "ALTER TABLE [" & KUL.tfrm & "men_adisyong] ADD"
         S = S & " [a_mali] [int]   NULL "
         If SQL_KOS(S, False) Then
@@ -198,7 +203,7 @@ Module dbmodul
         S = S & " [a_saat]    [smalldatetime] NULL "
         If SQL_KOS(S, False) Then
             S = ""
-            S = "UPDATE " & KUL.tfrm & "men_adskapat"
+            S = "UPDATE " & KUL.tfrm & "men_gider"
             S = S & " SET "
             S = S & " a_saat = N'01.01.1990 " & TTAR.SAAT() & "'"
             SQL_KOS(S, False)
