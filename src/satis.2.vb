@@ -166,6 +166,7 @@ Partial Public Class satis
                     SQLSTR = SQLSTR & " WHERE (a_mid = " & a_mid & ") AND (a_sira = " & a_sira & ") AND a_master_id=" & Val(L_ANOSU.Text)
                     SQL_KOS(SQLSTR, False)
                     Masa_Adisyon(a_mid, Val(L_ANOSU.Text))
+                    frm.Dispose()
                     Exit Sub
                 End If
 
@@ -193,6 +194,8 @@ Partial Public Class satis
                         ' removes the whole line and a smaller amount reduces it.
                         If a_mikdeg > a_mik Then
                             MKUTU("Silinmek istenilen miktar varolandan büyük olamaz.", "T", "Uyarı")
+                            frm2.Dispose()
+                            frm.Dispose()
                             Exit Sub
                         End If
 
@@ -218,6 +221,8 @@ Partial Public Class satis
                             ADSNO = NULN(TMPTBL, 0, "a_adsnosu")
                             ADSBAS = NULN(TMPTBL, 0, "a_adsbas")
                         Else
+                            frm2.Dispose()
+                            frm.Dispose()
                             Exit Sub
                         End If
 
@@ -307,8 +312,8 @@ Partial Public Class satis
                             SQLSTR = SQLSTR & " " & NULN(XGrid1, SATIR, "a_sira") & ", "
                             SQLSTR = SQLSTR & " " & NULN(XGrid1, SATIR, "a_sid") & ", "
                             SQLSTR = SQLSTR & " " & a_mikdeg & ", "
+                            SQLSTR = SQLSTR & " " & a_brf & ", "
                             SQLSTR = SQLSTR & " " & a_mikdeg * a_brf & ", "
-                            SQLSTR = SQLSTR & " " & NULD(XGrid1, SATIR, "a_tut") & ", "
                             SQLSTR = SQLSTR & " '" & Replace(NULA(XGrid1, SATIR, "a_not"), "'", "''") & "', "
                             SQLSTR = SQLSTR & " '" & TTAR.TR2UK(TTAR.TARIH()) & "', "
                             SQLSTR = SQLSTR & " '" & TTAR.TR2UK(TTAR.TARIH()) & " " & Now.ToShortTimeString & "', "
@@ -392,10 +397,11 @@ Partial Public Class satis
 
                 frm2.ShowDialog()
 
-                ' These conversions run before SON is checked, so they see the text boxes even
-                ' when the dialog was left without confirming.
-                a_mik = Convert.ToDouble(frm2.T_Miktar.Text)
-                a_brf = Convert.ToDouble(frm2.T_Fiyat.Text)
+                ' These conversions run only when the dialog was confirmed.
+                If frm2.SON = "ONAY" Then
+                    a_mik = Convert.ToDouble(frm2.T_Miktar.Text)
+                    a_brf = Convert.ToDouble(frm2.T_Fiyat.Text)
+                End If
 
                 ' The portion size is derived so that a_adet stays unchanged. For example, a_adet
                 ' 2 with a new a_mik of 3 gives a_porsiyon 1.5, and a_adet is written back as 3 /
