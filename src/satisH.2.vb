@@ -17,6 +17,7 @@ Partial Public Class satisH
     Dim GenelIskOran As Double
     Dim GenelIskTutar As Double
     Private SilinecekDosyaYolu As String
+    Private PaketFont As New Font("Tahoma", 10, FontStyle.Bold)
     Private Sub T_BARKOD_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles T_BARKOD.KeyPress
 
         ' Only Enter starts a lookup; scanners send it after the code.
@@ -137,7 +138,7 @@ Partial Public Class satisH
                 WSQL += " " & KUL.tfrm & "sube AS S ON M.a_subeid = S.a_id"
                 ' A price list row counts only when its list is active, it is for this product and
                 ' branch, and today is between its start and end dates.
-                WSQL += " WHERE (M.a_aktif = 'E') AND (D.a_sid = " & Val(Label10.Tag) & ") AND (S.a_kod = '" & Val(ComboBox3.SelectedValue) & "')"
+                WSQL += " WHERE (M.a_aktif = 'E') AND (D.a_sid = " & Val(Label10.Tag) & ") AND (M.a_subeid = " & Val(ComboBox3.SelectedValue) & ")"
                 WSQL += " AND (M.a_bastar <= '" & TTAR.TR2UK(TTAR.TARIH()) & "') AND (M.a_bittar >= '" & TTAR.TR2UK(TTAR.TARIH()) & "')"
 
                 B = SQL_TABLO(WSQL, "V", False, False, False)
@@ -206,6 +207,23 @@ Partial Public Class satisH
                                     sCLMZ = Mid(B1(5), B1(5).Length - 4, B1(5).Length)
 
                                     If ST_KART.BUL(sCLMZ) = True Then
+                                        ' As for a product barcode, a new sale is started when none is open.
+                                        If Val(SMASA.Tag) = 0 Then SimpleButton1.PerformClick()
+                                        If Val(L_ANOSU.Text) = 0 Then
+                                            Dim IFAT As Adisyon_Fisleri
+                                            IFAT = New Adisyon_Fisleri
+                                            IFAT.Kayit_Tarihi = TTAR.TARIH()
+                                            IFAT.Kayit_Saati = TTAR.SAAT()
+                                            IFAT.Kayit_Masa_Id = Val(SMASA.Tag)
+                                            IFAT.Kayit_Sube_Id = Val(ComboBox3.SelectedValue)
+                                            IFAT.Kayit_Notu = ""
+                                            IFAT.Kayit_Cari_Id = Val(Label2.Tag)
+                                            IFAT.Kayit_Fis_Nosu = ""
+                                            IFAT.Kayit_Kisi_Sayisi = Val(TextBox3.Text)
+                                            IFAT.Kayit_Durum_Bilgisi = 0
+                                            IFAT.Kayit_Kullanici_Bilgisi = Val(KUL.KOD)
+                                            L_ANOSU.Text = IFAT.Ekle
+                                        End If
                                         Dim FiyatBil As New eyaz.X_Fiyat_Bilgi
                                         FiyatBil.Fil_AL_SAT = "SAT"
                                         FiyatBil.Fil_Tur = 10
@@ -226,8 +244,11 @@ Partial Public Class satisH
                                 End If
                             Next
 
-                            ' Leaves without clearing T_BARKOD, refocusing or refreshing the
-                            ' order, and without trying the Digi format.
+                            ' Clears T_BARKOD, refocuses and refreshes the order, then leaves
+                            ' without trying the Digi format.
+                            T_BARKOD.Text = ""
+                            T_BARKOD.Focus()
+                            Masa_Adisyon(Val(SMASA.Tag), Val(L_ANOSU.Text))
                             Exit Sub
 
                         End If
@@ -387,6 +408,9 @@ Partial Public Class satisH
         Dim sSTR As String = ""
         Dim sSayac As Integer = 0
         ' Called on every resize, so old buttons are removed before the list is rebuilt.
+        Do While PanelPaket.Controls.Count > 0
+            PanelPaket.Controls(0).Dispose()
+        Loop
         PanelPaket.Controls.Clear()
         ' Despite the names, MbtnSatır is buttons per row across the width and MbtnSutun is the
         ' last row index, e.g. width 704 gives Ceiling(700/140)-1 = 4 buttons per row and height
@@ -422,7 +446,7 @@ Partial Public Class satisH
             End If
 
             Dim Mbtn As New SimpleButton
-            Dim Mfon As New Font("Tahoma", 10, FontStyle.Bold)
+            Dim Mfon As Font = PaketFont
 
             Mbtn.ButtonStyle = BorderStyles.UltraFlat
             Mbtn.Font = Mfon
