@@ -108,6 +108,7 @@ Partial Public Class satisH
                         ' amount is rejected before any authorisation is asked.
                         If E_MIK > MIK Then
                             MKUTU("Silinmek istenilen miktar varolandan büyük olamaz.", "T", "Uyarı")
+                            FRMM.Dispose() : FR_Detay.Dispose()
                             Exit Sub
                         End If
 
@@ -132,6 +133,7 @@ Partial Public Class satisH
                             MASID = NULN(TBLC, 0, "a_adsnosu")
                             A_MUTFAK = NULN(TBLC, 0, "a_adsbas")
                         Else
+                            FRMM.Dispose() : FR_Detay.Dispose()
                             Exit Sub
                         End If
 
@@ -234,7 +236,7 @@ Partial Public Class satisH
                                     Genel.Mutfak_Yazdir_Iptal(A_MID, S_ID, S_ADI, E_MIK, Val(L_ANOSU.Text))
                                 Else
                                     '1 REPORT MATRİS
-                                    Genel.Mutfak_Yazdir_Iptal_Matbu(NULN(DTMX, 0, "a_kid"), NULA(DTMX, 0, "a_sql"), A_MID, MSNO, NULN(XGrid1, I, "a_sira"))
+                                    Genel.Mutfak_Yazdir_Iptal_Matbu(NULN(DTMX, 0, "a_kid"), NULA(DTMX, 0, "a_sql"), A_MID, MSNO, Val(L_ANOSU.Text))
                                 End If
 
                                 SQL = "UPDATE " & KUL.tfrm & "men_adisyon "
@@ -290,12 +292,12 @@ Partial Public Class satisH
                 FRM2.Text = "Ürün Miktarını Değiştir."
                 FRM2.ShowDialog()
 
-                MIK = Convert.ToDouble(FRM2.T_Miktar.Text)
-                BRF = Convert.ToDouble(FRM2.T_Fiyat.Text)
-
-                PORSYN = MIK / orjportion
-
                 If FRM2.SON = "ONAY" Then
+                    MIK = Convert.ToDouble(FRM2.T_Miktar.Text)
+                    BRF = Convert.ToDouble(FRM2.T_Fiyat.Text)
+
+                    PORSYN = MIK / orjportion
+
                     SQL = "UPDATE " & KUL.tfrm & "men_adisyon "
                     SQL += " SET "
                     SQL += " a_mik = " & MIK & ", "
@@ -326,6 +328,7 @@ Partial Public Class satisH
                     SQL += " a_mid  = " & A_MID & " AND "
                     SQL += " a_sira = " & A_SIRA & " "
                     SQL_KOS(SQL, False)
+                    Masa_Adisyon(A_MID, Val(L_ANOSU.Text))
                 End If
 
                 If FRM2.SON = "BEDELSIZ" Then
@@ -338,6 +341,7 @@ Partial Public Class satisH
                     SQL += " a_mid  = " & A_MID & " AND "
                     SQL += " a_sira = " & A_SIRA & " "
                     SQL_KOS(SQL, False)
+                    Masa_Adisyon(A_MID, Val(L_ANOSU.Text))
                 End If
 
                 If FRM2.SON = "ÇIKIŞ" Then
