@@ -300,7 +300,7 @@ Partial Public Class tahsilat
         ks = Trim(Mid(ks, 1, basamak + 1))
         If Val(Mid(ks, basamak + 1, 1)) >= 5 Then
             ks = Trim(Mid(ks, 1, basamak))
-            trr = CDbl("0." & ks)
+            trr = Val("0." & ks)
             slx = New String("0", basamak - 1)
             sonek = "0." & slx & "1"
             trr = trr + Val(sonek)
@@ -362,6 +362,9 @@ Partial Public Class tahsilat
                 Label15.Visible = True
                 TextBox23.Text = 0
                 TextBox25.Text = 0
+            Else
+                ComboBox1.Enabled = True
+                GroupBox4.Visible = False
             End If
         End If
     End Sub
