@@ -268,7 +268,7 @@ Partial Public Class tahsilat
                 cari_guncelle(CID, Val(V_SIL(Label8.Tag)), "B-")
                 If TIP = "Kapalı" Then
                     If ComboBox9.Text = "NAKİT" Then
-                        KASAYA_TAHSIL(kesin, ComboBox3.Text, Val(V_SIL(Label5.Text)), ISLNO, VARDIYAID)
+                        KASAYA_TAHSIL(kesin, ComboBox3.Text, Val(Label8.Tag), ISLNO, VARDIYAID)
                     End If
                     If ComboBox9.Text = "KREDİ KARTI TEK" Or ComboBox9.Text = "KREDİ KARTI TAKSİT" Then
                         BANKAYA_TAHSIL(kesin, ComboBox9, ComboBox3.Text, TextBox23, Val(Label8.Tag), ISLNO, VARDIYAID)
