@@ -81,7 +81,7 @@ Partial Public Class tahsilat
                 cmt &= " '" & TTAR.TR2UK(TTAR.TARIH()) & "' AS a_tarih, "
                 cmt &= " '' AS a_ack, "
                 ' a_mebla holds the sold quantity, not a money amount.
-                cmt &= " " & Val(DGV2.Item("a_mik", I).Value) & " AS a_mebla, "
+                cmt &= " " & Val(DGV2.Item("a_mik", I).Value).ToString(System.Globalization.CultureInfo.InvariantCulture) & " AS a_mebla, "
                 cmt &= " 'URETIM' AS a_yer, "
                 ' YID stays 0 in this method.
                 cmt &= " " & YID & " AS a_yerid, "
