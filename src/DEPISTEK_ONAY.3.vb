@@ -16,6 +16,8 @@ Partial Public Class DEPISTEK_ONAY
         Dim doneraysayisi As Int64 = 0
         Dim fbedeli As Int64 = 0
         Dim TABLO1 As New DataTable
+        Dim ESKI_ID As String = Me.K_ID.Text
+        Dim ESKI_TAG As Object = Me.K_ID.Tag
 
         ' The same type value 89 is used for the FTUR label, the lock and the notes lookup, so all
         ' three must stay in step.
@@ -46,12 +48,18 @@ Partial Public Class DEPISTEK_ONAY
         TABLO1 = SQL_TABLO(SQL, "T")
         If TABLO1.Rows.Count = 0 Then
             SORU("Uyarı", "Düzeltilmek istenilen kayıt bulunamıyor. Başka bir kullanıcı silmiş olabilir.", "T")
+            Me.K_ID.Text = ESKI_ID
+            Me.K_ID.Tag = ESKI_TAG
             TbTarih1.Focus()
             Exit Sub
         End If
 
         ' The lock is taken before any control is filled. If it fails, the form is left as it was.
-        If Belge_Kilitle("DEPISTEK_ONAY", TUR, K_ID) = False Then Exit Sub
+        If Belge_Kilitle("DEPISTEK_ONAY", TUR, K_ID) = False Then
+            Me.K_ID.Text = ESKI_ID
+            Me.K_ID.Tag = ESKI_TAG
+            Exit Sub
+        End If
         fbedeli = NULN(TABLO1, 0, "a_yononay")
 
         ' A stored a_yononay of 0 means not yet approved, so the button offers approval. Any other
