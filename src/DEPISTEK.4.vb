@@ -313,7 +313,6 @@ Partial Public Class DEPISTEK
             ' With no current cell in DGV1, reading CurrentCell fails, and that failure is shown
             ' as "no record selected".
             F_ID = Val(Trim(DGV1.Item("a_id", DGV1.CurrentCell.RowIndex).Value))
-            ' The approval state comes from the list row, not from the header re-read below.
             F_YONAY = Val(Trim(DGV1.Item("a_kulonay", DGV1.CurrentCell.RowIndex).Value))
             BFYONET = Val(Trim(DGV1.Item("a_yononay", DGV1.CurrentCell.RowIndex).Value))
             K_ID.Text = F_ID.ToString
@@ -324,7 +323,7 @@ Partial Public Class DEPISTEK
         End Try
 
         FLT = ""
-        FLT = "SELECT a_id"
+        FLT = "SELECT a_id, a_kulonay"
         FLT = FLT & " FROM " & KUL.tper & "depistmas"
         FLT = FLT & " WHERE(a_id = " & F_ID & ")"
         DDT_MAS = SQL_TABLO(FLT, "T", False, False, False)
@@ -344,6 +343,8 @@ Partial Public Class DEPISTEK
             K_ID.Tag = ESKI_TAG
             Exit Sub
         End If
+        ' The approval state is taken from the header re-read above, not from the list row.
+        F_YONAY = NULN(DDT_MAS, 0, "a_kulonay")
         If F_YONAY <> 0 Then
             BFis_Kaydet.Text = XL_ONAYIPTAL
             Button7.Enabled = False
