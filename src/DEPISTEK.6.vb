@@ -402,6 +402,7 @@ Partial Public Class DEPISTEK
         F.FTUR.Tag = FTUR.Tag
         F.not_oku()
         F.ShowDialog()
+        F.Dispose()
         TextBox9.Focus()
     End Sub
     Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
