@@ -17,7 +17,7 @@ Public Class Rapor_Tah_Sat
         ' Only Masa_Ortalamasi reads the two time boxes. The other reports filter on a_ktarih with
         ' the date boxes alone.
         TbSaat1.TextBox1.Text = "05:00:00"
-        TbSaat2.TextBox1.Text = "23:59:00"
+        TbSaat2.TextBox1.Text = "23:59:59"
 
         Dim sql As String = ""
         Dim dt As New DataTable
@@ -439,8 +439,8 @@ Public Class Rapor_Tah_Sat
         sql = sql & " FROM " & KUL.tfrm & "men_adskapat AS Ads INNER JOIN"
         sql = sql & " " & KUL.tfrm & "men_masa AS Masa ON Ads.a_mid = Masa.a_id"
         ' The only filter that uses the times. Each bound is the date text, a space and the time
-        ' text, compared against a_ksaat. The end bound defaults to 23:59:00, so with that
-        ' default, closings in the final minute of the end day fall outside the range.
+        ' text, compared against a_ksaat. The end bound defaults to 23:59:59, the end day's
+        ' last second.
         sql = sql & " WHERE (a_ksaat Between '" & SQL_Tirnak(TbTarih1.TarihUk) & " " & SQL_Tirnak(TbSaat1.TextBox1.Text) & "' and '" & SQL_Tirnak(TbTarih2.TarihUk) & " " & SQL_Tirnak(TbSaat2.TextBox1.Text) & "')"
         If Val(ComboBox2.Text) <> 0 Then
             sql = sql & " AND (Ads.a_subeid = " & Val(ComboBox2.Text) & ")"

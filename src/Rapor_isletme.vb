@@ -17,7 +17,7 @@ Public Class Rapor_isletme
         TbTarih2.TextBox1.Text = TTAR.TARIH()
 
         TbSaat1.TextBox1.Text = "05:00:00"
-        TbSaat2.TextBox1.Text = "23:59:00"
+        TbSaat2.TextBox1.Text = "23:59:59"
 
         Lisan_Yukle(B_PRJ, Me)
 
@@ -84,8 +84,8 @@ Public Class Rapor_isletme
         V = V & " (" & KUL.tper & "stkhmas.a_tur IN (10, 11, 14, 15, 16, 70, 75, 20)) "
         ' The date and time columns are joined into one value and compared with BETWEEN, which
         ' includes both ends. With the default times, only rows from 05:00:00 on the start date up
-        ' to 23:59:00 on the end date count. Rows stamped before 05:00 on the start date, or after
-        ' 23:59:00 on the end date, fall outside. The filters use TarihUk, not the typed date
+        ' to 23:59:59 on the end date count. Rows stamped before 05:00 on the start date fall
+        ' outside. The filters use TarihUk, not the typed date
         ' text.
         V = V & " AND (" & KUL.tper & "stkhmas.a_tarih + " & KUL.tper & "stkhmas.a_ctime BETWEEN '" & SqlMetin(TbTarih1.TarihUk) & " " & SqlMetin(TbSaat1.TextBox1.Text) & "'  AND '" & SqlMetin(TbTarih2.TarihUk) & " " & SqlMetin(TbSaat2.TextBox1.Text) & "') "
         V = V & " GROUP BY " & KUL.tper & "stkhmas.a_tur, " & KUL.tper & "maxid.a_adi"

@@ -35,9 +35,9 @@ Public Class Rapor_restorant
         Dim say1 As Integer = 0
         TbTarih1.TextBox1.Text = TTAR.TARIH
         Tbtextbox2.TextBox1.Text = TTAR.TARIH
-        ' The default window runs from 05:00:00 on the start date to 23:59:00 on the end date.
+        ' The default window runs from 05:00:00 on the start date to 23:59:59 on the end date.
         TbSaat1.TextBox1.Text = "05:00:00"
-        TbSaat2.TextBox1.Text = "23:59:00"
+        TbSaat2.TextBox1.Text = "23:59:59"
         sql = "SELECT a_id, a_adi from " & KUL.tfrm & "sube"
         dt1 = eyazdll4.SQL_TABLO(sql, "sube", True, True, True)
         ComboBox1.Items.Add(New CBLBidad("0", Sozlukde_Bul("Tümü...", L_LISAN)))
