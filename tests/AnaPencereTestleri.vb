@@ -46,8 +46,13 @@ Public Class AnaPencereTestleri
     <Fact>
     Public Sub VerKon_eski_semayi_gunceller()
         SQL_KOS("UPDATE tbl_dbver SET a_nosu = 24 WHERE a_modul = 'ADISYON'")
+        ' a user's rights row from before a_dinleyici: the update adds it as Hayır and keeps a_paket
+        SQL_KOS("ALTER TABLE tbl_001_men_yetki_user DROP COLUMN a_dinleyici")
+        SQL_KOS("INSERT INTO tbl_001_men_yetki_user (a_userid, a_paket) VALUES (79, 'Evet')")
         Call New ADISYON.A_VerKon().Form_Init()
         Assert.Equal(CDbl(ADISYON.Genel.DB_VER), Deger("SELECT a_nosu AS n FROM tbl_dbver WHERE a_modul = 'ADISYON'"))
+        Assert.Equal("Evet|Hayır", NULA(Ortam.Tablo("SELECT a_paket || '|' || a_dinleyici AS d FROM tbl_001_men_yetki_user WHERE a_userid = 79"), 0, "d"))
+        SQL_KOS("DELETE FROM tbl_001_men_yetki_user WHERE a_userid = 79")
     End Sub
 
     <Fact>
@@ -82,12 +87,15 @@ Public Class AnaPencereTestleri
             A.TelefonAramaKayıtlarıToolStripMenuItem.PerformClick()
             Application.OpenForms.OfType(Of ADISYON.Rapor_AdisyonMali).Last.Close()
             Application.OpenForms.OfType(Of ADISYON.Rapor_Telefon).Last.Close()
+            ' the save goes to the user whose tree was loaded, not to the one the combo shows now
+            F.K_Combo.SelectedItem = F.K_Combo.Items.Cast(Of String).First(Function(s) Val(Mid(s, 111)) = 1)
             F.Button5.PerformClick()
             F.Button3.PerformClick()
             Assert.False(A.Menu_Yetkisi_Varmi(77, "A02_04"))
+            Assert.True(A.Menu_Yetkisi_Varmi(1, "A02_04"))
             F.Close()
         Finally
-            SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid = 77")
+            SQL_KOS("DELETE FROM tbl_001_men_yetki_resto WHERE a_userid IN (1, 77)")
             SQL_KOS("DELETE FROM tbl_user WHERE a_id = 77")
             Yetkiler(1)
         End Try

@@ -96,8 +96,10 @@ Public Class DepoTestleri
         G.Button2.PerformClick()
         Try
             KUL.KOD = "2"
+            Dim Onceki = G.K_ID.Text
             G.Button4.PerformClick()
             Assert.Equal(X_YENI_KAYIT, G.KKON.Text)
+            Assert.Equal(Onceki, G.K_ID.Text) ' a later save stays off the locked request
             KUL.KOD = "1"
             Dim B As New ADISYON.BELGE_KILIT
             B.Show()

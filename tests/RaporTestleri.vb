@@ -152,6 +152,7 @@ Public Class RaporTestleri
         Dim r = Rapor(Sub() Tikla(f.Button1))
         Assert.Equal({150.0, 10.0}, {Top(r.R_VERI, "tut_top"), Top(r.R_VERI, "isk_top")})
         Assert.Equal(140.0, Top(r.R_VERI4, "a_tutar"))
+        Assert.Equal(90.0, Top(r.R_VERI5, "tahsilat", "a_fid = 7101")) ' once for its two lines
         Assert.Equal({1, 1}, r.R_VERI9.Select("", "a_yer").Select(Function(x) CInt(x!adssay)).ToArray())
     End Sub
 

@@ -116,6 +116,21 @@ Public Class SatisTestleri
         Satira_Tikla(F, 0, Function(d) d.BTN_MIK_DEG)
         Assert.Equal(30.0, Deger("SELECT a_tut AS n FROM tbl_001_men_adisyon WHERE a_mid = 9503 AND a_sid = 9501"))
         Assert.Equal(1.0, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_mikdeg WHERE a_mid = 9503"))
+        ' sent to the kitchen, two of the three are deleted: the log holds the unit price and what was removed
+        F.B_Masalar.PerformClick()
+        F.Masa_Ac(9503)
+        Dialogda(Of ADISYON.Miktar)(Sub(d)
+                                        d.T_Miktar.Text = "2"
+                                        d.B_Onay.PerformClick()
+                                    End Sub)
+        Dialogda(Of ADISYON.Urun_Iptal)(Sub(d)
+                                            d.T_Kullanici.Text = "1"
+                                            d.ListBox1.SelectedValue = 95
+                                            d.B_Onay.PerformClick()
+                                        End Sub)
+        Satira_Tikla(F, 0, Function(d) d.BTN_SIL)
+        Assert.Equal({2.0, 10.0, 20.0}, {"a_mik", "a_brf", "a_tut"}.Select(Function(k) Deger("SELECT " & k & " AS n FROM tbl_001_men_silinen WHERE a_mid = 9503")))
+        Assert.Equal(10.0, Deger("SELECT a_tut AS n FROM tbl_001_men_adisyon WHERE a_mid = 9503 AND a_sid = 9501"))
         F.Close()
     End Sub
 
@@ -152,6 +167,21 @@ Public Class SatisTestleri
         Assert.Equal(1.25, Deger("SELECT a_mik AS n FROM tbl_001_men_adisyon WHERE a_mid = " & Val(F.SMASA.Tag) & " AND a_sid = 9502 AND a_master_id = " & Val(F.L_ANOSU.Text)))
         Assert.Equal(Format(25, "##,##0.00"), F.Label6.Text)
         F.Close()
+        ' an Avery Berkel label on a screen with no sale open starts one, and its line joins that sale
+        Dim Klasor = IO.Path.Combine(IO.Path.GetTempPath(), "avery_" & Process.GetCurrentProcess().Id) & IO.Path.DirectorySeparatorChar
+        IO.Directory.CreateDirectory(Klasor)
+        IO.File.WriteAllText(Klasor & "AB00000001.001", """61"",""T"",0,0,0,0000000952,0,0,0,0,0,1250")
+        ADISYON.Genel.Avery_berkel_Tur = "Tek" : ADISYON.Genel.Avery_berkel_Dosya = Klasor
+        Dim G As New ADISYON.satisH With {.Text = "T-Set Hızlı Adisyon Modülü"}
+        G.Show()
+        G.T_BARKOD.Text = "AB00000001"
+        Cagir(G, "T_BARKOD_KeyPress", G.T_BARKOD, New KeyPressEventArgs(Chr(13)))
+        ADISYON.Genel.Avery_berkel_Tur = ""
+        Assert.NotEqual(0.0, Val(G.L_ANOSU.Text))
+        Assert.Equal(1.25, Deger("SELECT a_mik AS n FROM tbl_001_men_adisyon WHERE a_mid = " & Val(G.SMASA.Tag) & " AND a_sid = 9502 AND a_master_id = " & Val(G.L_ANOSU.Text)))
+        Assert.Equal("", G.T_BARKOD.Text)
+        G.Close()
+        IO.Directory.Delete(Klasor, True)
     End Sub
 
     <Fact>
