@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Ürünler: the products window. Genel keeps two instances (UR, F_URUNLER) made when the module
-''' starts. Only declared for now: the screen itself comes with a later issue.
+''' starts. Nothing opens them, so the window holds no controls.
 ''' </summary>
 Public Class urunler
     Inherits System.Windows.Forms.Form
