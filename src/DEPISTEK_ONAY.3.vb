@@ -13,8 +13,8 @@ Partial Public Class DEPISTEK_ONAY
         Dim TABLO As New DataTable
         Dim TUR As Int64 = 0
         Dim K_ID As Int64 = 0
-        Dim doneraysayisi As Int64 = 0
-        Dim fbedeli As Int64 = 0
+        Dim kulonay As Int64 = 0
+        Dim yononay As Int64 = 0
         Dim TABLO1 As New DataTable
         Dim ESKI_ID As String = Me.K_ID.Text
         Dim ESKI_TAG As Object = Me.K_ID.Tag
@@ -28,8 +28,8 @@ Partial Public Class DEPISTEK_ONAY
             ' If there is no current cell, this throws and shows the "not selected" warning.
             ' Non-numeric cell text becomes 0 through Val.
             K_ID = Val(Trim(DGV1("a_id", Me.DGV1.CurrentCell.RowIndex).Value))
-            doneraysayisi = Val(Trim(DGV1("a_kulonay", Me.DGV1.CurrentCell.RowIndex).Value))
-            fbedeli = Val(Trim(DGV1("a_yononay", Me.DGV1.CurrentCell.RowIndex).Value))
+            kulonay = Val(Trim(DGV1("a_kulonay", Me.DGV1.CurrentCell.RowIndex).Value))
+            yononay = Val(Trim(DGV1("a_yononay", Me.DGV1.CurrentCell.RowIndex).Value))
             Me.K_ID.Text = K_ID.ToString
             Me.K_ID.Tag = Me.K_ID.Text
         Catch ex As Exception
@@ -60,11 +60,11 @@ Partial Public Class DEPISTEK_ONAY
             Me.K_ID.Tag = ESKI_TAG
             Exit Sub
         End If
-        fbedeli = NULN(TABLO1, 0, "a_yononay")
+        yononay = NULN(TABLO1, 0, "a_yononay")
 
         ' A stored a_yononay of 0 means not yet approved, so the button offers approval. Any other
         ' value offers cancelling the approval.
-        If fbedeli = 0 Then
+        If yononay = 0 Then
             Button11.Text = "&Onayla"
         Else
             Button11.Text = "&Onay İptal"
