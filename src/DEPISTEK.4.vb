@@ -299,8 +299,8 @@ Partial Public Class DEPISTEK
         Dim FLT As String = ""
         Dim BIR As Long
         Dim F_ID As Long
-        Dim F_YONAY As Long
-        Dim BFYONET As Long
+        Dim F_KULONAY As Long
+        Dim F_YONONAY As Long
         Dim DDT_MAS As New DataTable
         Dim ESKI_ID As String = K_ID.Text
         Dim ESKI_TAG As Object = K_ID.Tag
@@ -313,8 +313,8 @@ Partial Public Class DEPISTEK
             ' With no current cell in DGV1, reading CurrentCell fails, and that failure is shown
             ' as "no record selected".
             F_ID = Val(Trim(DGV1.Item("a_id", DGV1.CurrentCell.RowIndex).Value))
-            F_YONAY = Val(Trim(DGV1.Item("a_kulonay", DGV1.CurrentCell.RowIndex).Value))
-            BFYONET = Val(Trim(DGV1.Item("a_yononay", DGV1.CurrentCell.RowIndex).Value))
+            F_KULONAY = Val(Trim(DGV1.Item("a_kulonay", DGV1.CurrentCell.RowIndex).Value))
+            F_YONONAY = Val(Trim(DGV1.Item("a_yononay", DGV1.CurrentCell.RowIndex).Value))
             K_ID.Text = F_ID.ToString
             K_ID.Tag = K_ID.Text
         Catch ex As Exception
@@ -344,8 +344,8 @@ Partial Public Class DEPISTEK
             Exit Sub
         End If
         ' The approval state is taken from the header re-read above, not from the list row.
-        F_YONAY = NULN(DDT_MAS, 0, "a_kulonay")
-        If F_YONAY <> 0 Then
+        F_KULONAY = NULN(DDT_MAS, 0, "a_kulonay")
+        If F_KULONAY <> 0 Then
             BFis_Kaydet.Text = XL_ONAYIPTAL
             Button7.Enabled = False
             TextBox7.Enabled = False
@@ -405,7 +405,7 @@ Partial Public Class DEPISTEK
             End If
         End If
 
-        If F_YONAY <> 0 Then
+        If F_KULONAY <> 0 Then
             GG_Combo.Enabled = False
             CC_Combo.Enabled = False
             SS_Combo.Enabled = False
@@ -422,7 +422,7 @@ Partial Public Class DEPISTEK
         End If
         ' An approved request's detail grid is made read-only, matching the disabled header
         ' fields.
-        If F_YONAY <> 0 Then
+        If F_KULONAY <> 0 Then
             XGrid2.GridView1.OptionsBehavior.Editable = False
         Else
             XGrid2.GridView1.OptionsBehavior.Editable = True
