@@ -2,21 +2,21 @@ Imports eyaz.eyazdll4
 Public Class A_YETKI
     Public Sub user_doldur()
         Dim batch As String
-        Dim egitimci_tablo As New DataTable
+        Dim kullanici_tablo As New DataTable
 
         batch = ""
         batch = "SELECT a_kod, a_adi, a_id"
         batch = batch & " FROM tbl_user"
         batch = batch & " ORDER BY a_adi"
-        egitimci_tablo = eyaz.eyazdll4.SQL_TABLO(B_SQL, batch, "T", False, False, False)
+        kullanici_tablo = eyaz.eyazdll4.SQL_TABLO(B_SQL, batch, "T", False, False, False)
         K_Combo.Items.Clear()
         K_Combo2.Items.Clear()
-        For ix As Long = 0 To egitimci_tablo.Rows.Count - 1
+        For ix As Long = 0 To kullanici_tablo.Rows.Count - 1
             ' Each item is the code padded to 10, the name padded to 100, then a_id, so the id
             ' starts at character 111; every Mid(..., 111, ...) in this form relies on these two
             ' widths adding up to 110.
-            K_Combo.Items.Add(eyaz.eyazdll4.Yasla(eyaz.eyazdll4.NULA(egitimci_tablo, ix, "a_kod"), 10, "SOL") + eyaz.eyazdll4.Yasla(eyaz.eyazdll4.NULA(egitimci_tablo, ix, "a_adi"), 100, "SOL") & eyaz.eyazdll4.NULN(egitimci_tablo, ix, "a_id"))
-            K_Combo2.Items.Add(eyaz.eyazdll4.Yasla(eyaz.eyazdll4.NULA(egitimci_tablo, ix, "a_kod"), 10, "SOL") + eyaz.eyazdll4.Yasla(eyaz.eyazdll4.NULA(egitimci_tablo, ix, "a_adi"), 100, "SOL") & eyaz.eyazdll4.NULN(egitimci_tablo, ix, "a_id"))
+            K_Combo.Items.Add(eyaz.eyazdll4.Yasla(eyaz.eyazdll4.NULA(kullanici_tablo, ix, "a_kod"), 10, "SOL") + eyaz.eyazdll4.Yasla(eyaz.eyazdll4.NULA(kullanici_tablo, ix, "a_adi"), 100, "SOL") & eyaz.eyazdll4.NULN(kullanici_tablo, ix, "a_id"))
+            K_Combo2.Items.Add(eyaz.eyazdll4.Yasla(eyaz.eyazdll4.NULA(kullanici_tablo, ix, "a_kod"), 10, "SOL") + eyaz.eyazdll4.Yasla(eyaz.eyazdll4.NULA(kullanici_tablo, ix, "a_adi"), 100, "SOL") & eyaz.eyazdll4.NULN(kullanici_tablo, ix, "a_id"))
         Next
         ' Assumes tbl_user has at least one row; both lists are filled from the same rows so their
         ' indexes match.
