@@ -207,23 +207,8 @@ Partial Public Class satisH
                                     sCLMZ = Mid(B1(5), B1(5).Length - 4, B1(5).Length)
 
                                     If ST_KART.BUL(sCLMZ) = True Then
-                                        ' As for a product barcode, a new sale is started when none is open.
-                                        If Val(SMASA.Tag) = 0 Then SimpleButton1.PerformClick()
-                                        If Val(L_ANOSU.Text) = 0 Then
-                                            Dim IFAT As Adisyon_Fisleri
-                                            IFAT = New Adisyon_Fisleri
-                                            IFAT.Kayit_Tarihi = TTAR.TARIH()
-                                            IFAT.Kayit_Saati = TTAR.SAAT()
-                                            IFAT.Kayit_Masa_Id = Val(SMASA.Tag)
-                                            IFAT.Kayit_Sube_Id = Val(ComboBox3.SelectedValue)
-                                            IFAT.Kayit_Notu = ""
-                                            IFAT.Kayit_Cari_Id = Val(Label2.Tag)
-                                            IFAT.Kayit_Fis_Nosu = ""
-                                            IFAT.Kayit_Kisi_Sayisi = Val(TextBox3.Text)
-                                            IFAT.Kayit_Durum_Bilgisi = 0
-                                            IFAT.Kayit_Kullanici_Bilgisi = Val(KUL.KOD)
-                                            L_ANOSU.Text = IFAT.Ekle
-                                        End If
+                                        ' As for a product barcode, a sale and its bill are opened when none is.
+                                        Satis_Ac()
                                         Dim FiyatBil As New eyaz.X_Fiyat_Bilgi
                                         FiyatBil.Fil_AL_SAT = "SAT"
                                         FiyatBil.Fil_Tur = 10

@@ -29,13 +29,8 @@ Partial Public Class satisH
         Label6.Text = Format(Genel.Adisyon_Satirlari(MasaId, AdisyonNo, XGrid1), "##,##0.00")
     End Sub
 
-    ''' <summary>
-    ''' Adds the product found by T_BARKOD (Label10.Tag, price Label4.Tag) with Tb_Adet pieces of
-    ''' Tb_Porsiyon each, starting a new sale and its bill when none is open. A package sale
-    ''' (screen title "Paket") writes package lines, the quick sale quick ones.
-    ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        If Val(Label10.Tag) = 0 Then Exit Sub
+    ''' <summary>Starts a new sale when none is open, and its bill when the sale has none yet.</summary>
+    Private Sub Satis_Ac()
         If Val(SMASA.Tag) = 0 Then SimpleButton1.PerformClick()
         If Val(L_ANOSU.Text) = 0 Then
             Dim IFAT As New Adisyon_Fisleri
@@ -49,6 +44,16 @@ Partial Public Class satisH
             IFAT.Kayit_Kullanici_Bilgisi = Val(KUL.KOD)
             L_ANOSU.Text = IFAT.Ekle
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Adds the product found by T_BARKOD (Label10.Tag, price Label4.Tag) with Tb_Adet pieces of
+    ''' Tb_Porsiyon each, starting a new sale and its bill when none is open. A package sale
+    ''' (screen title "Paket") writes package lines, the quick sale quick ones.
+    ''' </summary>
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        If Val(Label10.Tag) = 0 Then Exit Sub
+        Satis_Ac()
         AdsUrunEkle("*", Val(SMASA.Tag), Val(Label10.Tag), Val(Tb_Adet.Text), Val(Tb_Porsiyon.Text), Val(Label4.Tag), "",
                     If(InStr(Text, "Paket") > 0, XL_PaketAdisyon, XL_HizliAdisyon), XL_Bekleyen, Val(Label2.Tag), Val(ComboBox3.SelectedValue),
                     MUTFAK_BUL(Val(Label10.Tag), Val(ComboBox3.SelectedValue), Val(SMASA.Tag)), 0, GenelIskOran, GenelIskTutar, 0, Val(L_ANOSU.Text))
