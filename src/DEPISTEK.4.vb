@@ -302,8 +302,6 @@ Partial Public Class DEPISTEK
         Dim F_KULONAY As Long
         Dim F_YONONAY As Long
         Dim DDT_MAS As New DataTable
-        Dim ESKI_ID As String = K_ID.Text
-        Dim ESKI_TAG As Object = K_ID.Tag
         ' 89 is this form's document type. FTUR.Tag keeps it for stok_fisi and for the notes
         ' lookup.
         BIR = 89
@@ -313,10 +311,7 @@ Partial Public Class DEPISTEK
             ' With no current cell in DGV1, reading CurrentCell fails, and that failure is shown
             ' as "no record selected".
             F_ID = Val(Trim(DGV1.Item("a_id", DGV1.CurrentCell.RowIndex).Value))
-            F_KULONAY = Val(Trim(DGV1.Item("a_kulonay", DGV1.CurrentCell.RowIndex).Value))
             F_YONONAY = Val(Trim(DGV1.Item("a_yononay", DGV1.CurrentCell.RowIndex).Value))
-            K_ID.Text = F_ID.ToString
-            K_ID.Tag = K_ID.Text
         Catch ex As Exception
             SORU("Uyarı", "Düzeltilmek istenilen kayıt seçilmemiş", "T")
             Exit Sub
@@ -332,15 +327,11 @@ Partial Public Class DEPISTEK
         ' the request since the list loaded.
         If DDT_MAS.Rows.Count = 0 Then
             SORU("Uyarı", "Düzeltilmek istenilen kayıt bulunamıyor. Başka bir kullanıcı silmiş olabilir.", "T")
-            K_ID.Text = ESKI_ID
-            K_ID.Tag = ESKI_TAG
             TbTarih1.Focus()
             Exit Sub
         End If
-        ' Nothing is loaded into the form unless the document lock is obtained.
+        ' Nothing is loaded into the form, K_ID included, unless the document lock is obtained.
         If Belge_Kilitle("DEPISTEK", BIR, F_ID, 0) = False Then
-            K_ID.Text = ESKI_ID
-            K_ID.Tag = ESKI_TAG
             Exit Sub
         End If
         ' The approval state is taken from the header re-read above, not from the list row.

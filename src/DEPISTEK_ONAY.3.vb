@@ -16,8 +16,6 @@ Partial Public Class DEPISTEK_ONAY
         Dim kulonay As Int64 = 0
         Dim yononay As Int64 = 0
         Dim TABLO1 As New DataTable
-        Dim ESKI_ID As String = Me.K_ID.Text
-        Dim ESKI_TAG As Object = Me.K_ID.Tag
 
         ' The same type value 89 is used for the FTUR label, the lock and the notes lookup, so all
         ' three must stay in step.
@@ -29,9 +27,6 @@ Partial Public Class DEPISTEK_ONAY
             ' Non-numeric cell text becomes 0 through Val.
             K_ID = Val(Trim(DGV1("a_id", Me.DGV1.CurrentCell.RowIndex).Value))
             kulonay = Val(Trim(DGV1("a_kulonay", Me.DGV1.CurrentCell.RowIndex).Value))
-            yononay = Val(Trim(DGV1("a_yononay", Me.DGV1.CurrentCell.RowIndex).Value))
-            Me.K_ID.Text = K_ID.ToString
-            Me.K_ID.Tag = Me.K_ID.Text
         Catch ex As Exception
             SORU("Uyarı", "Düzeltilmek istenilen kayıt seçilmemiş", "T")
             Exit Sub
@@ -48,18 +43,13 @@ Partial Public Class DEPISTEK_ONAY
         TABLO1 = SQL_TABLO(SQL, "T")
         If TABLO1.Rows.Count = 0 Then
             SORU("Uyarı", "Düzeltilmek istenilen kayıt bulunamıyor. Başka bir kullanıcı silmiş olabilir.", "T")
-            Me.K_ID.Text = ESKI_ID
-            Me.K_ID.Tag = ESKI_TAG
             TbTarih1.Focus()
             Exit Sub
         End If
 
-        ' The lock is taken before any control is filled. If it fails, the form is left as it was.
-        If Belge_Kilitle("DEPISTEK_ONAY", TUR, K_ID) = False Then
-            Me.K_ID.Text = ESKI_ID
-            Me.K_ID.Tag = ESKI_TAG
-            Exit Sub
-        End If
+        ' The lock is taken before any control is filled, K_ID included. If it fails, the form is
+        ' left as it was.
+        If Belge_Kilitle("DEPISTEK_ONAY", TUR, K_ID) = False Then Exit Sub
         yononay = NULN(TABLO1, 0, "a_yononay")
 
         ' A stored a_yononay of 0 means not yet approved, so the button offers approval. Any other
