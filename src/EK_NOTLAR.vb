@@ -2,21 +2,18 @@ Imports eyaz.eyazdll4
 
 Public Class EK_NOTLAR
 
-    Private kaydedildi As Boolean = False
-
     Public Sub New()
         InitializeComponent()
     End Sub
 
     ''' <summary>
     ''' Saves by delete then insert, keyed on FTUR.Tag and TextBox7.Tag, so one pair holds at most
-    ''' one note row after a save that succeeds.
+    ''' one note row after a save that succeeds. False when either statement fails.
     ''' </summary>
-    Public Sub not_kaydet()
+    Public Function not_kaydet() As Boolean
 
         Dim SQL As String = ""
         Dim UYAR As Long = 0
-        kaydedildi = False
 
         SQL = ""
         SQL = "DELETE FROM " & KUL.tper & "nots"
@@ -24,7 +21,7 @@ Public Class EK_NOTLAR
 
         ' A failed delete stops the save before the insert runs.
         If SQL_KOS(SQL) = False Then
-            SORU("Uyarı", "Kayıt işlemi tamamlanamadı. Lütfen tekrar deneyiniz.", "T") : Exit Sub
+            SORU("Uyarı", "Kayıt işlemi tamamlanamadı. Lütfen tekrar deneyiniz.", "T") : Return False
         End If
 
         ' a_uyar 1 keeps the reminder and 0 silences it. RadioButton1 starts checked, so a new
@@ -44,11 +41,11 @@ Public Class EK_NOTLAR
         SQL = SQL & " VALUES (" & Val(FTUR.Tag) & ", " & Val(TextBox7.Tag) & ", N'" & TextBox1.Text.Replace("'", "''") & "', " & UYAR & ")"
 
         If SQL_KOS(SQL) = False Then
-            SORU("Uyarı", "Kayıt işlemi tamamlanamadı. Lütfen tekrar deneyiniz.", "T") : Exit Sub
+            SORU("Uyarı", "Kayıt işlemi tamamlanamadı. Lütfen tekrar deneyiniz.", "T") : Return False
         End If
-        kaydedildi = True
+        Return True
 
-    End Sub
+    End Function
 
     Public Sub not_oku()
 
@@ -82,10 +79,8 @@ Public Class EK_NOTLAR
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
-        not_kaydet()
-
         ' The form closes only after both statements succeeded.
-        If kaydedildi = False Then Exit Sub
+        If not_kaydet() = False Then Exit Sub
         Me.Dispose()
 
     End Sub
