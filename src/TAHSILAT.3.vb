@@ -214,9 +214,6 @@ Partial Public Class tahsilat
                         sqlC += " SET a_mik = " & KISKALAN & ", a_tut = a_brf * " & KISKALAN & ""
                         sqlC += " WHERE (a_mid = " & MAID & ") AND (a_sira = " & ADIS & ")"
                         SQL_KOS(sqlC)
-                        ' Reset here so the next selected row does not inherit this row's split.
-                        kismi = False
-                        KISKALAN = 0
                     Else
                         sqlC = ""
                         sqlC = "DELETE FROM " & KUL.tfrm & "men_adisyong"
@@ -224,6 +221,7 @@ Partial Public Class tahsilat
                         SQL_KOS(sqlC)
                     End If
                 End If
+                ' Reset here so the next selected row does not inherit this row's split.
                 kismi = False
                 KISKALAN = 0
             End If
