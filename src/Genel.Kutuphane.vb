@@ -1227,7 +1227,7 @@ Partial Module Genel
         ' En son sürümün indirme linki
         Dim myWebClient As New Net.WebClient
         Try
-            myWebClient.DownloadFile("http://guncelleme.example/dosyalar/eyazdll4.rar", yol & "eyazdll4.rar")
+            myWebClient.DownloadFile("https://guncelleme.example/dosyalar/eyazdll4.rar", yol & "eyazdll4.rar")
         Catch ex As Net.WebException
             MsgBox(ex.Message)
             Exit Sub
