@@ -309,6 +309,7 @@ Partial Module Genel
         ' lines of one set menu share that value.
         For i = DTSM.Rows.Count - 1 To 0 Step -1
 
+            MutfakID = MUTFAK_BUL(eyaz.eyazdll4.NULN(DTSM, i, "a_id"), Subeid, MasaId)
 
             If (YILDIZ = "*") Then
                 SQL = "SELECT a_mid, a_sid, a_noprn"
@@ -334,8 +335,6 @@ Partial Module Genel
             If (DTSM.Rows.Count - 1) = i Then
                 MasaOzelSira = SIRA
             End If
-
-            MutfakID = MUTFAK_BUL(eyaz.eyazdll4.NULN(DTSM, i, "a_id"), Subeid, MasaId)
 
             SQL = ""
             SQL = "INSERT INTO " & eyaz.eyazdll4.KUL.tfrm & "men_adisyon"

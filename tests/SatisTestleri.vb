@@ -142,12 +142,15 @@ Public Class SatisTestleri
                                              d.XtraTabControl3.TabPages(0).Controls.Cast(Of Button).First(Function(b) b.Text = "Köfte").PerformClick()
                                              d.B_Ekle.PerformClick()
                                          End Sub)
+        Assert.True(SQL_KOS("UPDATE tbl_001_men_urunmutfak SET a_noprn = 1 WHERE a_sid = 9503", False)) ' the menu itself is not printed
         Urun(F, "Menü")
-        Dim T = Ortam.Tablo("SELECT a_sid, a_sira, a_menuid, a_tut FROM tbl_001_men_adisyon WHERE a_mid = 9504 AND a_menuid > 0 ORDER BY a_sira")
+        SQL_KOS("UPDATE tbl_001_men_urunmutfak SET a_noprn = 0 WHERE a_sid = 9503", False)
+        Dim T = Ortam.Tablo("SELECT a_sid, a_sira, a_menuid, a_tut, a_yildiz FROM tbl_001_men_adisyon WHERE a_mid = 9504 AND a_menuid > 0 ORDER BY a_sira")
         Assert.Equal(2, T.Rows.Count)
         Assert.Equal(9503L, NULN(T, 0, "a_sid"))
         Assert.Equal(NULN(T, 0, "a_sira"), NULN(T, 1, "a_menuid"))
         Assert.Equal(50.0, NULD(T, 0, "a_tut"))
+        Assert.Equal({"", "*"}, {NULA(T, 0, "a_yildiz"), NULA(T, 1, "a_yildiz")})
         Dialogda(Of ADISYON.SecmeliMenu)(Sub(d) d.SimpleButton2.PerformClick())
         F.XGrid1.X_Secili_Satir = Once
         Cagir(F, "XGrid1_XGrid_RowCellClick", F.XGrid1, Nothing)
