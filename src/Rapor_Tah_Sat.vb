@@ -142,7 +142,8 @@ Public Class Rapor_Tah_Sat
         Do While sayac <= dt_Fatura.Rows.Count - 1
 
             ' Payment type 29 takes its code and name from kasa, and type 65 takes them from
-            ' banka, by a_refid.
+            ' banka, by a_refid. Any other type has neither.
+            dt_tamgrup = New DataTable
             If NULN(dt_Fatura, sayac, "a_etur") = 29 Then
                 sql = ""
                 sql = "SELECT a_id, a_kod, a_adi "
@@ -293,6 +294,7 @@ Public Class Rapor_Tah_Sat
         sayac = 0
         Do While sayac <= dt_Fatura.Rows.Count - 1
 
+            dt_tamgrup = New DataTable
             If NULN(dt_Fatura, sayac, "a_etur") = 29 Then
                 sql = ""
                 sql = "SELECT a_id, a_kod, a_adi "

@@ -177,6 +177,14 @@ Public Class RaporTestleri
     Public Sub Satis_tahsilat_gun_bazli_kasa_toplami()
         Assert.Equal(140.0, Top(TahSat(1).R_VERI, "Tut_Top", "a_refkod = 'K901'"))
         Assert.Equal(140.0, Top(TahSat(0).R_VERI, "a_tutar", "sube_adi = 'Rapor Şube'"))
+        ' a payment in points after the cash payments takes no cash account of theirs
+        Assert.True(SQL_KOS("INSERT INTO tbl_001_01_faturakapat (a_ftur, a_fid, a_etur, a_refid, a_eid, a_evrak, a_tutar, a_tarih, a_sira) VALUES (10, 7102, 23, 7101, 3, 'P1', 5, @d, 2)", New Dictionary(Of String, Object) From {{"d", #6/15/2021#}}))
+        Try
+            Assert.Equal(140.0, Top(TahSat(1).R_VERI, "Tut_Top", "a_refkod = 'K901'"))
+            Assert.Equal("", TahSat(0).R_VERI.Select("a_evrak = 'P1'")(0)!a_refkod)
+        Finally
+            SQL_KOS("DELETE FROM tbl_001_01_faturakapat WHERE a_evrak = 'P1'", False)
+        End Try
     End Sub
 
     <Fact>
