@@ -319,9 +319,12 @@ Partial Public Class tahsilat
                     sqlC += " a_mtarih, a_msaat, a_muserid,"
                     sqlC += " a_ttarih, a_tsaat, a_tuserid,"
                     sqlC += " a_starih, a_ssaat, a_suserid,"
-                    sqlC += " a_ktarih, a_ksaat, a_kuserid,"
-                    sqlC += " a_durum, a_yer, a_svkperid"
-                    sqlC += " FROM " & KUL.tfrm & "men_adskapat"
+                    ' The closing stamps and status that Button1 set give way to those of the bill's
+                    ' own line in men_adisyon.
+                    Dim ASIL As String = " FROM " & KUL.tfrm & "men_adisyon AS O WHERE O.a_mid = K.a_mid AND O.a_sira = K.a_sira)"
+                    sqlC += " (SELECT O.a_ktarih" & ASIL & ", (SELECT O.a_ksaat" & ASIL & ", (SELECT O.a_kuserid" & ASIL & ","
+                    sqlC += " (SELECT O.a_durum" & ASIL & ", a_yer, a_svkperid"
+                    sqlC += " FROM " & KUL.tfrm & "men_adskapat AS K"
                     sqlC += " WHERE(a_adid = " & ADID & ") AND (a_adsira = " & AIRAP & ")"
                     If SQL_KOS(sqlC) Then
                         sqlC = ""

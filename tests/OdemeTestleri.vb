@@ -273,6 +273,7 @@ Public Class OdemeTestleri
             F.DGV2.Item("a_sec", 1).Value = -1 ' Load put every line into the group: all but an Ayran back
             F.DGV2.Item("a_sec", 2).Value = -1
             F.Button2.PerformClick()
+            Assert.Equal(0.0, D("SELECT COUNT(*) AS d FROM tbl_001_men_adisyong WHERE a_mid = 606 AND (a_durum = '" & XL_Kapanan & "' OR a_ktarih IS NOT NULL)")) ' back on the bill, not closed
             SQL_KOS("INSERT INTO tbl_001_01_stkhmas (a_gc, a_tur, a_id) SELECT 'C', 99, g FROM generate_series(1, 11) g")
             F.Button4.PerformClick()           ' demo: "10 dan fazla kayıt eklenemez"
             Assert.Equal(0.0, Son())
