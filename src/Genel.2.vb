@@ -378,7 +378,6 @@ yeniden:
     Public Function Max_Bul(ByVal Tur As Int64) As Int64
         Dim H As String = ""
         Dim dt As New DataTable
-        Dim UR As Int64 = 0
         H = ""
         H = "SELECT a_tur, a_sayac"
         H = H & " FROM " & eyaz.eyazdll4.KUL.tfrm & "men_max_id"
@@ -392,17 +391,15 @@ yeniden:
             H = H & " " & Tur & ","
             H = H & " " & 1 & ""
             H = H & " )"
-            eyaz.eyazdll4.SQL_KOS(H, False)
-            Return 1
-        Else
-            UR = eyaz.eyazdll4.NULA(dt, 0, "a_sayac")
-            UR += 1
-            H = "UPDATE " & eyaz.eyazdll4.KUL.tfrm & "men_max_id "
-            H = H & " SET "
-            H = H & " a_sayac = " & UR & ""
-            H = H & " WHERE a_tur = " & Tur & ""
-            eyaz.eyazdll4.SQL_KOS(H, False)
-            Return UR
+            ' Another terminal may have written the first row meanwhile: then its key refuses this one.
+            If eyaz.eyazdll4.SQL_KOS(H, False) Then Return 1
         End If
+        ' The counter is raised and read in one statement, so two terminals never get the same value.
+        H = "UPDATE " & eyaz.eyazdll4.KUL.tfrm & "men_max_id "
+        H = H & " SET "
+        H = H & " a_sayac = a_sayac + 1 OUTPUT INSERTED.a_sayac"
+        H = H & " WHERE a_tur = " & Tur & ""
+        dt = eyaz.eyazdll4.SQL_TABLO(H, "T", False, False, False)
+        Return eyaz.eyazdll4.NULN(dt, 0, "a_sayac")
     End Function
 End Module

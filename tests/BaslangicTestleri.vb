@@ -20,6 +20,15 @@ Public Class BaslangicTestleri
         Dim ilk As Long = ADISYON.Genel.Max_Bul(77)
         Assert.Equal(ilk + 1, ADISYON.Genel.Max_Bul(77))
         Assert.Equal(ilk + 1, NULN(Ortam.Tablo("SELECT a_sayac FROM tbl_001_men_max_id WHERE a_tur = 77"), 0, "a_sayac"))
+        ' terminals asking at once, from the first id of a type on, never get the same id
+        Dim ids As New Concurrent.ConcurrentBag(Of Long), Ayni As New Threading.Barrier(4)
+        Dim Terminaller = Enumerable.Range(0, 4).Select(Function(t) New Threading.Thread(Sub()
+                                                                                           Ayni.SignalAndWait()
+                                                                                           For k = 1 To 10 : ids.Add(ADISYON.Genel.Max_Bul(79)) : Next
+                                                                                       End Sub)).ToList()
+        Terminaller.ForEach(Sub(t) t.Start())
+        Terminaller.ForEach(Sub(t) t.Join())
+        Assert.Equal(40, ids.Distinct().Count())
     End Sub
 
     <Fact>

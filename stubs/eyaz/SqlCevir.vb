@@ -478,6 +478,14 @@ Namespace eyaz
         Private Sub Update_Degerleri(L As List(Of Tok))
             ' UPDATE t SET c = v, … WHERE …
             If L.Count < 4 Then Return
+            ' … SET … OUTPUT INSERTED.c WHERE … → … SET … WHERE … RETURNING c
+            Dim cikti As Integer = L.FindIndex(Function(t) t.Es("OUTPUT"))
+            If cikti > 0 AndAlso cikti + 3 < L.Count AndAlso L(cikti + 1).Es("INSERTED") AndAlso L(cikti + 2).Isr(".") Then
+                Dim kolon As Tok = L(cikti + 3)
+                L.RemoveRange(cikti, 4)
+                L.Add(New Tok(TK.Kelime, "RETURNING"))
+                L.Add(kolon)
+            End If
             Dim tablo As String = L(1).Yazi
             Dim i As Integer = 2
             While i < L.Count AndAlso Not L(i).Es("SET") : i += 1 : End While
