@@ -7,7 +7,7 @@ Partial Module Genel
         Dim dt As New DataTable
         Dim sy As Int64 = 0
         Dim miktar As Int64 = 0
-        Dim hstokid As Int64 = 0
+        Dim hstokid As Double = 0
         Dim oran As Double = 0
         Dim tutar As Double = 0
         Dim hizmetid As Int64 = 0
@@ -75,7 +75,7 @@ Partial Module Genel
             End If
             H = H & " " & hizmetid & ","
             H = H & " N'" & "ADISYON - " & Ads_ID & "',"
-            H = H & " " & hstokid & ","
+            H = H & " " & hstokid.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
             H = H & " " & oran.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
             H = H & " " & tutar.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
             H = H & " " & 0 & ","

@@ -44,15 +44,15 @@ Public Class OdaTestleri
         Assert.Equal(0.0, Deger("SELECT COUNT(*) AS n FROM tbl_001_men_adisyon WHERE a_mid = 9601"))
         Assert.Equal(1.0, Deger("SELECT a_durum AS n FROM tbl_001_men_adisyonmas WHERE a_id = " & Ads))
         F.Close()
-        ' with a decimal comma, a line of 3 for 100 still writes its charge
+        ' with a decimal comma, one and a half portions for 100 still write their charge
         Dim Kultur = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("tr-TR")
         Try
-            ADISYON.Genel.OTL_Hizmet_Ekle(9601, Ortam.Tablo("SELECT 9601 AS a_sid, 3.0 AS a_mik, 100.0 AS a_tut"), 9602, "ADISYON")
+            ADISYON.Genel.OTL_Hizmet_Ekle(9601, Ortam.Tablo("SELECT 9601 AS a_sid, 1.5 AS a_mik, 100.0 AS a_tut"), 9602, "ADISYON")
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = Kultur
         End Try
-        Assert.Equal(100.0, Deger("SELECT a_tutar AS n FROM tbl_001_otl_hizdet WHERE a_aciklama = 'ADISYON - 9602'"))
+        Assert.Equal({1.5, 100.0}, {"a_miktar", "a_tutar"}.Select(Function(k) Deger("SELECT " & k & " AS n FROM tbl_001_otl_hizdet WHERE a_aciklama = 'ADISYON - 9602'")))
     End Sub
 
     <Fact>
