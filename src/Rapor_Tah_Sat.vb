@@ -80,7 +80,8 @@ Public Class Rapor_Tah_Sat
         SQL_KOS(sql, False)
 
         sql = ""
-        sql = "Select a_subeid, a_fatid, a_ktarih, a_mid, a_yer"
+        ' Receipts (70) and invoices (10) are numbered apart, so a bill is told by its type too.
+        sql = "Select a_subeid, a_fatid, ISNULL(a_fattur, 10) AS a_fattur, a_ktarih, a_mid, a_yer"
         sql = sql & " FROM " & KUL.tfrm & "men_adskapat"
         ' BETWEEN includes both end dates.
         sql = sql & " WHERE (a_ktarih between '" & SQL_Tirnak(TbTarih1.TarihUk) & "' and '" & SQL_Tirnak(TbTarih2.TarihUk) & "')"
@@ -89,7 +90,7 @@ Public Class Rapor_Tah_Sat
         End If
         ' The grouping collapses men_adskapat rows that repeat the same bill, branch, date, table
         ' and place, so each such combination is inserted once.
-        sql = sql & " GROUP BY a_fatid, a_subeid, a_ktarih, a_mid, a_yer"
+        sql = sql & " GROUP BY a_fatid, a_fattur, a_subeid, a_ktarih, a_mid, a_yer"
         dt_Fatura = SQL_TABLO(sql, "T", False, False, False)
         sayac = 0
         Do While sayac <= dt_Fatura.Rows.Count - 1
@@ -101,9 +102,8 @@ Public Class Rapor_Tah_Sat
             ' a_sira numbers the inserted rows from 1 in query order.
             sql = sql & " " & sayac + 1 & ", "
             sql = sql & " " & NULN(dt_Fatura, sayac, "a_subeid") & ", "
-            ' Bill type is fixed at 10. The payment query filters Kapat.a_ftur = 10, and the
-            ' report joins stkhmas on a_tur, so those must match this value.
-            sql = sql & " " & 10 & ", "
+            ' The payment query and the report's stkhmas join match the bill by this type.
+            sql = sql & " " & NULN(dt_Fatura, sayac, "a_fattur") & ", "
             sql = sql & " " & NULN(dt_Fatura, sayac, "a_fatid") & ", "
             sql = sql & " '" & SQL_Tirnak(TTAR.TR2UK(NULA(dt_Fatura, sayac, "a_ktarih"))) & "', "
             sql = sql & " " & NULN(dt_Fatura, sayac, "a_mid") & ", "
@@ -122,19 +122,19 @@ Public Class Rapor_Tah_Sat
         sql = sql & " FROM " & KUL.tper & "faturakapat AS Kapat INNER JOIN"
         sql = sql & " ("
 
-        sql = sql & " SELECT a_subeid, a_fatid, a_mid, a_ktarih, a_yer"
+        sql = sql & " SELECT a_subeid, a_fatid, ISNULL(a_fattur, 10) AS a_fattur, a_mid, a_ktarih, a_yer"
         sql = sql & " FROM " & KUL.tfrm & "men_adskapat"
         sql = sql & " WHERE (a_ktarih Between '" & SQL_Tirnak(TbTarih1.TarihUk) & "' and '" & SQL_Tirnak(TbTarih2.TarihUk) & "')"
         If Val(ComboBox2.Text) <> 0 Then
             sql = sql & " AND (a_subeid = " & Val(ComboBox2.Text) & ")"
         End If
-        sql = sql & " GROUP BY a_subeid, a_fatid, a_mid, a_ktarih, a_yer "
+        sql = sql & " GROUP BY a_subeid, a_fatid, a_fattur, a_mid, a_ktarih, a_yer "
 
         sql = sql & " )"
         ' The inner join keeps only bills that have at least one faturakapat row. A bill paid in
         ' several parts yields several rows.
         sql = sql & " AS Fatura ON Kapat.a_fid = Fatura.a_fatid"
-        sql = sql & " WHERE(Kapat.a_ftur = 10)"
+        sql = sql & " AND Kapat.a_ftur = Fatura.a_fattur"
 
         dt_Fatura = SQL_TABLO(sql, "TAHSIL", True, True, True)
 
@@ -208,7 +208,7 @@ Public Class Rapor_Tah_Sat
         sql = sql & " " & KUL.tfrm & "sube ON " & KUL.tfrm & "men_gtblsonfat.a_sube = " & KUL.tfrm & "sube.a_id LEFT OUTER JOIN"
         ' The left join keeps bills that have no payment rows in men_gtblson. Those bills then
         ' show empty payment columns. A bill with several payments appears once per payment.
-        sql = sql & " " & KUL.tfrm & "men_gtblson ON " & KUL.tfrm & "men_gtblsonfat.a_user = " & KUL.tfrm & "men_gtblson.a_user AND " & KUL.tfrm & "men_gtblsonfat.a_fid = " & KUL.tfrm & "men_gtblson.a_fid LEFT OUTER JOIN"
+        sql = sql & " " & KUL.tfrm & "men_gtblson ON " & KUL.tfrm & "men_gtblsonfat.a_user = " & KUL.tfrm & "men_gtblson.a_user AND " & KUL.tfrm & "men_gtblsonfat.a_fid = " & KUL.tfrm & "men_gtblson.a_fid AND " & KUL.tfrm & "men_gtblsonfat.a_ftur = " & KUL.tfrm & "men_gtblson.a_ftur LEFT OUTER JOIN"
         sql = sql & " " & KUL.tfrm & "men_masa ON " & KUL.tfrm & "men_gtblsonfat.a_mid = " & KUL.tfrm & "men_masa.a_id"
         sql = sql & " ORDER BY " & KUL.tfrm & "men_gtblsonfat.a_ftur, " & KUL.tfrm & "men_gtblsonfat.a_fid"
 
@@ -228,8 +228,7 @@ Public Class Rapor_Tah_Sat
         FARE(Me, 0)
     End Sub
     ''' <summary>
-    ''' Fills both work tables as Rapor_Faaliyet does, with the payments of receipts too; Gün Sonu
-    ''' Özeti runs it for its day.
+    ''' Fills both work tables as Rapor_Faaliyet does; Gün Sonu Özeti runs it for its day.
     ''' </summary>
     Sub Is_Tablolarini_Doldur()
         Dim sql As String = ""

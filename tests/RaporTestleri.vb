@@ -177,13 +177,24 @@ Public Class RaporTestleri
     Public Sub Satis_tahsilat_gun_bazli_kasa_toplami()
         Assert.Equal(140.0, Top(TahSat(1).R_VERI, "Tut_Top", "a_refkod = 'K901'"))
         Assert.Equal(140.0, Top(TahSat(0).R_VERI, "a_tutar", "sube_adi = 'Rapor Şube'"))
-        ' a payment in points after the cash payments takes no cash account of theirs
-        Assert.True(SQL_KOS("INSERT INTO tbl_001_01_faturakapat (a_ftur, a_fid, a_etur, a_refid, a_eid, a_evrak, a_tutar, a_tarih, a_sira) VALUES (10, 7102, 23, 7101, 3, 'P1', 5, @d, 2)", New Dictionary(Of String, Object) From {{"d", #6/15/2021#}}))
+        ' a payment in points after the cash payments takes no cash account of theirs; receipt 7101
+        ' of 20, paid in cash, is its own bill beside invoice 7101
+        Dim d As New Dictionary(Of String, Object) From {{"d", #6/15/2021#}}
+        For Each s In {"INSERT INTO tbl_001_01_faturakapat (a_ftur, a_fid, a_etur, a_refid, a_eid, a_evrak, a_tutar, a_tarih, a_sira) VALUES (10, 7102, 23, 7101, 3, 'P1', 5, @d, 2), (70, 7101, 29, 7101, 4, 'F1', 20, @d, 1)",
+                       "INSERT INTO tbl_001_01_stkhmas (a_gc, a_tur, a_id, a_tarih, a_cari_id, a_sube_id, a_tuttop) VALUES ('C', 70, 7101, @d, 7101, 7101, 20)",
+                       "INSERT INTO tbl_001_men_adskapat (a_adid, a_adsira, a_mid, a_sid, a_mik, a_tut, a_ktarih, a_subeid, a_yer, a_fatid, a_fattur) VALUES (7104, 1, 7101, 7102, 1, 20, @d, 7101, 'Masa Adisyon', 7101, 70)"}
+            Assert.True(SQL_KOS(s, d), s)
+        Next
         Try
-            Assert.Equal(140.0, Top(TahSat(1).R_VERI, "Tut_Top", "a_refkod = 'K901'"))
-            Assert.Equal("", TahSat(0).R_VERI.Select("a_evrak = 'P1'")(0)!a_refkod)
+            Assert.Equal(160.0, Top(TahSat(1).R_VERI, "Tut_Top", "a_refkod = 'K901'"))
+            Dim t = TahSat(0).R_VERI
+            Assert.Equal("", t.Select("a_evrak = 'P1'")(0)!a_refkod)
+            Assert.Equal({"70", "20"}, {t.Select("a_evrak = 'F1'")(0)!a_ftur.ToString, t.Select("a_evrak = 'F1'")(0)!a_tuttop.ToString})
+            Assert.Equal(2, t.Select("a_fid = 7101").Length)
         Finally
-            SQL_KOS("DELETE FROM tbl_001_01_faturakapat WHERE a_evrak = 'P1'", False)
+            SQL_KOS("DELETE FROM tbl_001_01_faturakapat WHERE a_evrak IN ('P1', 'F1')", False)
+            SQL_KOS("DELETE FROM tbl_001_01_stkhmas WHERE a_tur = 70 AND a_id = 7101", False)
+            SQL_KOS("DELETE FROM tbl_001_men_adskapat WHERE a_adid = 7104", False)
         End Try
     End Sub
 
