@@ -83,6 +83,8 @@ Partial Public Class tahsilat
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        ' The group still unpaid was never sold: its rows go, as the bill keeps its lines.
+        SQL_KOS("DELETE FROM " & KUL.tfrm & "men_adskapat WHERE a_adid = @a AND a_fatid IS NULL", New Dictionary(Of String, Object) From {{"@a", ADID}})
         Visible = False
     End Sub
 

@@ -3,16 +3,18 @@ Partial Public Class tahsilat
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Deletes from the table's bill every line listed in DGV2, matched by a_sira. Each delete
-    ''' result is ignored, so a failed delete leaves that line on the bill. ADBOL then advances by
-    ''' one and the payable list is reloaded.
+    ''' Takes from the table's bill what each line listed in DGV2 paid, matched by a_sira, and
+    ''' deletes the lines that have nothing left. Each result is ignored, so a failed delete leaves
+    ''' that line on the bill. ADBOL then advances by one and the payable list is reloaded.
     ''' </summary>
     Sub ADISYON_BITIR()
 
         Dim SQ1 As String = "" : Dim YDT As System.Data.DataTable = New System.Data.DataTable
         For Z As Integer = 0 To DGV2.RowCount - 1
+            SQL_KOS("UPDATE " & KUL.tfrm & "men_adisyon SET a_mik = a_mik - @mik, a_tut = a_tut - @tut WHERE a_mid = @m AND a_sira = @s", New Dictionary(Of String, Object) From {
+                    {"@mik", CDbl(DGV2.Item("a_mik", Z).Value)}, {"@tut", CDbl(DGV2.Item("a_tut", Z).Value)}, {"@m", MAID}, {"@s", CLng(DGV2.Item("a_sira", Z).Value)}})
             SQ1 = "" : SQ1 = "DELETE FROM " & KUL.tfrm & "men_adisyon"
-            SQ1 = SQ1 & " WHERE(a_mid = " & Me.MAID & ") AND (a_sira = " & DGV2.Item("a_sira", Z).Value & ")"
+            SQ1 = SQ1 & " WHERE(a_mid = " & Me.MAID & ") AND (a_sira = " & DGV2.Item("a_sira", Z).Value & ") AND (a_mik <= 0)"
             If SQL_KOS(SQ1) = True Then
 
             End If
@@ -26,6 +28,7 @@ Partial Public Class tahsilat
     ''' last. SONUC is True and the form hides only when DGV1 ends up empty.
     ''' </summary>
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
+        If DGV2.RowCount = 0 Then Exit Sub ' EVRAK_EKLE needs a line in the group
         Dim SQ1 As String = "" : Dim TAB_YETKI As System.Data.DataTable = New System.Data.DataTable
         Dim MSAB As System.Data.DataTable = New System.Data.DataTable
         If demo_mod = True Then
@@ -202,6 +205,7 @@ Partial Public Class tahsilat
     ''' other value blocks the action.
     ''' </summary>
     Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
+        If DGV2.RowCount = 0 Then Exit Sub ' EVRAK_EKLE needs a line in the group
         Dim SQ1 As String = "" : Dim TAB_YETKI As System.Data.DataTable = New System.Data.DataTable
         Dim MSAB As System.Data.DataTable = New System.Data.DataTable
         SQ1 = "SELECT a_userid, a_acikhesap"

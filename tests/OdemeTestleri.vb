@@ -312,6 +312,25 @@ Public Class OdemeTestleri
             Assert.Equal(1.0, D("SELECT a_durum AS d FROM tbl_001_men_adisyonmas WHERE a_id = " & ads))
             Assert.Equal("0", S.L_ANOSU.Text)
             S.Close()
+            ' one Köfte of two paid: the other stays on the bill; Öde on the empty group does nothing;
+            ' leaving the screen drops the group not paid
+            Dim P = ADISYON.Genel.Parcali_Tahsilat(616, Masa_Ac(616, 1), 1)
+            P.Show()
+            P.Button10.PerformClick()
+            P.Button2.PerformClick()
+            P.DGV1.Item("a_sec", CType(P.DGV1.DataSource, DataTable).Rows.IndexOf(CType(P.DGV1.DataSource, DataTable).Select("a_sid = 951")(0))).Value = -1
+            P.TextBox1.Text = "1"
+            P.Button1.PerformClick()
+            P.ComboBox9.SelectedItem = "NAKİT"
+            P.Button4.PerformClick()
+            Assert.Equal({1.0, 10.0}, {"a_mik", "a_tut"}.Select(Function(k) D("SELECT " & k & " AS d FROM tbl_001_men_adisyon WHERE a_mid = 616 AND a_sid = 951")))
+            P.Button4.PerformClick()
+            P.SEC()
+            P.Button1.PerformClick()
+            P.Button6.PerformClick()
+            Assert.Equal(0.0, D("SELECT COUNT(*) AS d FROM tbl_001_men_adskapat WHERE a_mid = 616 AND a_fatid IS NULL"))
+            Assert.Equal(2.0, D("SELECT COUNT(*) AS d FROM tbl_001_men_adisyon WHERE a_mid = 616"))
+            P.Dispose()
             Dim T = ADISYON.Genel.Parcali_Tahsilat(611, Masa_Ac(611, 954), 954) ' the next bill of the customer
             T.Show()
             Assert.Equal(1.0, Val(T.Label60.Text))
