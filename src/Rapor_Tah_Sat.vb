@@ -65,13 +65,16 @@ Public Class Rapor_Tah_Sat
         Return Replace(deger, "'", "''")
     End Function
 
-    Sub Rapor_Faaliyet()
+    ''' <summary>
+    ''' Fills both work tables for the chosen dates and branch: the bills, then their payments.
+    ''' Reports 01 and 02 read them, and Gün Sonu Özeti runs it for its day.
+    ''' </summary>
+    Sub Is_Tablolarini_Doldur()
         Dim sql As String = ""
         Dim dt_Fatura As New DataTable
         Dim sayac As Integer = 0
         Dim Fatid As Long = 0
         Dim Evrak As String = ""
-        Dim dt_vt As New DataTable
         Dim dt_tamgrup As New DataTable
 
         ' Clears only this user's earlier rows before refilling. Without this step, rows from an
@@ -80,7 +83,8 @@ Public Class Rapor_Tah_Sat
         SQL_KOS(sql, False)
 
         sql = ""
-        ' Receipts (70) and invoices (10) are numbered apart, so a bill is told by its type too.
+        ' Receipts (70) and invoices (10) are numbered apart, so a bill is told by its type too; the
+        ' split payment leaves the type of its invoices empty.
         sql = "Select a_subeid, a_fatid, ISNULL(a_fattur, 10) AS a_fattur, a_ktarih, a_mid, a_yer"
         sql = sql & " FROM " & KUL.tfrm & "men_adskapat"
         ' BETWEEN includes both end dates.
@@ -188,6 +192,13 @@ Public Class Rapor_Tah_Sat
 
             sayac += 1
         Loop
+    End Sub
+
+    ''' <summary>Fills both work tables, then lists each bill with its payments.</summary>
+    Sub Rapor_Faaliyet()
+        Is_Tablolarini_Doldur()
+        Dim sql As String = ""
+        Dim dt_vt As New DataTable
 
         sql = ""
         sql = "SELECT     " & KUL.tfrm & "men_gtblsonfat.a_user, " & KUL.tfrm & "men_gtblsonfat.a_sira, " & KUL.tfrm & "men_gtblsonfat.a_sube, " & KUL.tfrm & "men_gtblsonfat.a_ftur, " & KUL.tfrm & "men_gtblsonfat.a_fid, " & KUL.tfrm & "men_gtblsonfat.a_ktarih, " & KUL.tfrm & "men_gtblsonfat.a_mid, "
@@ -226,116 +237,6 @@ Public Class Rapor_Tah_Sat
         H_Goster.MdiParent = F_Ana
         H_Goster.Show()
         FARE(Me, 0)
-    End Sub
-    ''' <summary>
-    ''' Fills both work tables as Rapor_Faaliyet does; Gün Sonu Özeti runs it for its day.
-    ''' </summary>
-    Sub Is_Tablolarini_Doldur()
-        Dim sql As String = ""
-        Dim dt_Fatura As New DataTable
-        Dim sayac As Integer = 0
-        Dim Fatid As Long = 0
-        Dim Evrak As String = ""
-        Dim dt_tamgrup As New DataTable
-        sql = "DELETE FROM " & KUL.tfrm & "men_gtblsonfat WHERE a_user = " & Val(KUL.KOD) & ""
-        SQL_KOS(sql, False)
-
-        sql = ""
-        ' Receipts (70) and invoices (10) are numbered apart, so a bill is told by its type too; the
-        ' split payment leaves the type of its invoices empty.
-        sql = "Select a_subeid, a_fatid, ISNULL(a_fattur, 10) AS a_fattur, a_ktarih, a_mid, a_yer"
-        sql = sql & " FROM " & KUL.tfrm & "men_adskapat"
-        sql = sql & " WHERE (a_ktarih between '" & SQL_Tirnak(TbTarih1.TarihUk) & "' and '" & SQL_Tirnak(TbTarih2.TarihUk) & "')"
-        If Val(ComboBox2.Text) <> 0 Then
-            sql = sql & " AND (a_subeid = " & Val(ComboBox2.Text) & ")"
-        End If
-        sql = sql & " GROUP BY a_fatid, a_fattur, a_subeid, a_ktarih, a_mid, a_yer"
-        dt_Fatura = SQL_TABLO(sql, "T", False, False, False)
-        sayac = 0
-        Do While sayac <= dt_Fatura.Rows.Count - 1
-            sql = ""
-            sql = "INSERT INTO " & KUL.tfrm & "men_gtblsonfat (a_user, a_sira, a_sube, a_ftur, a_fid, a_ktarih, a_mid, a_yer) "
-            sql = sql & " VALUES "
-            sql = sql & " ( "
-            sql = sql & " " & Val(KUL.KOD) & ", "
-            sql = sql & " " & sayac + 1 & ", "
-            sql = sql & " " & NULN(dt_Fatura, sayac, "a_subeid") & ", "
-            sql = sql & " " & NULN(dt_Fatura, sayac, "a_fattur") & ", "
-            sql = sql & " " & NULN(dt_Fatura, sayac, "a_fatid") & ", "
-            sql = sql & " '" & SQL_Tirnak(TTAR.TR2UK(NULA(dt_Fatura, sayac, "a_ktarih"))) & "', "
-            sql = sql & " " & NULN(dt_Fatura, sayac, "a_mid") & ", "
-            sql = sql & " '" & SQL_Tirnak(NULA(dt_Fatura, sayac, "a_yer")) & "' "
-            sql = sql & " ) "
-            SQL_KOS(sql, False)
-            sayac += 1
-        Loop
-
-        sql = "DELETE FROM " & KUL.tfrm & "men_gtblson WHERE a_user = " & Val(KUL.KOD) & ""
-        SQL_KOS(sql, False)
-
-        sql = "SELECT Fatura.a_subeid, Fatura.a_mid, Fatura.a_ktarih, Fatura.a_yer, Kapat.a_ftur, Kapat.a_fid, Kapat.a_evrak, Kapat.a_refid, Kapat.a_etur, Kapat.a_eid, Kapat.a_tutar"
-        sql = sql & " FROM " & KUL.tper & "faturakapat AS Kapat INNER JOIN"
-        sql = sql & " ("
-
-        sql = sql & " SELECT a_subeid, a_fatid, ISNULL(a_fattur, 10) AS a_fattur, a_mid, a_ktarih, a_yer"
-        sql = sql & " FROM " & KUL.tfrm & "men_adskapat"
-        sql = sql & " WHERE (a_ktarih Between '" & SQL_Tirnak(TbTarih1.TarihUk) & "' and '" & SQL_Tirnak(TbTarih2.TarihUk) & "')"
-        If Val(ComboBox2.Text) <> 0 Then
-            sql = sql & " AND (a_subeid = " & Val(ComboBox2.Text) & ")"
-        End If
-        sql = sql & " GROUP BY a_subeid, a_fatid, a_fattur, a_mid, a_ktarih, a_yer "
-
-        sql = sql & " )"
-        sql = sql & " AS Fatura ON Kapat.a_fid = Fatura.a_fatid AND Kapat.a_ftur = Fatura.a_fattur"
-
-        dt_Fatura = SQL_TABLO(sql, "TAHSIL", True, True, True)
-
-        sayac = 0
-        Do While sayac <= dt_Fatura.Rows.Count - 1
-
-            dt_tamgrup = New DataTable
-            If NULN(dt_Fatura, sayac, "a_etur") = 29 Then
-                sql = ""
-                sql = "SELECT a_id, a_kod, a_adi "
-                sql = sql & " FROM " & KUL.tfrm & "kasa "
-                sql = sql & " WHERE a_id = " & NULN(dt_Fatura, sayac, "a_refid") & " "
-                dt_tamgrup = SQL_TABLO(sql, "kasabanka", True, True, True)
-            End If
-
-            If NULN(dt_Fatura, sayac, "a_etur") = 65 Then
-                sql = ""
-                sql = "SELECT a_id, a_kod, a_adi "
-                sql = sql & " FROM " & KUL.tfrm & "banka "
-                sql = sql & " WHERE a_id = " & NULN(dt_Fatura, sayac, "a_refid") & " "
-                dt_tamgrup = SQL_TABLO(sql, "kasabanka", True, True, True)
-            End If
-
-
-            sql = ""
-            sql = "INSERT INTO " & KUL.tfrm & "men_gtblson (a_user, a_sira, a_sube, a_subead, a_ftur, a_fid, a_evrak, a_refid, a_etur, a_eid, a_tutar, a_refkod, a_refadi, a_masaadi, a_tarih, a_islemyer)"
-            sql = sql & " VALUES "
-            sql = sql & " ( "
-            sql = sql & " " & Val(KUL.KOD) & ", "
-            sql = sql & " " & sayac + 1 & ", "
-            sql = sql & " " & NULN(dt_Fatura, sayac, "a_subeid") & ", "
-            sql = sql & " '" & SQL_Tirnak(VT_BILGI(KUL.tfrm & "sube", "a_id", "a_adi", NULN(dt_Fatura, sayac, "a_subeid"))) & "', "
-            sql = sql & " " & NULN(dt_Fatura, sayac, "a_ftur") & ", "
-            sql = sql & " " & NULN(dt_Fatura, sayac, "a_fid") & ", "
-            sql = sql & " '" & SQL_Tirnak(NULA(dt_Fatura, sayac, "a_evrak")) & "', "
-            sql = sql & " " & NULN(dt_Fatura, sayac, "a_refid") & ", "
-            sql = sql & " " & NULN(dt_Fatura, sayac, "a_etur") & ", "
-            sql = sql & " " & NULN(dt_Fatura, sayac, "a_eid") & ", "
-            sql = sql & " " & NULD(dt_Fatura, sayac, "a_tutar") & ", "
-            sql = sql & " '" & SQL_Tirnak(NULA(dt_tamgrup, 0, "a_kod")) & "', "
-            sql = sql & " '" & SQL_Tirnak(NULA(dt_tamgrup, 0, "a_adi")) & "', "
-            sql = sql & " '" & SQL_Tirnak(VT_BILGI(KUL.tfrm & "men_masa", "a_id", "a_adi", NULN(dt_Fatura, sayac, "a_mid"))) & "', "
-            sql = sql & " '" & SQL_Tirnak(TTAR.TR2UK(NULA(dt_Fatura, sayac, "a_ktarih"))) & "', "
-            sql = sql & " '" & SQL_Tirnak(NULA(dt_Fatura, sayac, "a_yer")) & "' "
-            sql = sql & " ) "
-            SQL_KOS(sql, False)
-
-            sayac += 1
-        Loop
     End Sub
 
     ''' <summary>Fills both work tables, then totals the payments instead of listing bills.</summary>
